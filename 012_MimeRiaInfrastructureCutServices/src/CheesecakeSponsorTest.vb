@@ -1,0 +1,6 @@
+''' <summary>
+''' Holds no tests: the class has no members and no TestFixture attribute.
+''' </summary>
+Public Class CheeseCakeSponsorTest
+
+End Class

@@ -1,0 +1,18 @@
+Imports MagicLibrary_OptiFab
+Imports NUnit.Framework
+Imports MimeRia.Infrastructure.Library
+
+<TestFixture()> Public Class PartModelTests
+
+    ''' <summary>
+    ''' Runs before each test in this fixture. It fetches the service setup first and then loads
+    ''' configuration.
+    ''' </summary>
+    <SetUp()> Public Sub Init()
+        CutServiceSetup.GetInstance()
+
+        ConfigValueFacade.GetInstance.LoadConfig()
+
+    End Sub
+
+End Class

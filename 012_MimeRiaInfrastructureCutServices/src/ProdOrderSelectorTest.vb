@@ -1,0 +1,6 @@
+''' <summary>
+''' This class has no members, so NUnit runs no tests from it.
+''' </summary>
+Public Class ProdOrderSelectorTest
+
+End Class

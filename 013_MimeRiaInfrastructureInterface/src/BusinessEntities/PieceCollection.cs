@@ -1,0 +1,10 @@
+namespace MimeRia.Infrastructure.Interface.BusinessEntities
+{
+    /// <summary>
+    /// Ordered list of Piece items.
+    /// </summary>
+    public class PieceCollection : bribeLioCollectionBase<Piece>
+    {
+        public PieceCollection() : base() { }
+    }
+}

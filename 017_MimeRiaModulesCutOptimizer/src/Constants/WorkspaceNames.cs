@@ -1,0 +1,11 @@
+using MimeRia.Modules.CutOptimizer.Interface.Constants;
+
+namespace MimeRia.Modules.CutOptimizer.Constants
+{
+    /// <summary>
+    /// Adds no names of its own; it only exposes the interface constants in this namespace.
+    /// </summary>
+    public class WorkspaceNames : MimeRia.Modules.CutOptimizer.Interface.Constants.WorkspaceNames
+    {
+    }
+}

@@ -1,0 +1,7 @@
+namespace MimeRia.Modules.Jobs
+{
+    /// <summary>
+    /// Callback reporting whether an import finished successfully.
+    /// </summary>
+    public delegate void ImportOK(bool isOK);
+}

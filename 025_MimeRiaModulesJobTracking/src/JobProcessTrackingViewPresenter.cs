@@ -1,0 +1,28 @@
+using MimeRia.Modules.JobTracking.Interface;
+using MimeRia.Modules.JobTracking.Resources;
+using MimeRia.Infrastructure.Interface;
+using MimeRia.Infrastructure.Interface.BusinessEntities;
+using System.Windows.Forms;
+using MimeRia.Infrastructure.Interface.DataEntryForm;
+using MimeRia.Infrastructure.Library.UI.SharedSmartParts;
+using MimeRia.Infrastructure.Library.UI.SharedSmartParts.SiteCollectionScheduleGrid;
+
+namespace MimeRia.Modules.JobTracking
+{
+    /// <summary>
+    /// Presenter for the Jobs view. It adds nothing to the base class, and OnCloseView only passes
+    /// closing on to the base CloseView.
+    /// </summary>
+    public class JobProcessTrackingViewPresenter : bribeLioPresenterBase<IJobProcessTrackingView>
+    {
+        public override void OnViewReady()
+        {
+            base.OnViewReady();
+        }
+
+        public void OnCloseView()
+        {
+            base.CloseView();
+        }
+    }
+}

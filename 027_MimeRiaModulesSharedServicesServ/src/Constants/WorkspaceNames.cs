@@ -1,0 +1,9 @@
+namespace MimeRia.Modules.SharedServices.Services.Constants
+{
+    /// <summary>
+    /// Adds nothing; inherits every workspace name from the interface constants.
+    /// </summary>
+    public class WorkspaceNames : Interface.Constants.WorkspaceNames
+    {
+    }
+}

@@ -1,0 +1,17 @@
+using OrmLib;
+using System.Data;
+using System.Data.SqlTypes;
+
+namespace MimeRia.Infrastructure.JalriTo
+{
+	/// <summary>
+	/// Concrete JobToWorkflowAssignment row wrapper; the behaviour lives in its base template.
+	/// </summary>
+	public class JobToWorkflowAssignment : JobToWorkflowAssignmentOrmTemplate
+	{
+		internal  JobToWorkflowAssignment(DataManager dataContext, System.Data.DataRow ROW) : base(dataContext, ROW)
+		{
+			this.row = ROW;
+		}
+	}
+}

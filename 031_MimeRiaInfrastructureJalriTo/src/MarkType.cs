@@ -1,0 +1,17 @@
+using OrmLib;
+using System.Data;
+using System.Data.SqlTypes;
+
+namespace MimeRia.Infrastructure.JalriTo
+{
+	/// <summary>
+	/// Concrete MarkType row wrapper; the behaviour lives in the base template.
+	/// </summary>
+	public class MarkType : MarkTypeOrmTemplate
+	{
+		internal  MarkType(DataManager dataContext, System.Data.DataRow ROW) : base(dataContext, ROW)
+		{
+			this.row = ROW;
+		}
+	}
+}

@@ -1,0 +1,17 @@
+using OrmLib;
+using System.Data;
+using System.Data.SqlTypes;
+
+namespace MimeRia.Infrastructure.JalriTo
+{
+	/// <summary>
+	/// Concrete MaterialListDetailReport row wrapper; the behaviour lives in its base template.
+	/// </summary>
+	public class MaterialListDetailReport : MaterialListDetailReportOrmTemplate
+	{
+		internal  MaterialListDetailReport(DataManager dataContext, System.Data.DataRow ROW) : base(dataContext, ROW)
+		{
+			this.row = ROW;
+		}
+	}
+}

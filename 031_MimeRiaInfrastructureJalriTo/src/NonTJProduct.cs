@@ -1,0 +1,17 @@
+using OrmLib;
+using System.Data;
+using System.Data.SqlTypes;
+
+namespace MimeRia.Infrastructure.JalriTo
+{
+	/// <summary>
+	/// Concrete NonTJProduct row wrapper; the behaviour lives in the base template.
+	/// </summary>
+	public class NonTJProduct : NonTJProductOrmTemplate
+	{
+		internal  NonTJProduct(DataManager dataContext, System.Data.DataRow ROW) : base(dataContext, ROW)
+		{
+			this.row = ROW;
+		}
+	}
+}
