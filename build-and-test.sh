@@ -1,0 +1,18 @@
+#!/usr/bin/env bash
+# Installs what is missing (Mono, Xvfb), builds the solution and runs every test project under Mono.
+set -uo pipefail
+cd "$(dirname "$0")"
+if ! command -v mono >/dev/null || ! command -v xvfb-run >/dev/null; then
+  export DEBIAN_FRONTEND=noninteractive
+  apt-get update -qq && apt-get install -y -qq mono-complete xvfb xauth >/dev/null || exit 1
+fi
+export MONO_IOMAP=all
+dotnet build MimeRia.sln -nologo -v q || exit 1
+log=$(mktemp)
+xvfb-run -a -s '-screen 0 1280x1024x24' dotnet test MimeRia.sln --no-build -nologo 2>&1 | tee "$log"
+status=${PIPESTATUS[0]}
+passed=$(grep -oE 'Passed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')
+failed=$(grep -oE 'Failed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')
+echo "tests: $passed passed, $failed failed"
+rm -f "$log"
+exit $status
