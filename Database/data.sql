@@ -1,0 +1,27 @@
+-- Rows the program needs to start and names by value: Administrator (password = user name), roles and permissions for every module, app version, lookups
+INSERT INTO [AppVersion]([VerNum]) VALUES('1.0');
+INSERT INTO [User]([UserID],[UserName],[Password],[IsActive],[DisplayName],[Initials]) VALUES(1,'Administrator','Administrator',1,'Administrator','ADM');
+INSERT INTO [Role]([RoleID],[RoleName]) VALUES(1,'Guest'),(2,'Login'),(3,'Users'),(4,'Business Entities'),(5,'Job Manager'),(6,'Inventory'),(7,'Cut Optimizer'),(8,'Tracking');
+INSERT INTO [AuthorizationType]([AuthorizationTypeID],[AuthorizationTypeName]) VALUES(1,'Module');
+INSERT INTO [AuthorizationPermissionsMap]([RoleID],[AuthorizationTypeID],[AttributeName],[PropertyKey],[PropertyValue],[CRUDPermission]) VALUES(2,1,'LoginModule','Load','true','CRUD'),(3,1,'UsersModule','Load','true','CRUD'),(4,1,'BusinessEntityModule','Load','true','CRUD'),(5,1,'JobManagerModule','Load','true','CRUD'),(6,1,'InventoryModule','Load','true','CRUD'),(7,1,'CutOptimizerModule','Load','true','CRUD'),(8,1,'TrackingModule','Load','true','CRUD');
+INSERT INTO [PermissionGroup]([PermissionGroupID],[PermissionGroupName],[PermissionGroupDescription],[UserID]) VALUES(1,'Administrators','Every module',1);
+INSERT INTO [PermissionGroupRoleAssignment]([PermissionGroupID],[RoleID],[PermissionRead],[PermissionCreate],[PermissionUpdate],[PermissionDelete]) SELECT 1,[RoleID],1,1,1,1 FROM [Role] WHERE [RoleID]>1;
+INSERT INTO [UserPermissionGroupAssignment]([UserID],[PermissionGroupID]) VALUES(1,1);
+INSERT INTO [UserRoleAssignment]([UserID],[RoleID],[PermissionRead],[PermissionCreate],[PersmissionUpdate],[PermissionDelete]) SELECT 1,[RoleID],1,1,1,1 FROM [Role] WHERE [RoleID]>1;
+INSERT INTO [ProjectGrouping]([Uid],[IsDelete],[CreationDateTime],[OwnerID],[LastModifiedTime],[IsMoveable],[IsRoot],[ImageIndex],[SelectedImageIndex],[ParentID],[ChildID],[Sort],[SName],[FullName],[Version]) VALUES(1,0,'2000-01-01 00:00:00.000',1,'2000-01-01 00:00:00.000',0,1,0,0,-1,0,0,'Root','Root',1);
+INSERT INTO [ProjectGroupingSeq]([sequence],[DummyName]) VALUES(1,'x');
+INSERT INTO [Status]([Status],[SortOrder]) VALUES('Open',1),('Closed',2),('Retired',3);
+INSERT INTO [State]([State],[SortOrder]) VALUES('Init',1),('Batch',2);
+INSERT INTO [OutfeedOptimization]([OutfeedOptimization],[SortOrder]) VALUES('None',1),('Pyramid By Unitsize',2),('External Sort By Unitsize',3),('External Sort By Bundle',4),('Deferred Pyramid',5),('Panels By Bundle',6);
+INSERT INTO [UnitOfMeasure] VALUES('mm','Millimeter'),('in','Inch'),('ft','Feet');
+INSERT INTO [Precision] VALUES('1/16','Sixteenth of an inch');
+INSERT INTO [CutType]([CutType],[SortOrder]) VALUES('RECT',1),('RND',2),('OVAL',3),('RE',4),('LE',5);
+INSERT INTO [MarkType]([MarkType],[SortOrder]) VALUES('SM',1),('DM',2),('IL',3),('AL',4),('HL',5);
+INSERT INTO [Location]([Location]) VALUES('Default'),('Infeed'),('Drops');
+INSERT INTO [ProcessStatus]([ProcessStatusName]) VALUES('Not Started'),('Waiting'),('In Progress'),('Completed');
+INSERT INTO [WorkflowJobGroup]([WorkflowJobGroupName]) VALUES('Floor'),('Wall'),('Roof'),('Whole House'),('Misc');
+INSERT INTO [JobLocation]([JobLocationName]) VALUES('Basement'),('First Floor'),('Second Floor'),('Third Floor'),('Fourth Floor'),('Loose Lumber'),('Other'),('Steel'),('Stairs'),('Trusses'),('Misc');
+INSERT INTO [WorkflowJobGroupToJobLocationAssignment]([WorkflowJobGroupID],[JobLocationID]) SELECT g.[WorkflowJobGroupID],l.[JobLocationID] FROM [WorkflowJobGroup] g,[JobLocation] l;
+INSERT INTO [ProcessGroup]([ProcessGroupID],[ProcessGroupName]) VALUES(1,'Design'),(2,'Production'),(3,'Shipping');
+INSERT INTO [Process]([ProcessID],[ProcessName]) VALUES(1,'Design'),(2,'Cutting'),(3,'Assembly'),(4,'Delivery');
+INSERT INTO [ProcessGroupToProcessAssignment]([ProcessGroupID],[ProcessID]) VALUES(1,1),(2,2),(2,3),(3,4);

@@ -1,0 +1,6 @@
+-- Production statistics per run and product for the comma list of runs @ProductionRunIDs and product @ProductID (empty = all); boards whose waste reaches @CutoffThreshold count as drops; run by 032 ReportGenerator
+SELECT r.[ProductionRunID],r.[ProductionRunName],r.[ProductionDateTime],p.[ProductID],p.[ProductLabel],COUNT(DISTINCT c.[CutPatternID]) AS [Boards],SUM(i.[Length]) AS [StockLength],SUM(c.[ComboLength]) AS [UsedLength],SUM(CASE WHEN c.[WasteLength]<@CutoffThreshold THEN c.[WasteLength] ELSE 0 END) AS [WasteLength],SUM(CASE WHEN c.[WasteLength]>=@CutoffThreshold THEN c.[WasteLength] ELSE 0 END) AS [DropLength]
+FROM [ProductionRun] r JOIN [CutPattern] c ON c.[CutPatternID] IN (SELECT x.[CutPatternID] FROM [CutPiece] x JOIN [BatchedMaterialListDetail] b ON b.[MaterialListDetailID]=x.[MaterialListDetailID] JOIN [WorkOrder] w ON w.[WorkOrderID]=b.[WorkOrderID] WHERE w.[ProductionRunID]=r.[ProductionRunID])
+JOIN [TJProductItem] i ON i.[ProductItemID]=c.[ProductItemID] JOIN [TJProduct] p ON p.[ProductID]=i.[ProductID]
+WHERE instr(','||replace(replace(@ProductionRunIDs,'''',''),' ','')||',',','||r.[ProductionRunID]||',')>0 AND (IFNULL(@ProductID,'')='' OR p.[ProductID]=@ProductID)
+GROUP BY r.[ProductionRunID],r.[ProductionRunName],r.[ProductionDateTime],p.[ProductID],p.[ProductLabel] ORDER BY r.[ProductionDateTime],p.[ProductLabel];
