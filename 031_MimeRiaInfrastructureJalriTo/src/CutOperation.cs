@@ -1,5 +1,4 @@
 namespace MimeRia.Infrastructure.JalriTo {
-    using Orm;
     using System.Data;
 
     /// <summary>

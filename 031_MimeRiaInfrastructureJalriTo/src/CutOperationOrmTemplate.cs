@@ -1,7 +1,6 @@
 using System;
 using System.Data;
 using System.Data.SqlTypes;
-using Orm;
 
 
 namespace MimeRia.Infrastructure.JalriTo
@@ -12,13 +11,13 @@ namespace MimeRia.Infrastructure.JalriTo
 	/// Original version when the row is deleted, because a deleted row's Current version throws on
 	/// access.
 	/// </summary>
-	public abstract class CutOperationOrmTemplate : Orm.Business
+	public abstract class CutOperationOrmTemplate : Business
 	{
 		/// <summary>
 		/// The row is stored as given. No column or table check happens here, so a row from the
 		/// wrong table fails only when a property is first read.
 		/// </summary>
-		internal CutOperationOrmTemplate(Orm.DataManager dataContext, DataRow ROW) : base(dataContext)
+		internal CutOperationOrmTemplate(DataManager dataContext, DataRow ROW) : base(dataContext)
 		{
 			row = ROW;
 		}

@@ -6,7 +6,7 @@ namespace MimeRia.Infrastructure.JalriTo
 	/// to load with a query. Chain members to walk further, for example
 	/// FetchPath.MaterialList.MaterialListDetail.CutPiece.
 	/// </summary>
-	public class FetchPath
+	public partial class FetchPath
 	{
 		/// <summary>
 		/// The private constructor keeps this class from being instantiated; it only holds static
@@ -321,7 +321,7 @@ namespace MimeRia.Infrastructure.JalriTo
 		/// them through the FetchPath properties instead of naming them.
 		/// </summary>
 		[EditorBrowsable(EditorBrowsableState.Never)]
-		public class _
+		public partial class _
 		{
 			/// <summary>
 			/// Private constructor: the nested class is only a container for the relation types.
@@ -333,7 +333,7 @@ namespace MimeRia.Infrastructure.JalriTo
 			/// next type with a longer alias. All, AllChildren and AllParents append in place and
 			/// return this.
 			/// </summary>
-			public class AppVersionRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class AppVersionRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				/// <summary>
 				/// The constructor is internal, so only FetchPath and the sibling relation types
@@ -362,7 +362,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class ArchiCADSequenceRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ArchiCADSequenceRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ArchiCADSequenceRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -382,7 +382,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class AuthorizationPermissionsMapRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class AuthorizationPermissionsMapRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal AuthorizationPermissionsMapRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -454,7 +454,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class AuthorizationTypeRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class AuthorizationTypeRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal AuthorizationTypeRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -497,7 +497,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class BatchedMaterialListDetailRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class BatchedMaterialListDetailRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal BatchedMaterialListDetailRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -551,7 +551,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class CartRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class CartRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal CartRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -587,7 +587,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class ConcreteJobToProcessAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ConcreteJobToProcessAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ConcreteJobToProcessAssignmentRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -681,7 +681,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class ConcreteProcessToProcessAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ConcreteProcessToProcessAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ConcreteProcessToProcessAssignmentRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -737,7 +737,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class ConfigValidationRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ConfigValidationRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ConfigValidationRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -757,7 +757,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class ContactInformationRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ContactInformationRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ContactInformationRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -793,7 +793,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class CutOperationRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class CutOperationRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal CutOperationRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -829,7 +829,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class CutOperationSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class CutOperationSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal CutOperationSeqRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -849,7 +849,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class CutPatternRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class CutPatternRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal CutPatternRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -906,7 +906,7 @@ namespace MimeRia.Infrastructure.JalriTo
 			/// CutPiece has two parents: the pattern it belongs to and the material list detail it
 			/// is cut for.
 			/// </summary>
-			public class CutPieceRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class CutPieceRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal CutPieceRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -952,7 +952,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class CutTypeRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class CutTypeRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal CutTypeRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -972,7 +972,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class DropStagingRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class DropStagingRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal DropStagingRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1018,7 +1018,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class GainReportXrefRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class GainReportXrefRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal GainReportXrefRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1038,7 +1038,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class InventoryStagingRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class InventoryStagingRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal InventoryStagingRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1074,7 +1074,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class JobLocationRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class JobLocationRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal JobLocationRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1112,7 +1112,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class JobToWorkflowAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class JobToWorkflowAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal JobToWorkflowAssignmentRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1192,7 +1192,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class LocationRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class LocationRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal LocationRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1212,7 +1212,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class LockRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class LockRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal LockRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1248,7 +1248,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class MarkOperationRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class MarkOperationRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal MarkOperationRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1284,7 +1284,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class MarkOperationSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class MarkOperationSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal MarkOperationSeqRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1304,7 +1304,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class MarkTypeRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class MarkTypeRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal MarkTypeRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1324,7 +1324,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class MaterialListRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class MaterialListRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal MaterialListRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1389,7 +1389,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class MaterialListDetailRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class MaterialListDetailRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal MaterialListDetailRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1480,7 +1480,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class MaterialListDetailReportRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class MaterialListDetailReportRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal MaterialListDetailReportRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1500,7 +1500,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class MaterialListDetailSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class MaterialListDetailSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal MaterialListDetailSeqRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1520,7 +1520,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class MaterialListSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class MaterialListSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal MaterialListSeqRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1540,7 +1540,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class NonTJProductRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class NonTJProductRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal NonTJProductRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1576,7 +1576,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class NonTJProductItemRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class NonTJProductItemRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal NonTJProductItemRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1596,7 +1596,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class OutfeedOptimizationRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class OutfeedOptimizationRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal OutfeedOptimizationRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1620,7 +1620,7 @@ namespace MimeRia.Infrastructure.JalriTo
 			/// PermissionGroup both owns assignment rows and points at a User through UserID, so it
 			/// has children and a parent.
 			/// </summary>
-			public class PermissionGroupRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class PermissionGroupRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal PermissionGroupRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1682,7 +1682,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class PermissionGroupRoleAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class PermissionGroupRoleAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal PermissionGroupRoleAssignmentRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1728,7 +1728,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class PrecisionRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class PrecisionRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal PrecisionRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1764,7 +1764,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class ProcessRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ProcessRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ProcessRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1804,7 +1804,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class ProcessGroupRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ProcessGroupRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ProcessGroupRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1840,7 +1840,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class ProcessGroupToProcessAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ProcessGroupToProcessAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ProcessGroupToProcessAssignmentRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1903,7 +1903,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class ProcessStatusRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ProcessStatusRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ProcessStatusRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -1952,7 +1952,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class ProcessToProcessAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ProcessToProcessAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ProcessToProcessAssignmentRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2003,7 +2003,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class ProcessToWorkflowAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ProcessToWorkflowAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ProcessToWorkflowAssignmentRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2100,7 +2100,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class ProductConsiderListRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ProductConsiderListRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ProductConsiderListRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2136,7 +2136,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class ProductGroupingRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ProductGroupingRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ProductGroupingRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2182,7 +2182,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class ProductionRunRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ProductionRunRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ProductionRunRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2228,7 +2228,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class ProductionRunSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ProductionRunSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ProductionRunSeqRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2248,7 +2248,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class ProductSeriesRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ProductSeriesRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ProductSeriesRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2268,7 +2268,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class ProjectRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ProjectRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ProjectRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2322,7 +2322,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class ProjectGroupingRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ProjectGroupingRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ProjectGroupingRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2362,7 +2362,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class ProjectGroupingSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ProjectGroupingSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ProjectGroupingSeqRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2382,7 +2382,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class ProjectSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class ProjectSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal ProjectSeqRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2402,7 +2402,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class RoleRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class RoleRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal RoleRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2462,7 +2462,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class SessionSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class SessionSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal SessionSeqRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2482,7 +2482,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class SiteRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class SiteRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal SiteRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2534,7 +2534,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class SiteSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class SiteSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal SiteSeqRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2554,7 +2554,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class StateRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class StateRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal StateRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2574,7 +2574,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class StatusRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class StatusRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal StatusRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2594,7 +2594,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					get{return this;}
 				}
 			}
-			public class TJProductRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class TJProductRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal TJProductRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2700,7 +2700,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class TJProductItemRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class TJProductItemRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal TJProductItemRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2773,7 +2773,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class UnitOfMeasureRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class UnitOfMeasureRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal UnitOfMeasureRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2809,7 +2809,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class UserRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class UserRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal UserRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2895,7 +2895,7 @@ namespace MimeRia.Infrastructure.JalriTo
 			/// This is a join table between PermissionGroup and User. Both of its links are parent
 			/// links.
 			/// </summary>
-			public class UserPermissionGroupAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class UserPermissionGroupAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal UserPermissionGroupAssignmentRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2944,7 +2944,7 @@ namespace MimeRia.Infrastructure.JalriTo
 			/// <summary>
 			/// This is a join table between Role and User. Both of its links are parent links.
 			/// </summary>
-			public class UserRoleAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class UserRoleAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal UserRoleAssignmentRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -2990,7 +2990,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class WorkflowRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class WorkflowRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal WorkflowRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -3040,7 +3040,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class WorkflowJobGroupRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class WorkflowJobGroupRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal WorkflowJobGroupRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -3086,7 +3086,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class WorkflowJobGroupToJobLocationAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class WorkflowJobGroupToJobLocationAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal WorkflowJobGroupToJobLocationAssignmentRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -3145,7 +3145,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class WorkflowJobGroupToWorkflowJobTypeAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class WorkflowJobGroupToWorkflowJobTypeAssignmentRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal WorkflowJobGroupToWorkflowJobTypeAssignmentRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -3218,7 +3218,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class WorkflowJobTypeRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class WorkflowJobTypeRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal WorkflowJobTypeRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -3254,7 +3254,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class WorkOrderRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class WorkOrderRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal WorkOrderRelation(System.Collections.ArrayList relationList, string alias)
 				{
@@ -3331,7 +3331,7 @@ namespace MimeRia.Infrastructure.JalriTo
 					}
 				}
 			}
-			public class WorkOrderSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
+			public partial class WorkOrderSeqRelation: OrmLib.DataManagerBase.FetchPathRelation
 			{
 				internal WorkOrderSeqRelation(System.Collections.ArrayList relationList, string alias)
 				{

@@ -3,7 +3,6 @@ namespace MimeRia.Infrastructure.JalriTo {
 	using System.Data;
 	using System.Data.Common;
 	using OrmLib;
-	using MimeRia.Infrastructure.OptiFabDAL;
 	using System.Data.SqlTypes;
 	
 

@@ -9,7 +9,6 @@ namespace MimeRia.Infrastructure.JalriTo
 {
 	public partial class JoinPath
 	{
-		[System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)]
 		public partial class _
 		{
 			public partial class ProductGroupingRelation : DataManagerBase.JoinPathRelation

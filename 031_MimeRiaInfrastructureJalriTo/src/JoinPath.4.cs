@@ -3,14 +3,12 @@ using System.Data.SqlClient;
 using System.Collections;
 using System.ComponentModel ;
 using OrmLib;
-using OrmLib.DataManagerBase;
-using MimeRia.Infrastructure.BizDataAccess;
+using static OrmLib.DataManagerBase;
 
 namespace MimeRia.Infrastructure.JalriTo
 {
 	public partial class JoinPath:IJoinPath 
 	{
-		[EditorBrowsable(EditorBrowsableState.Never)]
 		public partial class _ 
 		{
 			public partial class WorkOrderRelation : JoinPathRelation 

@@ -5,11 +5,10 @@ namespace MimeRia.Infrastructure.JalriTo
   using System.ComponentModel;
 
   using OrmLib;
-  using OrmLib.DataManagerBase;
+  using static OrmLib.DataManagerBase;
 
   public partial class JoinPath
   {
-    [EditorBrowsable( EditorBrowsableState.Never )]
     public partial class _
     {
       public partial class DropStagingColumns : OrmLib.DataManagerBase.JoinPathRelation

@@ -740,7 +740,6 @@ namespace MimeRia.Infrastructure.JalriTo
 
 		#region Join classes for single-table paths
 
-		[EditorBrowsable(EditorBrowsableState.Never)]
 		public partial class _
 		{
 			/// <summary>

@@ -1,6 +1,6 @@
 using System.Data;
 using MimeRia.Infrastructure.JalriTo;
-using OrmLib.DataManagerBase;
+using static OrmLib.DataManagerBase;
 namespace MimeRia.Infrastructure.JalriTo
 {
     public class Lookups

@@ -1,7 +1,5 @@
-using MimeRia.Infrastructure.JalriTo.MaterialImportTableAdapters;
-using OptiVision.Biz.Wizards.MaterialImportWizard;
 using OrmLib;
-using OrmLib.DataManagerBase;
+using static OrmLib.DataManagerBase;
 using System;
 using System.Collections.Generic;
 using System.Linq;

@@ -1,7 +1,6 @@
 using System;
 using System.Data;
 using System.Reflection;
-using MimeRia.Taltanor.Data.Orm;
 namespace MimeRia.Infrastructure.JalriTo {
 #region Custom Code
 #endregion

@@ -10,7 +10,7 @@ namespace MimeRia.Infrastructure.JalriTo
 	/// </summary>
 	public abstract class UnitOfMeasureOrmTemplate : Business 
 	{
-		internal UnitOfMeasureOrmTemplate(OrmLib.DataManager dataContext, System.Data.DataRow ROW) : base(dataContext)
+		internal UnitOfMeasureOrmTemplate(DataManager dataContext, System.Data.DataRow ROW) : base(dataContext)
 		{ 
 			row = ROW;
 		}
@@ -205,7 +205,7 @@ namespace MimeRia.Infrastructure.JalriTo
 	/// </summary>
 	public abstract class UserOrmTemplate : Business 
 	{
-		internal UserOrmTemplate(OrmLib.DataManager dataContext, System.Data.DataRow ROW) : base(dataContext)
+		internal UserOrmTemplate(DataManager dataContext, System.Data.DataRow ROW) : base(dataContext)
 		{ 
 			row = ROW;
 		}
@@ -689,7 +689,7 @@ namespace MimeRia.Infrastructure.JalriTo
 	/// </summary>
 	public abstract class UserPermissionGroupAssignmentOrmTemplate : Business 
 	{
-		internal UserPermissionGroupAssignmentOrmTemplate(OrmLib.DataManager dataContext, System.Data.DataRow ROW) : base(dataContext)
+		internal UserPermissionGroupAssignmentOrmTemplate(DataManager dataContext, System.Data.DataRow ROW) : base(dataContext)
 		{ 
 			row = ROW;
 		}

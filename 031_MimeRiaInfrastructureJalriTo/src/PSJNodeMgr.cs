@@ -92,13 +92,13 @@ namespace MimeRia.Infrastructure.JalriTo
 				{
 					dbmgr.QueryCriteria.And(JoinPath.ProjectGrouping.Columns.ChildID, childId);
 				}
-				pgc = dbmgr.GetProjectGroupingCollection().SortByFullName();
+				pgc = dbmgr.GetProjectGroupingCollection().SortByFullName(SortDirection.Ascending);
 			}
 			else
 			{
 				// This query runs with whatever criteria are already on dbmgr; GetRoot sets
 				// ParentID -1 just before calling.
-				pgc = dbmgr.GetProjectGroupingCollection().SortByFullName();
+				pgc = dbmgr.GetProjectGroupingCollection().SortByFullName(SortDirection.Ascending);
 			}
 
 			ArrayList al = new ArrayList();

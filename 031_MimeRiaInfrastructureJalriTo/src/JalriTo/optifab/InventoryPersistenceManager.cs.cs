@@ -1,6 +1,7 @@
 namespace JalriTo.optifab
 {
 	using MimeRia.Infrastructure.JalriTo;
+	using OrmLib;
 	using System;
 	using System.Data;
     using System.Data.SqlClient;

@@ -1,4 +1,4 @@
-namespace JalriTo.optifab
+namespace JalriTo
 {
 	/// <summary>
     /// Summary description for Product

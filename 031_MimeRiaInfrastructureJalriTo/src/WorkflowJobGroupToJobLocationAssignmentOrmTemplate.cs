@@ -1,0 +1,154 @@
+namespace MimeRia.Infrastructure.JalriTo {
+    using System;
+    using System.Reflection;
+    using System.Data;
+    using System.Data.SqlTypes;
+    using OrmLib;
+
+    public abstract class WorkflowJobGroupToJobLocationAssignmentOrmTemplate : Business {
+
+        internal WorkflowJobGroupToJobLocationAssignmentOrmTemplate(DataManager dataContext, DataRow ROW) : base(dataContext) {
+            row = ROW;
+        }
+
+        public Object this[int index] {
+            get {
+                if (row.IsNull(index)) {return null;}
+                return row[index];
+            }
+            set {
+                if (value == null) {row[index] = DBNull.Value;}
+                else {row[index] = value;}
+            }
+        }
+
+        public Object this[String property] {
+            get {
+                PropertyInfo pinfo = this.GetType().GetProperty(property);
+                if ((pinfo != null) && (pinfo.CanRead)) {
+                    return pinfo.GetValue(this, null);
+                }
+                MethodInfo minfo = this.GetType().GetMethod("Get" + property, new Type[]{});
+                return minfo == null ? null : minfo.Invoke(this, null);
+            }
+            set {
+                PropertyInfo pinfo = this.GetType().GetProperty(property);
+                if ((pinfo != null) && (pinfo.CanWrite)) {
+                    pinfo.SetValue(this, value, null);
+                }
+                else {
+                    MethodInfo minfo = this.GetType().GetMethod("Set" + property, new Type[]{value.GetType()});
+                    if (minfo != null) {
+                        minfo.Invoke(this, new object[]{value});
+                    }
+                }
+            }
+        }
+
+        public virtual bool IsDeleted() {
+            return (row.RowState == DataRowState.Deleted);
+        }
+
+        public virtual int WorkflowJobGroupToJobLocationAssignmentID {
+            get {
+                if ((row.RowState != DataRowState.Deleted)) {
+                    return ((int)(row["WorkflowJobGroupToJobLocationAssignmentID"]));
+                }
+                return ((int)(row["WorkflowJobGroupToJobLocationAssignmentID", DataRowVersion.Original]));
+            }
+        }
+
+        public virtual SqlInt32 WorkflowJobGroupID {
+            get {
+                if ((row.RowState != DataRowState.Deleted)) {
+                    if (row.IsNull("WorkflowJobGroupID")) {return SqlInt32.Null;}
+                    return new SqlInt32((int)(row["WorkflowJobGroupID"]));
+                }
+                if (row.IsNull(row.Table.Columns["WorkflowJobGroupID"], DataRowVersion.Original)) {return SqlInt32.Null;}
+                return new SqlInt32((int)(row["WorkflowJobGroupID", DataRowVersion.Original]));
+            }
+            set {
+                if (value.IsNull) {row["WorkflowJobGroupID"] = DBNull.Value;}
+                else {row["WorkflowJobGroupID"] = value.Value;}
+            }
+        }
+
+        public virtual SqlInt32 JobLocationID {
+            get {
+                if ((row.RowState != DataRowState.Deleted)) {
+                    if (row.IsNull("JobLocationID")) {return SqlInt32.Null;}
+                    return new SqlInt32((int)(row["JobLocationID"]));
+                }
+                if (row.IsNull(row.Table.Columns["JobLocationID"], DataRowVersion.Original)) {return SqlInt32.Null;}
+                return new SqlInt32((int)(row["JobLocationID", DataRowVersion.Original]));
+            }
+            set {
+                if (value.IsNull) {row["JobLocationID"] = DBNull.Value;}
+                else {row["JobLocationID"] = value.Value;}
+            }
+        }
+
+        public virtual WorkflowJobGroup WorkflowJobGroup {
+            get {
+                DataRow parent = row.GetParentRow(DataSet.Relations["WorkflowJobGroupIDWorkflowJobGroupToJobLocationAssignment"]);
+                return parent == null ? null : new WorkflowJobGroup(this.DataContext, parent);
+            }
+            set {
+                row.SetParentRow(value == null ? null : value.row, DataSet.Relations["WorkflowJobGroupIDWorkflowJobGroupToJobLocationAssignment"]);
+            }
+        }
+
+        public virtual JobLocation JobLocation {
+            get {
+                DataRow parent = row.GetParentRow(DataSet.Relations["JobLocationIDWorkflowJobGroupToJobLocationAssignment"]);
+                return parent == null ? null : new JobLocation(this.DataContext, parent);
+            }
+            set {
+                row.SetParentRow(value == null ? null : value.row, DataSet.Relations["JobLocationIDWorkflowJobGroupToJobLocationAssignment"]);
+            }
+        }
+
+        JobToWorkflowAssignmentCollection _JobToWorkflowAssignments;
+
+        internal void refreshJobToWorkflowAssignments() {
+            if (_JobToWorkflowAssignments == null) {
+                _JobToWorkflowAssignments = new JobToWorkflowAssignmentCollection();
+            }
+            _JobToWorkflowAssignments.Clear();
+            foreach (DataRow temp_row in row.GetChildRows("WorkflowJobGroupToJobLocationAssignmentIDJobToWorkflowAssignment")) {
+                _JobToWorkflowAssignments.Add(new JobToWorkflowAssignment(this.DataContext, temp_row));
+            }
+            _JobToWorkflowAssignments.Parent = this;
+        }
+
+        public virtual JobToWorkflowAssignmentCollection JobToWorkflowAssignments {
+            get {
+                if ((_JobToWorkflowAssignments == null)) {
+                    refreshJobToWorkflowAssignments();
+                }
+                return _JobToWorkflowAssignments;
+            }
+        }
+
+        public virtual int AddJobToWorkflowAssignment(JobToWorkflowAssignment newJobToWorkflowAssignment) {
+            if ((_JobToWorkflowAssignments == null)) {
+                refreshJobToWorkflowAssignments();
+            }
+            if ((newJobToWorkflowAssignment.row.GetParentRow(DataSet.Relations["WorkflowJobGroupToJobLocationAssignmentIDJobToWorkflowAssignment"]) == row)) {
+                return _JobToWorkflowAssignments.IndexOf(newJobToWorkflowAssignment);
+            }
+            newJobToWorkflowAssignment.row.SetParentRow(row, DataSet.Relations["WorkflowJobGroupToJobLocationAssignmentIDJobToWorkflowAssignment"]);
+            return _JobToWorkflowAssignments.Add(newJobToWorkflowAssignment);
+        }
+
+        public virtual JobToWorkflowAssignment NewJobToWorkflowAssignment() {
+            if ((_JobToWorkflowAssignments == null)) {
+                refreshJobToWorkflowAssignments();
+            }
+            JobToWorkflowAssignment temp = new JobToWorkflowAssignment(this.DataContext, DataSet.Tables["JobToWorkflowAssignment"].NewRow());
+            DataSet.Tables["JobToWorkflowAssignment"].Rows.Add(temp.row);
+            AddJobToWorkflowAssignment(temp);
+            return temp;
+        }
+    }
+}
