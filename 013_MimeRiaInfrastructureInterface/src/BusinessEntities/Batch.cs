@@ -1,13 +1,10 @@
 using System;
 
-using MimeRia.Infrastructure.Interface.BusinessEntities.BusinessRules;
 using MimeRia.Infrastructure.Interface.BusinessEntities.Constants;
 using MimeRia.Infrastructure.Interface.BusinessEntities.Helper;
-using MimeRia.Infrastructure.Interface.BusinessEntities.DataLayerFacade;
 
 
 using MimeRia.Infrastructure.bribeLioSharedServices;
-using MimeRia.Infrastructure.bribeLioSharedServices.ExceptionHandling;
 
 using MimeRia.Infrastructure.JalriTo;
 using OrmLib;

@@ -1,6 +1,5 @@
 using MimeRia.Infrastructure.JalriTo;
 using OrmLib;
-using MimeRia.Infrastructure.Interface.BusinessEntities.BusinessRules;
 
 
 namespace MimeRia.Infrastructure.Interface.BusinessEntities

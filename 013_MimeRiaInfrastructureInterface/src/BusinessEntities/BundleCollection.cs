@@ -1,4 +1,3 @@
-using MimeRia.Infrastructure.Interface.BusinessEntities.BusinessRules;
 using MimeRia.Infrastructure.bribeLioSharedServices;
 
 namespace MimeRia.Infrastructure.Interface.BusinessEntities

@@ -7,7 +7,6 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities
    using MimeRia.Infrastructure.bribeLioSharedServices;
    using MimeRia.Infrastructure.Interface.BusinessEntities;
    using MimeRia.Infrastructure.Interface.BusinessEntities.Helper;
-   using MimeRia.Infrastructure.Interface.BusinessEntities.DataLayerFacade;
 
    /// <summary>
    /// A configuration entry; Children starts as an empty list.

@@ -172,7 +172,7 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities
             }
         }
 
-        private User GetUser(string userId)
+        private JalriTo.User GetUser(string userId)
         {
             // DataManager keeps its query criteria between calls, so they are cleared first to
             // stop an earlier filter from carrying into this query.

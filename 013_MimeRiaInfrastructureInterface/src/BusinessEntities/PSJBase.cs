@@ -6,9 +6,9 @@ using MimeRia.Infrastructure.Interface.BusinessEntities.Constants;
 
 using MimeRia.Infrastructure.bribeLioSharedServices;
 using MimeRia.Infrastructure.JalriTo;
-using MimeRia.Infrastructure.Interface.BusinessEntities.BusinessRules;
 
 using OrmLib;
+using Status = MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status;
 
 namespace MimeRia.Infrastructure.Interface.BusinessEntities
 {

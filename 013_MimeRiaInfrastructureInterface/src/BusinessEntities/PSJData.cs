@@ -1,7 +1,6 @@
 using System;
 using System.Windows.Forms;
 using MimeRia.Infrastructure.bribeLioSharedServices;
-using MimeRia.Infrastructure.Interface.DataAccess;
 
 namespace MimeRia.Infrastructure.Interface.BusinessEntities
 {

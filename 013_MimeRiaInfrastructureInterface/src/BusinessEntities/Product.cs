@@ -453,7 +453,7 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities
 
             for (int i = 0; i <= Count - 1; i++)
             {
-                if (!Helper.bribeLioReflectionHelper.IsEqual(collection[i], this[i]))
+                if (!bribeLioSharedServices.Helper.bribeLioReflectionHelper.IsEqual(collection[i], this[i]))
                     return false;
             }
             return true;

@@ -1,14 +1,11 @@
-using MimeRia.Infrastructure.bribeLioSharedServices.ExceptionHandling;
 
 using OrmLib;
 using MimeRia.Infrastructure.JalriTo;
-using MimeRia.Infrastructure.Interface.BusinessEntities.BusinessRules;
 using MimeRia.Infrastructure.Interface.BusinessEntities.Helper;
 
 using MimeRia.Infrastructure.bribeLioSharedServices;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 
-using MimeRia.Infrastructure.bribeLioSharedServices.Misc.ObjectMapping;
 
 namespace MimeRia.Infrastructure.Interface.BusinessEntities
 {

@@ -1,6 +1,5 @@
 using System;
 using MimeRia.Infrastructure.Interface;
-using MimeRia.Infrastructure.Interface.BusinessEntities.GroupEntity;
 using System.Data.SqlTypes;
 using OrmLib;
 using MimeRia.Infrastructure.JalriTo;

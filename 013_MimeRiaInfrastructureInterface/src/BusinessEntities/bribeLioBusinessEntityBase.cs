@@ -4,8 +4,6 @@ using MimeRia.Infrastructure.JalriTo;
 using MimeRia.Infrastructure.bribeLioSharedServices;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using MimeRia.Infrastructure.Interface.BusinessEntities.Constants;
-using MimeRia.Infrastructure.Interface.BusinessEntities.BusinessRules;
-using MimeRia.Infrastructure.bribeLioSharedServices.ExceptionHandling;
 using MimeRia.Infrastructure.bribeLioSharedServices.Helper;
 
 namespace MimeRia.Infrastructure.Interface.BusinessEntities

@@ -8,7 +8,6 @@ using OrmLib;
 using MimeRia.Infrastructure.bribeLioSharedServices;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using MimeRia.Infrastructure.Interface.BusinessEntities.Constants;
-using MimeRia.Infrastructure.bribeLioSharedServices.ExceptionHandling;
 using MimeRia.Infrastructure.bribeLioSharedServices.Helper;
 
 namespace MimeRia.Infrastructure.Interface.BusinessEntities

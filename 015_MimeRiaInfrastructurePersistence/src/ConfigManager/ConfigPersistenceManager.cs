@@ -9,6 +9,8 @@ using System.Xml;
 using MimeRia.Infrastructure.bribeLioSharedServices;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using MimeRia.Infrastructure.JalriTo;
+using OrmLib;
+using UserCollection = MimeRia.Infrastructure.JalriTo.UserCollection;
 using MimeRia.Infrastructure.PersistenceManager.JobManager;
 
 namespace MimeRia.Infrastructure.PersistenceManager.ConfigManager

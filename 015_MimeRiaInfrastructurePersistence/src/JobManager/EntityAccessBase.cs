@@ -7,6 +7,8 @@ using System.Data.SqlClient;
 using OrmLib;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using MimeRia.Infrastructure.JalriTo;
+using ProjectGrouping = MimeRia.Infrastructure.JalriTo.ProjectGrouping;
+using ProjectGroupingCollection = MimeRia.Infrastructure.JalriTo.ProjectGroupingCollection;
 
 namespace MimeRia.Infrastructure.PersistenceManager.JobManager
 {

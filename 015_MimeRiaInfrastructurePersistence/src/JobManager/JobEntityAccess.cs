@@ -10,9 +10,16 @@ namespace MimeRia.Infrastructure.PersistenceManager.JobManager
     using MimeRia.Infrastructure.JalriTo;
     using System.Collections.Generic;
     using OrmLib;
-    using RCoreLibrary.Common.Data;
-    using RCoreLibrary.Common.Xml;
     using MimeRia.Infrastructure.Interface.BusinessEntities.Constants;
+    using Constants = MimeRia.Infrastructure.Interface.BusinessEntities.Constants;
+    using ProjectGrouping = MimeRia.Infrastructure.JalriTo.ProjectGrouping;
+    using ProjectGroupingCollection = MimeRia.Infrastructure.JalriTo.ProjectGroupingCollection;
+    using Site = MimeRia.Infrastructure.JalriTo.Site;
+    using ProcessStatus = MimeRia.Infrastructure.JalriTo.ProcessStatus;
+    using ProcessStatusCollection = MimeRia.Infrastructure.JalriTo.ProcessStatusCollection;
+    using WorkflowJobType = MimeRia.Infrastructure.Interface.BusinessEntities.WorkflowJobType;
+    using WorkflowJobGroup = MimeRia.Infrastructure.Interface.BusinessEntities.WorkflowJobGroup;
+    using JobLocation = MimeRia.Infrastructure.Interface.BusinessEntities.JobLocation;
 
 	/// <summary>
 	/// Entity access for a job node in the project tree. A job is a ProjectGrouping node with the

@@ -4,8 +4,8 @@ using System.Data.SqlClient;
 using System.Data.SqlTypes;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using MimeRia.Infrastructure.JalriTo;
-using MimeRia.Infrastructure.JalriTo.Batch;
 using OrmLib;
+using ProjectGrouping = MimeRia.Infrastructure.JalriTo.ProjectGrouping;
 using Infrastructure.PersistenceManager.Helper;
 namespace MimeRia.Infrastructure.PersistenceManager.JobManager
 {

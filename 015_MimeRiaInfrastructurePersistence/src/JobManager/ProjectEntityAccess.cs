@@ -2,6 +2,9 @@ using System;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using MimeRia.Infrastructure.JalriTo;
 using OrmLib;
+using Constants = MimeRia.Infrastructure.Interface.BusinessEntities.Constants;
+using ProjectGrouping = MimeRia.Infrastructure.JalriTo.ProjectGrouping;
+using ProjectGroupingCollection = MimeRia.Infrastructure.JalriTo.ProjectGroupingCollection;
 
 namespace MimeRia.Infrastructure.PersistenceManager.JobManager
 {

@@ -9,6 +9,7 @@ using MimeRia.Infrastructure.Interface.BusinessEntities;
 using ProjectGrouping = MimeRia.Infrastructure.Interface.BusinessEntities.ProjectGrouping;
 using Project = MimeRia.Infrastructure.Interface.BusinessEntities.Project;
 using ProjectCollection = MimeRia.Infrastructure.Interface.BusinessEntities.ProjectCollection;
+using ProjectGroupingCollection = MimeRia.Infrastructure.JalriTo.ProjectGroupingCollection;
 
 namespace MimeRia.Infrastructure.PersistenceManager.JobManager {
     public class ProjectGroupingEntityAccess : EntityAccessBase {

@@ -12,6 +12,10 @@ using Site = MimeRia.Infrastructure.Interface.BusinessEntities.Site;
 using JobLocation = MimeRia.Infrastructure.Interface.BusinessEntities.JobLocation;
 using WorkflowJobGroup = MimeRia.Infrastructure.Interface.BusinessEntities.WorkflowJobGroup;
 using WorkflowJobType = MimeRia.Infrastructure.Interface.BusinessEntities.WorkflowJobType;
+using Constants = MimeRia.Infrastructure.Interface.BusinessEntities.Constants;
+using ProjectGrouping = MimeRia.Infrastructure.JalriTo.ProjectGrouping;
+using ProjectGroupingCollection = MimeRia.Infrastructure.JalriTo.ProjectGroupingCollection;
+using ProcessStatusCollection = MimeRia.Infrastructure.JalriTo.ProcessStatusCollection;
 
 namespace MimeRia.Infrastructure.PersistenceManager.JobManager
 {

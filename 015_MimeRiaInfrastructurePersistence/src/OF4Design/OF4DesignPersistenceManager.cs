@@ -3,15 +3,10 @@ using System.Collections;
 using System.Data;
 using System.Data.SqlClient;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
-using MimeRia.Infrastructure.Interface.PersistenceManager.OF4Design;
 using MimeRia.Infrastructure.JalriTo;
-using MimeRia.Infrastructure.JalriTo.StoredProcedures;
 using MimeRia.Infrastructure.bribeLioSharedServices.UOM;
 using MimeRia.Infrastructure.PersistenceManager.JobManager;
 using MimeRia.Infrastructure.Interface.BusinessEntities.Constants;
-using MimeRia.Infrastructure.JalriTo.Exceptions;
-using MimeRia.Infrastructure.JalriTo.Config;
-using MimeRia.Infrastructure.JalriTo.JoinPath;
 using MimeRia.Infrastructure.Interface.BusinessEntities.Helper;
 using Console = System.Diagnostics.Debug;
 using OrmLib;
@@ -308,7 +303,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.OF4Design
         {
             itemInfo = new PMDItemInfo();
             dm.QueryCriteria.Clear();
-            dm.QueryCriteria.And(MaterialList.Columns.MaterialListID, jobId, MatchType.Exact);
+            dm.QueryCriteria.And(JoinPath.MaterialList.Columns.MaterialListID, jobId, MatchType.Exact);
             MaterialList materialList = dm.GetMaterialList();
             itemInfo.PlaneName = materialList.PlanName;
             itemInfo.Floor = materialList.PlanLevel;
@@ -319,10 +314,10 @@ namespace MimeRia.Infrastructure.PersistenceManager.OF4Design
         {
             //get all the details of the jobId
             dm.QueryCriteria.Clear();
-            dm.QueryCriteria.And(MaterialListDetail.Columns.MaterialListID, jobId, MatchType.Exact);
+            dm.QueryCriteria.And(JoinPath.MaterialListDetail.Columns.MaterialListID, jobId, MatchType.Exact);
             // The PMD view only includes details whose State equals the Init constant, unlike the
             // design view below, which loads every detail of the list.
-            dm.QueryCriteria.And(MaterialListDetail.Columns.State, State,MatchType.Exact);
+            dm.QueryCriteria.And(JoinPath.MaterialListDetail.Columns.State, State,MatchType.Exact);
             MaterialListDetailCollection details =dm.GetMaterialListDetailCollection(FetchPath.MaterialListDetail.CutOperation,FetchPath.MaterialListDetail.MarkOperation);
             return details;
 
@@ -331,7 +326,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.OF4Design
         {
             //get all the details of the jobId
             dm.QueryCriteria.Clear();
-            dm.QueryCriteria.And(MaterialListDetail.Columns.MaterialListID, materialListId, MatchType.Exact);
+            dm.QueryCriteria.And(JoinPath.MaterialListDetail.Columns.MaterialListID, materialListId, MatchType.Exact);
             MaterialListDetailCollection details =dm.GetMaterialListDetailCollection(FetchPath.MaterialListDetail.CutOperation, FetchPath.MaterialListDetail.MarkOperation);
             return details;
 
@@ -339,7 +334,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.OF4Design
         private TJProduct GetProductProperties(int productID)
         {
             dm.QueryCriteria.Clear();
-            dm.QueryCriteria.And(TJProduct.Columns.ProductID, productID, MatchType.Exact);
+            dm.QueryCriteria.And(JoinPath.TJProduct.Columns.ProductID, productID, MatchType.Exact);
             return dm.GetTJProduct();
         }       
 
@@ -526,7 +521,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.OF4Design
         {
             //update parent record materialList.State, otherwise CheckJobLock will not work.
             dm.QueryCriteria.Clear();
-            dm.QueryCriteria.And(MaterialList.Columns.MaterialListID, materialListId);
+            dm.QueryCriteria.And(JoinPath.MaterialList.Columns.MaterialListID, materialListId);
             MaterialList orgJob = dm.GetMaterialList();
             if (orgJob != null)
             {
@@ -539,7 +534,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.OF4Design
             MaterialListDetail newItem = null;
 
             dm.QueryCriteria.Clear();
-            dm.QueryCriteria.And(MaterialList.Columns.MaterialListID, materialListId);
+            dm.QueryCriteria.And(JoinPath.MaterialList.Columns.MaterialListID, materialListId);
             MaterialList materialList = dm.GetMaterialList();
             // The first item added to a job still in Init moves it to NotAccepted; any other state
             // is left as it is.
@@ -657,16 +652,16 @@ namespace MimeRia.Infrastructure.PersistenceManager.OF4Design
         private MaterialListDetailReport GetMaterialListDetailReport(DataManager dm, int materiallListID, int materialListDetailID)
         {
             dm.QueryCriteria.Clear();
-            dm.QueryCriteria.And(MaterialListDetailReport.Columns.MaterialListID, materiallListID, MatchType.Exact);
-            dm.QueryCriteria.And(MaterialListDetailReport.Columns.MaterialListDetailId, materialListDetailID, MatchType.Exact);
+            dm.QueryCriteria.And(JoinPath.MaterialListDetailReport.Columns.MaterialListID, materiallListID, MatchType.Exact);
+            dm.QueryCriteria.And(JoinPath.MaterialListDetailReport.Columns.MaterialListDetailId, materialListDetailID, MatchType.Exact);
             MaterialListDetailReport report =dm.GetMaterialListDetailReport();
             return report;
         }
         private void IncreasePGVersionNumber(DataManager dm, int pgID)
         {
             dm.QueryCriteria.Clear();
-            dm.QueryCriteria.And(ProjectGrouping.Columns.Uid, pgID, MatchType.Exact);
-            ProjectGrouping pgInfo = dm.GetProjectGrouping();
+            dm.QueryCriteria.And(JoinPath.ProjectGrouping.Columns.Uid, pgID, MatchType.Exact);
+            JalriTo.ProjectGrouping pgInfo = dm.GetProjectGrouping();
             // Each save bumps the project grouping version once, whatever number of items it
             // holds.
             pgInfo.Version = pgInfo.Version + 1;

@@ -1,7 +1,15 @@
 using System;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
-using MimeRia.Infrastructure.Interface.Framework;
 using MimeRia.Infrastructure.JalriTo;
+using Workflow = MimeRia.Infrastructure.Interface.BusinessEntities.Workflow;
+using WorkflowCollection = MimeRia.Infrastructure.Interface.BusinessEntities.WorkflowCollection;
+using WorkflowJobGroup = MimeRia.Infrastructure.Interface.BusinessEntities.WorkflowJobGroup;
+using WorkflowJobGroupCollection = MimeRia.Infrastructure.Interface.BusinessEntities.WorkflowJobGroupCollection;
+using WorkflowJobType = MimeRia.Infrastructure.Interface.BusinessEntities.WorkflowJobType;
+using WorkflowJobTypeCollection = MimeRia.Infrastructure.Interface.BusinessEntities.WorkflowJobTypeCollection;
+using JobLocationCollection = MimeRia.Infrastructure.Interface.BusinessEntities.JobLocationCollection;
+using ProcessGroupCollection = MimeRia.Infrastructure.Interface.BusinessEntities.ProcessGroupCollection;
+using SiteCollection = MimeRia.Infrastructure.Interface.BusinessEntities.SiteCollection;
 
 namespace MimeRia.Infrastructure.PersistenceManager.WorkflowManager
 {

@@ -23,6 +23,8 @@ using ProcessGroup = MimeRia.Infrastructure.Interface.BusinessEntities.ProcessGr
 using ProcessGroupCollection = MimeRia.Infrastructure.Interface.BusinessEntities.ProcessGroupCollection;
 using ProcessStatus = MimeRia.Infrastructure.Interface.BusinessEntities.ProcessStatus;
 using Site = MimeRia.Infrastructure.Interface.BusinessEntities.Site;
+using SiteCollection = MimeRia.Infrastructure.Interface.BusinessEntities.SiteCollection;
+using ProjectGrouping = MimeRia.Infrastructure.JalriTo.ProjectGrouping;
 using Workflow = MimeRia.Infrastructure.Interface.BusinessEntities.Workflow;
 using WorkflowCollection = MimeRia.Infrastructure.Interface.BusinessEntities.WorkflowCollection;
 
@@ -44,7 +46,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.WorkflowManager
             var dm = GetDataManager();
             var jobTypeCollection = new WorkflowJobTypeCollection();
             
-            foreach(var jobType in dm.GetWorkflowJobTypeCollection())
+            foreach(JalriTo.WorkflowJobType jobType in dm.GetWorkflowJobTypeCollection())
             {
                 var workflowJobType = new WorkflowJobType();
                 workflowJobType.JobTypeId = jobType.WorkflowJobTypeID;
@@ -63,7 +65,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.WorkflowManager
             var dm = GetDataManager();
             var jobGroupCollection = new WorkflowJobGroupCollection();
 
-            foreach (var jobgroup in dm.GetWorkflowJobGroupCollection())
+            foreach (JalriTo.WorkflowJobGroup jobgroup in dm.GetWorkflowJobGroupCollection())
             {
                 var workflowJobGroup = new WorkflowJobGroup();
                 workflowJobGroup.JobGroupId = jobgroup.WorkflowJobGroupID;
@@ -120,7 +122,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.WorkflowManager
                 
             JobLocationCollection jobLocnCollection = new JobLocationCollection();
 
-            foreach (var jobLocn in dm.GetJobLocationCollection())
+            foreach (JalriTo.JobLocation jobLocn in dm.GetJobLocationCollection())
             {
                 JobLocation jobLoaction = new JobLocation();
                 jobLoaction.JobLocationId = jobLocn.JobLocationID;
@@ -142,7 +144,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.WorkflowManager
 
             WorkflowJobTypeCollection jobTypesCollection = new WorkflowJobTypeCollection();
 
-            foreach (var jobTypes in dm.GetWorkflowJobTypeCollection())
+            foreach (JalriTo.WorkflowJobType jobTypes in dm.GetWorkflowJobTypeCollection())
             {
                 WorkflowJobType jobType = new WorkflowJobType();
                 jobType.JobTypeId = jobTypes.WorkflowJobTypeID;
@@ -178,14 +180,14 @@ namespace MimeRia.Infrastructure.PersistenceManager.WorkflowManager
         {
             var dm = GetDataManager();
             var processGroupCollection = new ProcessGroupCollection();
-            foreach (var processgroup in dm.GetProcessGroupCollection(
+            foreach (JalriTo.ProcessGroup processgroup in dm.GetProcessGroupCollection(
                 FetchPath.ProcessGroup.ProcessGroupToProcessAssignment.Process).SortByProcessGroupID(SortDirection.Asc))
             {
                 var processGrp = new ProcessGroup();
                 processGrp.ProcessGroupID = processgroup.ProcessGroupID;
                 processGrp.ProcessGroupName = processgroup.ProcessGroupName;
                 var processCollection = new ProcessCollection();
-                foreach (var processgrp in processgroup.ProcessGroupToProcessAssignments)
+                foreach (ProcessGroupToProcessAssignment processgrp in processgroup.ProcessGroupToProcessAssignments)
                 {                    
                     var process = new Process();
                     process.ProcessID = processgrp.Process.ProcessID;
@@ -1148,7 +1150,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.WorkflowManager
             {
                 Dictionary<int, WorkflowProcess> workflowProcessDictionary = new Dictionary<int, WorkflowProcess>();
             
-                foreach (var ProcessToWorkflowAssignment in wjgjt.Workflow.ProcessToWorkflowAssignments)
+                foreach (ProcessToWorkflowAssignment ProcessToWorkflowAssignment in wjgjt.Workflow.ProcessToWorkflowAssignments)
                 {
                     WorkflowProcess wprocess = new WorkflowProcess();
 
@@ -1156,7 +1158,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.WorkflowManager
                     // ProcessToProcessAssignment rows where this process is the predecessor give
                     // its successors. Duplicates are dropped so the same link fetched twice counts
                     // once.
-                    foreach (var sucessor in ProcessToWorkflowAssignment.ProcessToProcessAssignment_by_PredecessorProcessIDs)
+                    foreach (ProcessToProcessAssignment sucessor in ProcessToWorkflowAssignment.ProcessToProcessAssignment_by_PredecessorProcessIDs)
                     {
                         if (!sucessorIDs.Contains((int)sucessor.SuccessorProcessID))
                             sucessorIDs.Add((int)sucessor.SuccessorProcessID);
@@ -1166,7 +1168,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.WorkflowManager
                     List<int> predecessorIDs = new List<int>();
                     // Rows where this process is the successor give its predecessors. An empty
                     // list marks a candidate chain head.
-                    foreach (var predecssor in ProcessToWorkflowAssignment.ProcessToProcessAssignment_by_SuccessorProcessIDs)
+                    foreach (ProcessToProcessAssignment predecssor in ProcessToWorkflowAssignment.ProcessToProcessAssignment_by_SuccessorProcessIDs)
                     {
                         if (!predecessorIDs.Contains((int)predecssor.PredecessorProcessID))
                             predecessorIDs.Add((int)predecssor.PredecessorProcessID);

@@ -4,7 +4,6 @@ using MimeRia.Infrastructure.bribeLioSharedServices.SYREVAN;
 
 using MimeRia.Infrastructure.Interface.BusinessEntities.Constants;
 
-using MimeRia.Infrastructure.Interface.BusinessEntities.BusinessRules;
 
 
 

@@ -8,6 +8,7 @@ using System.Configuration;
 using MimeRia.Infrastructure.Interface.BusinessEntities.Constants;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using OrmLib;
+using OutfeedOptimization = MimeRia.Infrastructure.Interface.BusinessEntities.Constants.OutfeedOptimization;
 
 namespace MimeRia.Infrastructure.Interface.BusinessEntities.Helper
 {

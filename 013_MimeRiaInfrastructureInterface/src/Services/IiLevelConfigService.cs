@@ -1,0 +1,10 @@
+namespace MimeRia.Infrastructure.Interface.Services
+{
+    /// <summary>
+    /// Reads the application's configuration file (bribeLioConfigSettings.xml).
+    /// </summary>
+    public interface IiLevelConfigService
+    {
+        bribeLioConfigSettings GetConfig();
+    }
+}

@@ -1,0 +1,113 @@
+using System;
+using System.Collections;
+
+namespace MimeRia.Infrastructure.bribeLioSharedServices.SYREVAN
+{
+    /// <summary>
+    /// An item of a named value list. Enumerator walks every item of the item's list in the order
+    /// the items were declared.
+    /// </summary>
+    [Serializable]
+    public abstract class ISFT
+    {
+        public abstract string Name { get; }
+        public abstract string Description { get; }
+        public abstract object Tag { get; }
+        public abstract IEnumerator Enumerator();
+    }
+
+    /// <summary>
+    /// The list shared by one facade class's static prototypes; each prototype adds itself as it is
+    /// built.
+    /// </summary>
+    [Serializable]
+    public class SYREVANSharedSupport
+    {
+        private readonly Type facadeType;
+        internal readonly ArrayList Items = new ArrayList();
+
+        public SYREVANSharedSupport(Type facadeType)
+        {
+            this.facadeType = facadeType;
+        }
+
+        public ISFT FirstItem()
+        {
+            return Items.Count > 0 ? (ISFT)Items[0] : null;
+        }
+    }
+
+    /// <summary>
+    /// One named item; the name doubles as its description (a setting's key, a column's header) and
+    /// Tag carries its value (a setting's default, a column's attributes).
+    /// </summary>
+    [Serializable]
+    public class SYREVANPrototype : ISFT
+    {
+        private readonly SYREVANSharedSupport support;
+        private readonly string name;
+        private readonly object tag;
+
+        public SYREVANPrototype(ref SYREVANSharedSupport support, string name)
+            : this(ref support, name, null)
+        {
+        }
+
+        public SYREVANPrototype(ref SYREVANSharedSupport support, string name, object tag)
+        {
+            this.support = support;
+            this.name = name;
+            this.tag = tag;
+            support.Items.Add(this);
+        }
+
+        public override string Name { get { return name; } }
+        public override string Description { get { return name; } }
+        public override object Tag { get { return tag; } }
+
+        public override IEnumerator Enumerator()
+        {
+            return support.Items.GetEnumerator();
+        }
+
+        public override string ToString()
+        {
+            return name;
+        }
+    }
+
+    /// <summary>
+    /// Base of the value-list classes: FirstItem reaches the class's list and SelectedItem holds
+    /// the instance's choice, the first item until another is set.
+    /// </summary>
+    [Serializable]
+    public abstract class SYREVANFacadeBase
+    {
+        private ISFT selectedItem;
+
+        public abstract ISFT FirstItem { get; }
+
+        public ISFT SelectedItem
+        {
+            get { return selectedItem ?? FirstItem; }
+            set { selectedItem = value; }
+        }
+
+        /// <summary>
+        /// Selects the item at the given position (0 is the first); a position past the list
+        /// leaves the selection as it is.
+        /// </summary>
+        public void SetSelectedItem(int index)
+        {
+            IEnumerator items = FirstItem.Enumerator();
+            for (int i = 0; items.MoveNext(); i++)
+            {
+                if (i == index)
+                {
+                    selectedItem = (ISFT)items.Current;
+                    return;
+                }
+            }
+        }
+    }
+}
