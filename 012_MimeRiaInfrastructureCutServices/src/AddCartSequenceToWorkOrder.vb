@@ -75,8 +75,8 @@ Partial Public Class AddCartSequenceToWorkOrder
 
 
                     'first time seen
-                    If Not alSequencedCartsInWorkOrder.Contains(CartKey) AndAlso Not OutfeedOptimization.Equals(MimeRia.Infrastructure.Interface.OutfeedOptimization.None.ToString) _
-                        AndAlso PieceFunction.Equals(MimeRia.Infrastructure.Interface.PieceFunctionTypes.Job.Description) Then
+                    If Not alSequencedCartsInWorkOrder.Contains(CartKey) AndAlso Not OutfeedOptimization.Equals(MimeRia.Infrastructure.CutServices.OutfeedOptimization.None.ToString) _
+                        AndAlso PieceFunction.Equals(MimeRia.Infrastructure.CutServices.PieceFunctionTypes.Job.Description) Then
                         alSequencedCartsInWorkOrder.Add(CartKey)
                         ' This runs once per cart key, so each cart gets exactly one label, on
                         ' its last piece.
@@ -112,7 +112,7 @@ Partial Public Class AddCartSequenceToWorkOrder
                 CartKey = GetCartKey(JobID, OutFeedCartID)
                 ' Unlike the work-order loop, piece function is not checked here, and no
                 ' end-of-cart label is added.
-                If (Not alSequencedCartsInWorkOrder.Contains(CartKey)) AndAlso Not alSequencedCartsInPrePullCollection.Contains(CartKey) AndAlso Not OutfeedOptimization.Equals(MimeRia.Infrastructure.Interface.OutfeedOptimization.None.ToString) Then
+                If (Not alSequencedCartsInWorkOrder.Contains(CartKey)) AndAlso Not alSequencedCartsInPrePullCollection.Contains(CartKey) AndAlso Not OutfeedOptimization.Equals(MimeRia.Infrastructure.CutServices.OutfeedOptimization.None.ToString) Then
                     alSequencedCartsInPrePullCollection.Add(CartKey)
                 End If
             Loop
@@ -134,7 +134,7 @@ Partial Public Class AddCartSequenceToWorkOrder
             ' then skip that node.
             xmlListOutfeedCartId = pWOF.GetXmlNodeListOutfeedCartID(xmlMLNodeInstance).Item(0)
             xmlListPhysicalCartID = pWOF.GetXmlNodeListPhysicalCartID(xmlMLNodeInstance).Item(0)
-            If (Not xmlListOutfeedCartId Is Nothing) AndAlso (Not xmlListPhysicalCartID Is Nothing) AndAlso Not GetOutfeedOptimization(WOIter, MLNodeIx).Equals(MimeRia.Infrastructure.Interface.OutfeedOptimization.None.ToString) Then
+            If (Not xmlListOutfeedCartId Is Nothing) AndAlso (Not xmlListPhysicalCartID Is Nothing) AndAlso Not GetOutfeedOptimization(WOIter, MLNodeIx).Equals(MimeRia.Infrastructure.CutServices.OutfeedOptimization.None.ToString) Then
                 ' The physical cart ID is the key's one-based position in the list. A key that
                 ' is not in the list gets IndexOf -1, which gives 0.
                 xmlListPhysicalCartID.InnerText = CStr(alSequencedCartsInWorkOrder.IndexOf(GetCartKey(pWOF.GetXmlNodeListJobID(xmlMLNodeInstance).Item(0).InnerText, pWOF.GetXmlNodeListOutfeedCartID(xmlMLNodeInstance).Item(0).InnerText)) + 1)

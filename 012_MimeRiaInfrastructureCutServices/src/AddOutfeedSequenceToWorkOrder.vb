@@ -10,14 +10,14 @@ Imports MimeRia.Infrastructure.bribeLioSharedServices.SYREVAN
 Public Class AddOutfeedSequenceToWorkOrder
 
     Private _wof As MimeRia.Infrastructure.CutServices.WorkOrderFacade
-    Private _XmlNodeServices As MimeRia.Infrastructure.bribeLioSharedServices.XmlNodeServices
+    Private _XmlNodeServices As XmlNodeServices
     Private _pieceSequence As Integer
     Private _boardSequence As Integer
     Private _pieceWithinBoardSequence As Integer
 
     Private Sub New()
         _wof = MimeRia.Infrastructure.CutServices.WorkOrderFacade.GetInstance()
-        _XmlNodeServices = MimeRia.Infrastructure.bribeLioSharedServices.XmlNodeServices.GetInstance()
+        _XmlNodeServices = XmlNodeServices.GetInstance()
     End Sub
 
     ''' <summary>

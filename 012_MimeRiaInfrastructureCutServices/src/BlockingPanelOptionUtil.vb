@@ -157,7 +157,7 @@ Public Class BlockingPanelOptionUtil
     End Function
 
     Public Shared Function GetElrotixMemberLabel(ByVal length As Double) As String
-        Dim elrotixLengthType As ElrotixPrintLengthType.Names = ElrotixPrintLengthType.EnumName(ConfigValueFacade.GetInstance.GetConfigValue(ElrotixPrintLengthType.Name).Value)
+        Dim elrotixLengthType As ElrotixPrintLengthType.Names = ElrotixPrintLengthType.EnumName(ConfigValueFacade.GetInstance.GetConfigValue([Interface].Constants.Configs.ElrotixPrintLengthType.Name).Value)
         Dim elrotixPrefix As String = ConfigValueFacade.GetInstance.GetConfigValue(ElrotixLabel.Name).Value
 
         Dim lengthStr As String = Nothing

@@ -37,6 +37,6 @@ Public MustInherit Class CollisionReconcilerBase
     Public MustOverride Function ExecuteStrategy(ByRef labelRegion As LabelRegion, ByRef newLabel As ILabel) As Boolean
 
     Protected Function LogMsg(ByVal msg As String, Optional ByVal logLevel As Integer = 2) As Boolean
-        Library.BLIPLogging.GetInstance.Write(msg, logLevel)
+        BLIPLogging.GetInstance.Write(msg, logLevel)
     End Function
 End Class

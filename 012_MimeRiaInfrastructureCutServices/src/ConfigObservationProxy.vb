@@ -56,7 +56,7 @@ Public Class ConfigObservationProxy
             observer.Update(Me._myKey)
         Next
     End Sub
-    Public Sub Notify(ByVal key As String) Implements IObservable.Notify
+    Public Sub Notify(ByVal key As String)
         ' The state is stored before notifying, so getState inside Update already returns the new
         ' key.
         setState(key)

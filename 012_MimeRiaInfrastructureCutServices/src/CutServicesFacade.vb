@@ -921,7 +921,7 @@ Public Class CutServicesFacade
 
            For Each jobMaterialList As MaterialList In materialLists
                ' Every matched material list goes back to Open, whatever its status was.
-               jobMaterialList.Status = Helper.bribeLioUtility.GetEnumDescription(MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Open)
+               jobMaterialList.Status = Helper.bribeLioUtility.GetEnumDescription([Enum].Parse(GetType(MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status), "Open"))
            Next
 
            manager.CommitAll()

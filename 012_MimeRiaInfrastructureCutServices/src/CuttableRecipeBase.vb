@@ -29,8 +29,8 @@ Public MustInherit Class CuttableRecipeBase
 #Region " Private >> Data Elements "
         Private pOptimizeComplete As Boolean
 
-        Protected WithEvents pRecipeResultsProgressPresenter As bribeLioSharedServices.ProgressBarPresenter
-        Private pPresenterProxy As bribeLioSharedServices.PresenterProxy = bribeLioSharedServices.PresenterProxy.GetInstance
+        Protected WithEvents pRecipeResultsProgressPresenter As ProgressBarPresenter
+        Private pPresenterProxy As PresenterProxy = PresenterProxy.GetInstance
 #End Region
 
 

@@ -745,7 +745,7 @@ Public Class DefineBundlesPresenter
             If bundle.CutPieceBundle Is Nothing Then
                 bundle.CutPieceBundle = Model.BoardListBuilder(bundle, Me.frmDefineBundles.UserCtrlDefineBundle.Height(), Me.frmDefineBundles.UserCtrlDefineBundle.Width())
             End If
-            Dim piecePattern As CutPiecePattern = bundle.CutPieceBundle
+            Dim piecePattern As CutPiecePatternBase = bundle.CutPieceBundle
             Dim IMultipiecemodelLevel As IMultiPieceModel
             For I As Integer = 0 To piecePattern.LevelCount - 1
                 IMultipiecemodelLevel = piecePattern.Level(I)

@@ -19,11 +19,11 @@ Public Class FrmRecipeResultsProgress
         'Add any initialization after the InitializeComponent() call
 
     End Sub
-	Public Overrides Function DefaultPresenter() As bribeLioSharedServices.MVP.IMVPPresenter
+	Public Overrides Function DefaultPresenter() As IMVPPresenter
 		Return initDefaultPresenter(RecipeResultsProgressPresenter.GetInstance())
 	End Function
     
-	ReadOnly Property Observers() As System.Collections.ArrayList Implements MimeRia.Infrastructure.bribeLioSharedServices.Observer.IObservable.Observers
+	ReadOnly Property Observers() As System.Collections.ArrayList
 		Get
 			Return pObservers
 		End Get

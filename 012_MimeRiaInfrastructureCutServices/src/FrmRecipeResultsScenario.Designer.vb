@@ -17,9 +17,9 @@ Partial Class FrmRecipeResultsScenario
 #Region "Windows Form Designer generated code"
     Friend WithEvents chBxEnforceSort As System.Windows.Forms.CheckBox
     Friend WithEvents btnMasterCutPatternDetail As System.Windows.Forms.Button
-    Friend WithEvents UserCtrlBoardsCutDirectionLegendRight As OptiFabMCP.UserCtrlBoardsCutDirectionLegend
-    Friend WithEvents UserCtrlBoardsCutDirectionLegendLeft As OptiFabMCP.UserCtrlBoardsCutDirectionLegend
-    Friend WithEvents UserCtrlBoardsCutDirectionLegendTop As OptiFabMCP.UserCtrlBoardsCutDirectionLegend
+    Friend WithEvents UserCtrlBoardsCutDirectionLegendRight As UserCtrlBoardsCutDirectionLegend
+    Friend WithEvents UserCtrlBoardsCutDirectionLegendLeft As UserCtrlBoardsCutDirectionLegend
+    Friend WithEvents UserCtrlBoardsCutDirectionLegendTop As UserCtrlBoardsCutDirectionLegend
     Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
     Friend WithEvents pnlInventory As System.Windows.Forms.Panel
     Friend WithEvents dgInventoryAtAllSelectedLocations As System.Windows.Forms.DataGrid
@@ -41,9 +41,9 @@ Partial Class FrmRecipeResultsScenario
         Me.dgInventoryAtAllSelectedLocations = New System.Windows.Forms.DataGrid
         Me.btnCreateNewScenario = New System.Windows.Forms.Button
         Me.btnMasterCutPatternDetail = New System.Windows.Forms.Button
-        Me.UserCtrlBoardsCutDirectionLegendLeft = New OptiFabMCP.UserCtrlBoardsCutDirectionLegend()
-        Me.UserCtrlBoardsCutDirectionLegendTop = New OptiFabMCP.UserCtrlBoardsCutDirectionLegend()
-        Me.UserCtrlBoardsCutDirectionLegendRight = New OptiFabMCP.UserCtrlBoardsCutDirectionLegend()
+        Me.UserCtrlBoardsCutDirectionLegendLeft = New UserCtrlBoardsCutDirectionLegend()
+        Me.UserCtrlBoardsCutDirectionLegendTop = New UserCtrlBoardsCutDirectionLegend()
+        Me.UserCtrlBoardsCutDirectionLegendRight = New UserCtrlBoardsCutDirectionLegend()
         Me.chBxEnforceSort = New System.Windows.Forms.CheckBox
         Me.pnlInventory.SuspendLayout()
         CType(Me.dgInventoryAtAllSelectedLocations, System.ComponentModel.ISupportInitialize).BeginInit()

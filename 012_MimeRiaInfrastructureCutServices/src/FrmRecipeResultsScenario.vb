@@ -39,7 +39,7 @@ Partial Public Class FrmRecipeResultsScenario
     Public Event CutPatternMouseIsDown(ByVal point As System.Drawing.Point) Implements RenvoRaPatternForm.CutPatternMouseIsDown
     Public Event CutPatternMouseIsUp(ByVal point As System.Drawing.Point) Implements RenvoRaPatternForm.CutPatternMouseIsUp
     Public Event CutPatternMouseIsMoving(ByVal point As System.Drawing.Point, ByVal dragging As Boolean) Implements RenvoRaPatternForm.CutPatternMouseIsMoving
-    Public Event InventoryLengthSelected(ByVal point As System.Drawing.Point, ByRef invnetoryData As OptiFabMCP.Product) Implements RenvoRaPatternForm.InventoryLengthSelected
+    Public Event InventoryLengthSelected(ByVal point As System.Drawing.Point, ByRef invnetoryData As Product) Implements RenvoRaPatternForm.InventoryLengthSelected
     Public Event InventoryOverMasterCutPattern(ByVal point As System.Drawing.Point) Implements RenvoRaPatternForm.InventoryOverMasterCutPattern
     Public Event InventoryDropped(ByVal point As System.Drawing.Point) Implements RenvoRaPatternForm.InventoryDropped
     Public Event DropInAvailableInventoryArea() Implements RenvoRaPatternForm.DropInAvailableInventoryArea
@@ -278,8 +278,8 @@ Partial Public Class FrmRecipeResultsScenario
         Return New Point(Me.UserCtrlRecipeResultsCutPatterns.PointToClient(Control.MousePosition).X, Me.UserCtrlRecipeResultsCutPatterns.PointToClient(Control.MousePosition).Y)
     End Function
 
-    Private Function ConstructInventoryDataObj(ByVal row As Integer) As OptiFabMCP.Product
-        Return CType(dgInventoryAtAllSelectedLocations(row, MCPAvailableInventoryColumnsSYREVAN.colProductObj.key), OptiFabMCP.Product)
+    Private Function ConstructInventoryDataObj(ByVal row As Integer) As Product
+        Return CType(dgInventoryAtAllSelectedLocations(row, MCPAvailableInventoryColumnsSYREVAN.colProductObj.key), Product)
     End Function
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click

@@ -3,6 +3,7 @@ Public Interface IPiece
 
     Property Level() As Integer
     Property PieceID() As Integer
+    Property PlotLabel() As String
     ''' <summary>
     ''' Declared here so code holding an IPiece can call Equals through the interface.
     ''' </summary>

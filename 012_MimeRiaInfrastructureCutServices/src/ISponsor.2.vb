@@ -5,7 +5,7 @@ Imports System.Xml.XPath
 ''' </summary>
 Public Interface ISponsor
 
-    Function GetRating(ByRef RatingParms As RatingsDictionary) As Rating.Rate
+    Function GetRating(ByRef RatingParms As RatingsDictionary) As Rating.Val
     Function GetResource() As ResourceCollection
 
 End Interface

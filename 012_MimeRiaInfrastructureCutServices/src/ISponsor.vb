@@ -12,9 +12,9 @@ Public Class SponsorBase
     ''' <summary>
     ''' Overrides only read the dictionary; none of them replace it.
     ''' </summary>
-    Public Overridable Function GetRating(ByRef RatingParms As RatingsDictionary) As Rating.a Implements ISponsor.GetRating
+    Public Overridable Function GetRating(ByRef RatingParms As RatingsDictionary) As Rating.Val Implements ISponsor.GetRating
 
-        Return Rating.a.Min_Rating
+        Return Rating.Val.Min_Rating
     End Function
 
     Public Overridable Function GetResource() As ResourceCollection Implements ISponsor.GetResource
@@ -41,16 +41,16 @@ Public Class InventorySponsor
         Return New InventorySponsor
     End Function
 
-    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.a
+    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.Val
 
-        Dim R As Rating.a = Rating.a.Min_Rating
+        Dim R As Rating.Val = Rating.Val.Min_Rating
 
         ' Either inventory side matching is enough, but the sponsor type must still be IStock.
         If ((RatingParm(RatingParameter.SponsorType.ToString) = SponsorType.IStock.ToString) And _
             ((RatingParm(RatingParameter.SourceInventory.ToString) = StockType.Inventory.ToString) _
             Or (RatingParm(RatingParameter.DestInventory.ToString) = StockType.Inventory.ToString))) Then
 
-            R = Rating.a.Most_Suitable
+            R = Rating.Val.Most_Suitable
         End If
         Return R
     End Function
@@ -81,12 +81,12 @@ Public Class UnlimitedProxySponsor
         Return New UnlimitedProxySponsor
     End Function
 
-    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.a
+    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.Val
 
-        Dim R As Rating.a = Rating.a.Min_Rating
+        Dim R As Rating.Val = Rating.Val.Min_Rating
         If (RatingParm(RatingParameter.SponsorType.ToString) = SponsorType.IStock.ToString) And _
            (RatingParm(RatingParameter.SourceInventory.ToString) = StockType.UnlimitedProxy.ToString) Then
-            R = Rating.a.Most_Suitable
+            R = Rating.Val.Most_Suitable
         End If
         Return R
     End Function
@@ -115,13 +115,13 @@ Public Class PeachCobblerSponser
         Return New PeachCobblerSponser
     End Function
 
-    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.a
+    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.Val
 
-        Dim R As Rating.a = Rating.a.Min_Rating
+        Dim R As Rating.Val = Rating.Val.Min_Rating
 
         ' AndAlso means isCuttable is read only when the sponsor type is IRecipe.
         If (RatingParm(RatingParameter.SponsorType.ToString) = SponsorType.IRecipe.ToString) AndAlso (RatingParm(RatingParameter.isCuttable.ToString)) Then
-            R = Rating.a.Most_Suitable
+            R = Rating.Val.Most_Suitable
         End If
 
         Return R
@@ -152,15 +152,15 @@ Public Class AlpineOptimizedSponsor
         Return New AlpineOptimizedSponsor
     End Function
 
-    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.a
+    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.Val
 
-        Dim R As Rating.a = Rating.a.Min_Rating
+        Dim R As Rating.Val = Rating.Val.Min_Rating
 
         If ((RatingParm(RatingParameter.SponsorType.ToString) = SponsorType.IProdOrder.ToString) _
             And ((RatingParm.Item(RatingParameter.SawType.ToString)).Equals(SawTypes.Alpine.ToString)) _
             And (RatingParm.Item(RatingParameter.isCuttable.ToString)) _
             And (RatingParm.Item(RatingParameter.CreateAlpineOpt.ToString))) Then
-            R = Rating.a.Most_Suitable
+            R = Rating.Val.Most_Suitable
         End If
         Return R
     End Function
@@ -191,15 +191,15 @@ Public Class HundeggerBVXSponsor
         Return New HundeggerBVXSponsor
     End Function
 
-    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.a
+    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.Val
 
-        Dim R As Rating.a = Rating.a.Min_Rating
+        Dim R As Rating.Val = Rating.Val.Min_Rating
 
         If ((RatingParm.Item(RatingParameter.SponsorType.ToString) = SponsorType.IProdOrder.ToString) _
         And ((RatingParm.Item(RatingParameter.SawType.ToString)).Equals(SawTypes.Hundegger.ToString)) _
         And (RatingParm.Item(RatingParameter.isCuttable.ToString)) _
         And (RatingParm.Item(RatingParameter.CreateHundeggerOpt.ToString))) Then
-            R = Rating.a.Most_Suitable
+            R = Rating.Val.Most_Suitable
         End If
         Return R
     End Function
@@ -230,15 +230,15 @@ Public Class AlpineAutoMarkSponsor
         Return New AlpineAutoMarkSponsor
     End Function
 
-    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.a
+    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.Val
 
-        Dim R As Rating.a = Rating.a.Min_Rating
+        Dim R As Rating.Val = Rating.Val.Min_Rating
 
         If ((RatingParm(RatingParameter.SponsorType.ToString) = SponsorType.IProdOrder.ToString) _
             And ((RatingParm.Item(RatingParameter.SawType.ToString)).Equals(SawTypes.Alpine.ToString)) _
             And (RatingParm.Item(RatingParameter.isCuttable.ToString)) _
             And (RatingParm.Item(RatingParameter.CreateAlpineNonOpt.ToString))) Then
-            R = Rating.a.Most_Suitable
+            R = Rating.Val.Most_Suitable
         End If
         Return R
     End Function
@@ -269,15 +269,15 @@ Public Class HundeggerBVNSponsor
         Return New HundeggerBVNSponsor
     End Function
 
-    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.a
+    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.Val
 
-        Dim R As Rating.a = Rating.a.Min_Rating
+        Dim R As Rating.Val = Rating.Val.Min_Rating
 
         If ((RatingParm.Item(RatingParameter.SponsorType.ToString) = SponsorType.IProdOrder.ToString) _
             And ((RatingParm.Item(RatingParameter.SawType.ToString)).Equals(SawTypes.Hundegger.ToString)) _
             And (RatingParm.Item(RatingParameter.isCuttable.ToString)) _
             And (RatingParm.Item(RatingParameter.CreateHundeggerNonOpt.ToString))) Then
-            R = Rating.a.Most_Suitable
+            R = Rating.Val.Most_Suitable
         End If
         Return R
     End Function
@@ -305,13 +305,13 @@ Public Class NonCuttableSponsor
         Return New NonCuttableSponsor
     End Function
 
-    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.a
+    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.Val
 
-        Dim R As Rating.a = Rating.a.Min_Rating
+        Dim R As Rating.Val = Rating.Val.Min_Rating
 
         If ((RatingParm(RatingParameter.SponsorType.ToString) = SponsorType.IProdOrder.ToString) And (Not (RatingParm.Item(RatingParameter.isCuttable.ToString)))) Then
 
-            R = Rating.a.Most_Suitable
+            R = Rating.Val.Most_Suitable
 
         End If
 
@@ -342,12 +342,12 @@ Public Class CheeseCakeSponsor
         Return New CheeseCakeSponsor
     End Function
 
-    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.a
+    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.Val
 
-        Dim R As Rating.a = Rating.a.Min_Rating
+        Dim R As Rating.Val = Rating.Val.Min_Rating
 
         If (RatingParm(RatingParameter.SponsorType.ToString) = SponsorType.IRecipe.ToString) And (RatingParm.Item(RatingParameter.isCuttable.ToString) = False) Then
-            R = Rating.a.Most_Suitable
+            R = Rating.Val.Most_Suitable
 
         End If
         Return R
@@ -376,9 +376,9 @@ Public Class FruitCakeSponsor
         Return New FruitCakeSponsor
     End Function
 
-    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.a
+    Public Overrides Function GetRating(ByRef RatingParm As RatingsDictionary) As Rating.Val
 
-        Dim R As Rating.a = Rating.a.Min_Rating
+        Dim R As Rating.Val = Rating.Val.Min_Rating
 
         Return R
     End Function

@@ -8,6 +8,7 @@ Public Interface IStock
     Inherits IResource
 
     Sub AdjustProduct(ByVal inventoryChanges As ArrayList)
+    ReadOnly Property StockType() As String
     Function GetInventory() As DataSet
     Function GetProducts(ByVal productID As String, _
                          ByVal productSKUToMatch As String, _

@@ -27,7 +27,7 @@ Public Class MarkingStrategy : Inherits CollisionReconcilerBase
     ''' marks plus a spacer, and failing that is forced in with collisions ignored. A colliding
     ''' single mark returns False so the next reconciler runs.
     ''' </summary>
-    Public Overrides Function ExecuteStrategy(ByRef labelRegion As LabelRegion, ByRef newLabel As [Interface].ILabel) As Boolean
+    Public Overrides Function ExecuteStrategy(ByRef labelRegion As LabelRegion, ByRef newLabel As ILabel) As Boolean
         If labelRegion.AddLabel(newLabel) Then Return True
 
         If newLabel.LabelSecondaryRefX > 0 Then

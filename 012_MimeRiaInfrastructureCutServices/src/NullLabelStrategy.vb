@@ -15,7 +15,7 @@ Public Class NullLabelStrategy : Inherits CollisionReconcilerBase
 
 
     ' reconcile in no way, and log the failure
-    Public Overrides Function ExecuteStrategy(ByRef labelRegion As LabelRegion, ByRef newLabel As [Interface].ILabel) As Boolean
+    Public Overrides Function ExecuteStrategy(ByRef labelRegion As LabelRegion, ByRef newLabel As ILabel) As Boolean
         Me.LogMsg("Label " & newLabel.LabelValue & " Could Not Be Placed By Any Reconciler.  Label will be omitted.", 3)
         Return True
     End Function

@@ -34,7 +34,7 @@ Public Class PresenterProxy
     End Sub
     ' get rid of warning.
     <CLSCompliant(False)> _
-    Public Function Dispatch(ByVal presenterType As bribeLioSharedServices.SYREVAN.ISFT, ByVal args As Object()) As Boolean
+    Public Function Dispatch(ByVal presenterType As bribeLioSharedServices.SYREVAN.ISFT, ByVal ParamArray args As Object()) As Boolean
         Dim theDelegate As [Delegate] = _ht.Item(presenterType)
         If Not theDelegate Is Nothing Then
             ' Wrapping keeps args as one argument for the handler's Object() parameter instead of

@@ -243,7 +243,7 @@ Public Class RatingsDictionary
     ''' <summary>
     ''' Reading an absent key returns Nothing; setting an absent key adds it, after validation.
     ''' </summary>
-    Default Public Property Parameter(ByVal key As String) As Object
+    Default Public Property Item(ByVal key As String) As Object
         Get
             Return MyBase.Dictionary.Item(key)
         End Get

@@ -171,7 +171,7 @@ Public Class RecipeResultsCutRenderer : Inherits RecipeResultsRendererBase
                 ' ProdLen is converted from mm to feet and shown as a whole number. It is
                 ' drawn inside the left quiet zone at the strip's top edge.
                 If (ritem.ProdLen > 0) Then
-                    Dim sb As New Text.StringBuilder()
+                    Dim sb As New System.Text.StringBuilder()
                     sb.Append(bribeLioSharedServices.UOM.UnitConversion.GetInstance.Convert(ritem.ProdLen, bribeLioSharedServices.UOM.UOM.millimeter.Description.ToString, bribeLioSharedServices.UOM.UOM.feet.Description.ToString).ToString("#"))
                     sb.Append("'")
                     g.DrawString(sb.ToString, pInvFont, pFontBrush, sx - pQuietZoneX, sy)

@@ -215,7 +215,7 @@ Public MustInherit Class PieceRectangleModel
     End Property
 
     Public Overridable Function GetPieceInfo(ByVal boardLength As Double) As String Implements IPieceModel.GetPieceInfo
-        Dim sb As New Text.StringBuilder
+        Dim sb As New System.Text.StringBuilder
         sb.Append("Piece Length: ")
         sb.Append(BlockingPanelOptionUtil.GetActualFeetLength(Length))
         sb.Append(System.Environment.NewLine)

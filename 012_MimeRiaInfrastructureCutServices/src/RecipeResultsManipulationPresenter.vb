@@ -115,8 +115,8 @@ Public Class RecipeResultsManipulationPresenter
         Dim validLocations As ArrayList = getValidInventoryLocations()
         ' ProductName must be set before the view loads, because it selects which inventory
         ' products are listed.
-        Dim productID As String = Library.WorkOrderFacade.GetInstance().GetProductID(ProductName)
-        Dim col As Collection = Library.Inventory.GetInstance.GetProducts(productID, "", validLocations)
+        Dim productID As String = WorkOrderFacade.GetInstance().GetProductID(ProductName)
+        Dim col As Collection = Inventory.GetInstance.GetProducts(productID, "", validLocations)
 
         FrmRecipeResultsScenario().PopulateInventoryData(col)
     End Sub
@@ -125,7 +125,7 @@ Public Class RecipeResultsManipulationPresenter
         Dim theCollection As New ArrayList()
         ' Only locations passing the manual cut pattern filter are offered. Their "Location"
         ' column is used as the key.
-        Dim rows As DataRow() = Components.Facilities.InventoryLocationsBuilder.GetInstance().GetFilteredLocations(InventoryLocationType.FilterInventoryLocationsManualCutPattern)
+        Dim rows As DataRow() = InventoryLocationsBuilder.GetInstance().GetFilteredLocations(InventoryLocationType.FilterInventoryLocationsManualCutPattern)
         For Each row As DataRow In rows
             theCollection.Add(row.Item("Location"))
         Next

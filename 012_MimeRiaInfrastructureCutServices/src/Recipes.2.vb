@@ -129,13 +129,13 @@ Public Class InterimStats
 
   Public Overrides Function ToString() As String
     Dim TI As Double = _
-    _unitConversion.Convert(TotalInvLen, RecipeBase.RECIPE_UOM.ToString, UOM.UOM.feet.Description.ToString)
+    _unitConversion.Convert(TotalInvLen, RecipeBase.RECIPE_UOM.ToString, UOM.feet.Description.ToString)
     TI = Math.Floor(TI)
     ' VB.Net truncates decimals using Math.Floor - it is less functionally bloated than other .Net, or
     ' C#, cmds.
 
     Dim TW As Double = _
-    _unitConversion.Convert(TotalWaste, RecipeBase.RECIPE_UOM.ToString, UOM.UOM.feet.Description.ToString)
+    _unitConversion.Convert(TotalWaste, RecipeBase.RECIPE_UOM.ToString, UOM.feet.Description.ToString)
     ' Floor drops partial feet, so 12.9 ft reports as 12.
     TW = Math.Floor(TW)
 
@@ -346,7 +346,7 @@ Public Class PeachCobbler
     Try
       Dim cofigVal As String = ConfigValueFacade.GetInstance.GetConfigValue(Constants.Configs.PartialPyramidCutoff.Name).Value
       Dim partialPyramidCutoffIN As Double = CType(StringDimenConvert.GetInstance.ParseFootInchSixteenthsToInches(cofigVal, RECIPE_UOM.ToString), Double)
-      partialPyramidCutoffMM = UnitConversion.GetInstance.Convert(partialPyramidCutoffIN, UOM.UOM.inch.Description.ToString, RECIPE_UOM.ToString)
+      partialPyramidCutoffMM = UnitConversion.GetInstance.Convert(partialPyramidCutoffIN, UOM.inch.Description.ToString, RECIPE_UOM.ToString)
     Catch
       ' Any failure reading or parsing the setting gives a cutoff of 0, so only pieces with
       ' length 0 or less would count as bone pile.

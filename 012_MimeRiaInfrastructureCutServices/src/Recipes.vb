@@ -50,7 +50,7 @@ Next
 ' If reading or converting the setting throws, Commit stays False and only the
 ' quantity test decides.
 Try
-Commit = CType(ConfigValueFacade.GetInstance.GetConfigValue(Configs.CommitInsufficientNonCuts.Name).Value, Boolean)
+Commit = CType(ConfigValueFacade.GetInstance.GetConfigValue(Constants.Configs.CommitInsufficientNonCuts.Name).Value, Boolean)
 Catch ex As Exception
 
 End Try

@@ -20,7 +20,7 @@ Public Class ResourceCollection
     Protected Overloads Overrides Sub OnValidate(ByVal value As Object)
         ' Ensure value implements IResource
         Dim thisType As Type = value.GetType()
-        Dim filter As TypeFilter = New TypeFilter(AddressOf InterfaceFilter.MyInterfaceFilter)
+        Dim filter As System.Reflection.TypeFilter = New System.Reflection.TypeFilter(AddressOf InterfaceFilter.MyInterfaceFilter)
         Dim interfaceNames As String = "MimeRia.Infrastructure.CutServices.IResource"
         ' CollectionBase calls this on Add, Insert and Set. The full interface name must match
         ' exactly, so an IResource from another namespace is refused; Nothing fails earlier at

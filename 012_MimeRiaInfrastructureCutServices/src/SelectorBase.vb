@@ -135,7 +135,7 @@ Public MustInherit Class SelectorBase
     Public Overridable Function GetSponsorList() As System.Collections.ArrayList
         Dim x As Integer
         Dim pList As ArrayList
-        Dim onInterface As TypeFilter
+        Dim onInterface As System.Reflection.TypeFilter
         Dim valueBinderInterfaceToLookFor As String
         Dim MyAssembly As [Assembly] = [Assembly].GetExecutingAssembly
 
@@ -146,7 +146,7 @@ Public MustInherit Class SelectorBase
         Dim tl() As [Type] = MyAssembly.GetTypes
 
         pList = New ArrayList()
-        onInterface = New TypeFilter(AddressOf InterfaceFilter.MyInterfaceFilter)
+        onInterface = New System.Reflection.TypeFilter(AddressOf InterfaceFilter.MyInterfaceFilter)
         valueBinderInterfaceToLookFor = "MimeRia.Infrastructure.CutServices.ISponsor"
 
         _ClassesFound = tl.GetUpperBound(0) + 1

@@ -23,7 +23,7 @@ Public Class SmartMoveLabelStrategy : Inherits CollisionReconcilerBase
     End Function
 
     ' Collision Reconciler
-    Public Overrides Function ExecuteStrategy(ByRef labelRegion As LabelRegion, ByRef newLabel As [Interface].ILabel) As Boolean
+    Public Overrides Function ExecuteStrategy(ByRef labelRegion As LabelRegion, ByRef newLabel As ILabel) As Boolean
         Dim lm As LabelMover = LabelMover.GetInstance
         Dim originalPosition As Double = newLabel.LabelRefX
         Dim currentPosition As Double = newLabel.LabelRefX

@@ -7,8 +7,6 @@ Imports System.Runtime.InteropServices
 ''' parameter list and each parameter value.
 ''' </summary>
 <Serializable(), _
-ClassInterface(ClassInterfaceType.None), _
-Guid(TJMessage.ClassId), _
 ComClass(TJMessage.ClassId, TJMessage.InterfaceId, TJMessage.EventsId)> _
 Public Class TJMessage
     Private _id As Integer

@@ -6,8 +6,6 @@ Imports System.Runtime.InteropServices
 ''' and ComClass share ClassId, so both keep the same identity.
 ''' </summary>
 <Serializable(), _
-ClassInterface(ClassInterfaceType.None), _
-Guid(TJMessages.ClassId), _
 ComClass(TJMessages.ClassId, TJMessages.InterfaceId, TJMessages.EventsId)> _
 Public Class TJMessages
     Private _messages As ArrayList

@@ -111,7 +111,7 @@ Public Class ValidatePMDPresenter
         sd.FileName = Me.PMDFilename & InvalidImportFilenamePostpend
         sd.Filter = "Text Documents (*.txt)|*.txt"
         ' Nothing is written if the user cancels the dialog.
-        If sd.ShowDialog = DialogResult.OK Then
+        If sd.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             Try
                 Dim writer As New StreamWriter(sd.FileName)
                 writer.Write(Me.InvalidRecords)

@@ -48,7 +48,7 @@ Public Class WorkOrderDataModelHardCodedTemplate
     ''' Builds an empty work order collection in memory and loads it against the schema named by
     ''' the "WorkOrderSchema" entry. If loading fails, dataset keeps the value it had.
     ''' </summary>
-    Public Sub WorkOrderDataModelHardCodedTemplate(ByRef dataset As XMLDataSet)
+    Public Sub Build(ByRef dataset As XMLDataSet)
 
         Dim sw As System.IO.StreamWriter = Nothing
 
