@@ -40,7 +40,7 @@ Public Class InventoryLocationFilterMediator
     ''' Must run before the form is shown. Assigning the WithEvents fields attaches the Handles
     ''' methods, and without it Load and button clicks are not handled.
     ''' </summary>
-    Public Sub SetComponentReference(ByVal frm As ViewWin)
+    Public Sub SetComponentReference(ByVal frm As Library.ViewWin)
 
         Me.frmLocation = CType(frm, frmInventoryLocationFilter)
         Me.cmdSelectedAll = Me.frmLocation.btnSelectAll

@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmInventoryLocationFilter
-    Inherits Infrastructure.Interface.ViewWin
+    Inherits Infrastructure.Library.ViewWin
 
     'Form overrides dispose to clean up the component list.
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

@@ -1,5 +1,5 @@
 Public Class frmInventoryLocationFilter
-    Inherits Infrastructure.Interface.ViewWin
+    Inherits Infrastructure.Library.ViewWin
 
     ''' <summary>
     ''' Only builds the controls. Loading and button handling come from

@@ -1,5 +1,6 @@
 using System;
 using System.Collections;
+using System.Reflection;
 
 namespace MimeRia.Infrastructure.bribeLioSharedServices.SYREVAN
 {
@@ -14,6 +15,12 @@ namespace MimeRia.Infrastructure.bribeLioSharedServices.SYREVAN
         public abstract string Description { get; }
         public abstract object Tag { get; }
         public abstract IEnumerator Enumerator();
+
+        /// <summary>
+        /// The item that the list's facade class holds in the static field of the given name
+        /// (Configs.ISFT.MatchString("NarrowChars") is Configs.NarrowChars), or null.
+        /// </summary>
+        public abstract ISFT MatchString(string fieldName);
     }
 
     /// <summary>
@@ -35,6 +42,12 @@ namespace MimeRia.Infrastructure.bribeLioSharedServices.SYREVAN
         {
             return Items.Count > 0 ? (ISFT)Items[0] : null;
         }
+
+        internal ISFT FieldItem(string fieldName)
+        {
+            FieldInfo field = facadeType.GetField(fieldName, BindingFlags.Public | BindingFlags.Static);
+            return field == null ? null : field.GetValue(null) as ISFT;
+        }
     }
 
     /// <summary>
@@ -47,6 +60,7 @@ namespace MimeRia.Infrastructure.bribeLioSharedServices.SYREVAN
         private readonly SYREVANSharedSupport support;
         private readonly string name;
         private readonly object tag;
+        private readonly int key;
 
         public SYREVANPrototype(ref SYREVANSharedSupport support, string name)
             : this(ref support, name, null)
@@ -58,12 +72,22 @@ namespace MimeRia.Infrastructure.bribeLioSharedServices.SYREVAN
             this.support = support;
             this.name = name;
             this.tag = tag;
-            support.Items.Add(this);
+            key = support.Items.Add(this);
         }
 
         public override string Name { get { return name; } }
         public override string Description { get { return name; } }
         public override object Tag { get { return tag; } }
+
+        /// <summary>
+        /// The item's position in its list, 0 for the first declared.
+        /// </summary>
+        public int Key { get { return key; } }
+
+        public override ISFT MatchString(string fieldName)
+        {
+            return support.FieldItem(fieldName);
+        }
 
         public override IEnumerator Enumerator()
         {

@@ -55,7 +55,29 @@ namespace MimeRia.Infrastructure.bribeLioSharedServices.UOM
         /// </summary>
         public string FormatInchesToFootInchSixteenths(string inches)
         {
-            long sixteenths = (long)Math.Round(ParseNumber(inches) * 16, MidpointRounding.AwayFromZero);
+            return FootInchSixteenths(ParseNumber(inches));
+        }
+
+        /// <summary>
+        /// Formats inches, rounded to the nearest inch, as 5' 3".
+        /// </summary>
+        public string FormatInchesToFootInch(string inches)
+        {
+            long inch = (long)Math.Round(ParseNumber(inches), MidpointRounding.AwayFromZero);
+            return inch / 12 + "' " + inch % 12 + "\"";
+        }
+
+        /// <summary>
+        /// A length in millimetres as feet, inches and sixteenths: 1600.2 gives 5' 3".
+        /// </summary>
+        public string GetLinealFeet(double millimetres)
+        {
+            return FootInchSixteenths(UnitConversion.GetInstance().Convert(millimetres, UOM.millimeter.Name, UOM.inch.Name));
+        }
+
+        private static string FootInchSixteenths(double inches)
+        {
+            long sixteenths = (long)Math.Round(inches * 16, MidpointRounding.AwayFromZero);
             long feet = sixteenths / 192, inch = sixteenths % 192 / 16, rest = sixteenths % 16;
             return feet + "' " + inch + (rest > 0 ? " " + rest + "/16" : string.Empty) + "\"";
         }
