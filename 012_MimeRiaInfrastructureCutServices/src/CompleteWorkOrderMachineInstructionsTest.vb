@@ -4,7 +4,7 @@ Imports NUnit.Framework
 ''' <summary>
 ''' Ignored. Init loads the work order and completes its instructions again before every test.
 ''' </summary>
-<NUnit.Framework.IgnoreAttribute(), NUnit.Framework.TestFixture()> Public Class CompleteWorkOrderMachineInstructionsTest
+<NUnit.Framework.IgnoreAttribute("Ignored"), NUnit.Framework.TestFixture()> Public Class CompleteWorkOrderMachineInstructionsTest
   Const WOSchema As String = "workOrder.xsd"
   Const TestWO As String = "CompleteMachineInstructionsTestWorkOrder.xml"
   Const ResultsWO As String = "CompletedInstructionsFile.xml"

@@ -6,7 +6,7 @@ Imports MimeRia.Infrastructure.Library.Helper
 ''' connection string, and tests call it only for those side effects.
 ''' </summary>
 Public Class CutServiceSetup
-	Private Const sDbServerName As String = "dbserver01.example"
+	Private Shared ReadOnly sDbServerName As String = If(System.Configuration.ConfigurationManager.AppSettings("dbServerName"), "dbserver01.example")
 
 	Protected Sub New()
 		SetUserID()

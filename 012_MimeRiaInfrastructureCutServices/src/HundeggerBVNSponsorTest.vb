@@ -14,7 +14,7 @@ Imports NUnit.Framework
 		' With this combination of parameters the BVN sponsor is expected to rate 5.
 		ratingsDictionary(RatingParameter.SawType.ToString) = SawTypes.Hundegger.ToString
 		ratingsDictionary(RatingParameter.isCuttable.ToString) = True
-		ratingsDictionary(RatingParameter.SponsorType.ToString) = TargetData.IProdOrderDataModel
+		ratingsDictionary(RatingParameter.SponsorType.ToString) = SponsorType.IProdOrder.ToString
 		ratingsDictionary(RatingParameter.CreateHundeggerNonOpt.ToString) = True
 		iRating = _testSponsor.GetRating(ratingsDictionary)
 		Assert.AreEqual(5, iRating)

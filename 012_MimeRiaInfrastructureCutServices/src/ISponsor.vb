@@ -157,7 +157,7 @@ Public Class AlpineOptimizedSponsor
         Dim R As Rating.Val = Rating.Val.Min_Rating
 
         If ((RatingParm(RatingParameter.SponsorType.ToString) = SponsorType.IProdOrder.ToString) _
-            And ((RatingParm.Item(RatingParameter.SawType.ToString)).Equals(SawTypes.Alpine.ToString)) _
+            And (RatingParm.Item(RatingParameter.SawType.ToString) = SawTypes.Alpine.ToString) _
             And (RatingParm.Item(RatingParameter.isCuttable.ToString)) _
             And (RatingParm.Item(RatingParameter.CreateAlpineOpt.ToString))) Then
             R = Rating.Val.Most_Suitable
@@ -196,7 +196,7 @@ Public Class HundeggerBVXSponsor
         Dim R As Rating.Val = Rating.Val.Min_Rating
 
         If ((RatingParm.Item(RatingParameter.SponsorType.ToString) = SponsorType.IProdOrder.ToString) _
-        And ((RatingParm.Item(RatingParameter.SawType.ToString)).Equals(SawTypes.Hundegger.ToString)) _
+        And (RatingParm.Item(RatingParameter.SawType.ToString) = SawTypes.Hundegger.ToString) _
         And (RatingParm.Item(RatingParameter.isCuttable.ToString)) _
         And (RatingParm.Item(RatingParameter.CreateHundeggerOpt.ToString))) Then
             R = Rating.Val.Most_Suitable
@@ -235,7 +235,7 @@ Public Class AlpineAutoMarkSponsor
         Dim R As Rating.Val = Rating.Val.Min_Rating
 
         If ((RatingParm(RatingParameter.SponsorType.ToString) = SponsorType.IProdOrder.ToString) _
-            And ((RatingParm.Item(RatingParameter.SawType.ToString)).Equals(SawTypes.Alpine.ToString)) _
+            And (RatingParm.Item(RatingParameter.SawType.ToString) = SawTypes.Alpine.ToString) _
             And (RatingParm.Item(RatingParameter.isCuttable.ToString)) _
             And (RatingParm.Item(RatingParameter.CreateAlpineNonOpt.ToString))) Then
             R = Rating.Val.Most_Suitable
@@ -274,7 +274,7 @@ Public Class HundeggerBVNSponsor
         Dim R As Rating.Val = Rating.Val.Min_Rating
 
         If ((RatingParm.Item(RatingParameter.SponsorType.ToString) = SponsorType.IProdOrder.ToString) _
-            And ((RatingParm.Item(RatingParameter.SawType.ToString)).Equals(SawTypes.Hundegger.ToString)) _
+            And (RatingParm.Item(RatingParameter.SawType.ToString) = SawTypes.Hundegger.ToString) _
             And (RatingParm.Item(RatingParameter.isCuttable.ToString)) _
             And (RatingParm.Item(RatingParameter.CreateHundeggerNonOpt.ToString))) Then
             R = Rating.Val.Most_Suitable

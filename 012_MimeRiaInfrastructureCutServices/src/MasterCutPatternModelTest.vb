@@ -7,9 +7,9 @@ Imports MimeRia.Infrastructure.Interface
 Imports NUnit.Framework
 Imports System.Xml
 
-Imports Product = MimeRia.Infrastructure.Library.Product
-Imports PrepulledPiece = MimeRia.Infrastructure.Library.PrepulledPieceCollection.PrepulledPiece
-Imports PrepulledPieceCollection = MimeRia.Infrastructure.Library.PrepulledPieceCollection
+Imports Product = MimeRia.Infrastructure.CutServices.Product
+Imports PrepulledPiece = MimeRia.Infrastructure.CutServices.PrepulledPieceCollection.PrepulledPiece
+Imports PrepulledPieceCollection = MimeRia.Infrastructure.CutServices.PrepulledPieceCollection
 Imports RecipeResults = MimeRia.Infrastructure.Library.RecipeResults
 
 #End Region
@@ -68,8 +68,8 @@ Public Class MasterCutPatternModelTest
 		masterCutModel = TestMasterCutPatternModel.GetInstance.Build(prs)
 		CutPattern = masterCutModel.GetCutPiecePattern
 		Assert.IsNotNull(CutPattern)
-		Assert.IsInstanceOfType(GetType(RenvoRaPiecePattern), CutPattern)
-		Assert.IsInstanceOfType(GetType(MasterCutPiecePattern), CutPattern)
+		Assert.IsInstanceOf(GetType(RenvoRaPiecePattern), CutPattern)
+		Assert.IsInstanceOf(GetType(MasterCutPiecePattern), CutPattern)
 	End Sub
 
        ''' <summary>
@@ -192,7 +192,7 @@ Public Class MasterCutPatternModelTest
 
 		Dim pieceIDOfPieceAddedIn As Integer = newPieceToInsert.PieceID
 		Dim prodIXOfPieceToInsertBefore As Integer
-		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection.Item(1), RecipeResults).CutPieces.Item(1).ProdIx
+		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection.Item(1), RecipeResults).CutPieces(1).ProdIx
 		' Inserts into level 0, ahead of the piece with this ProdIx, which is the first cut
 		' piece of the first recipe result.
 		CutPattern = masterCutModel.InsertPiece(0, prodIXOfPieceToInsertBefore, newPieceToInsert)
@@ -212,7 +212,7 @@ Public Class MasterCutPatternModelTest
 
 		' Targets the board's second cut piece, so the new piece is expected one slot further
 		' along, at Piece(2).
-		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection.Item(1), RecipeResults).CutPieces.Item(2).ProdIx
+		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection.Item(1), RecipeResults).CutPieces(2).ProdIx
 		numberOfPersistedPiecesBeforeInsert = CType(prs.RecipeResultsCollection.Item(1), RecipeResults).PersistedCutPieces.Length
 		CutPattern = masterCutModel.InsertPiece(0, prodIXOfPieceToInsertBefore, newPieceToInsert)
 
@@ -274,7 +274,7 @@ Public Class MasterCutPatternModelTest
 		Dim prodIXOfPieceToInsertBefore As Integer
 		' Item 4 is the n=2 board. Because the pair at items 2 and 3 shares one level, the
 		' test expects this board at level 2.
-		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection(4), RecipeResults).CutPieces.Item(1).ProdIx
+		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection(4), RecipeResults).CutPieces(1).ProdIx
 		Dim numberOfPersistedPiecesBeforeInsert As Integer = CType(prs.RecipeResultsCollection(4), RecipeResults).PersistedCutPieces.Length
 
 		CutPattern = masterCutModel.InsertPiece(2, prodIXOfPieceToInsertBefore, newPieceToInsert)
@@ -291,7 +291,7 @@ Public Class MasterCutPatternModelTest
 		' level, so it is expected at level 4.
 		numberOfPersistedPiecesBeforeInsert = CType(prs.RecipeResultsCollection(8), RecipeResults).PersistedCutPieces.Length
 		' Its third cut piece is the target, so the new piece is expected at Piece(3).
-		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection(8), RecipeResults).CutPieces.Item(3).ProdIx
+		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection(8), RecipeResults).CutPieces(3).ProdIx
 
            CutPattern = masterCutModel.InsertPiece(4, prodIXOfPieceToInsertBefore, newPieceToInsert)
 
@@ -326,7 +326,7 @@ Public Class MasterCutPatternModelTest
 
 		Dim pieceIDOfPieceAddedIn As Integer = newPieceToInsert.PieceID
 		Dim prodIXOfPieceToInsertBefore As Integer
-		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection.Item(1), RecipeResults).CutPieces.Item(1).ProdIx
+		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection.Item(1), RecipeResults).CutPieces(1).ProdIx
 		CutPattern = masterCutModel.InsertPiece(0, prodIXOfPieceToInsertBefore, newPieceToInsert)
 		Assert.AreEqual(numberOfPersistedPiecesBeforeInsert + 1, CType(prs.RecipeResultsCollection.Item(1), RecipeResults).PersistedCutPieces.Length)
 		Assert.AreEqual(numberOfPersistedPiecesBeforeInsert + 1, CutPattern.Level(0).PieceCount - 2)
@@ -364,7 +364,7 @@ Public Class MasterCutPatternModelTest
 
 		Dim pieceIDOfPieceAddedIn As Integer = newPieceToInsert.PieceID
 		Dim prodIXOfPieceToInsertBefore As Integer
-		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection.Item(1), RecipeResults).CutPieces.Item(1).ProdIx
+		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection.Item(1), RecipeResults).CutPieces(1).ProdIx
 		CutPattern = masterCutModel.InsertPiece(0, prodIXOfPieceToInsertBefore, newPieceToInsert)
 		Assert.AreEqual(numPersistedPiecesBeforeInsert + 1, CType(prs.RecipeResultsCollection.Item(1), RecipeResults).PersistedCutPieces.Length)
 		Assert.AreEqual(numPersistedPiecesBeforeInsert + 1, CutPattern.Level(0).PieceCount - 2)
@@ -423,7 +423,7 @@ Public Class MasterCutPatternModelTest
 
 		Dim pieceIDOfPieceAddedIn As Integer = newPieceToInsert.PieceID
 		Dim prodIXOfPieceToInsertBefore As Integer
-		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection.Item(1), RecipeResults).CutPieces.Item(1).ProdIx
+		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection.Item(1), RecipeResults).CutPieces(1).ProdIx
 		CutPattern = masterCutModel.InsertPiece(0, prodIXOfPieceToInsertBefore, newPieceToInsert)
 		Assert.AreEqual(numberOfPersistedPiecesBeforeInsert + 1, CType(prs.RecipeResultsCollection.Item(1), RecipeResults).PersistedCutPieces.Length)
 		Assert.AreEqual(numberOfPersistedPiecesBeforeInsert + 1, CutPattern.Level(0).PieceCount - 2)
@@ -475,7 +475,7 @@ Public Class MasterCutPatternModelTest
 
 		Dim pieceIDOfPieceAddedIn As Integer = middlePiece.PieceID
 		Dim prodIXOfPieceToInsertBefore As Integer
-		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection.Item(1), RecipeResults).CutPieces.Item(1).ProdIx
+		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection.Item(1), RecipeResults).CutPieces(1).ProdIx
 		CutPattern = masterCutModel.InsertPiece(0, prodIXOfPieceToInsertBefore, middlePiece)
 		Assert.AreEqual(numberOfPersistedPiecesBeforeInsert + 1, CType(prs.RecipeResultsCollection.Item(1), RecipeResults).PersistedCutPieces.Length)
 		Assert.AreEqual(numberOfPersistedPiecesBeforeInsert + 1, CutPattern.Level(0).PieceCount - 2)
@@ -498,7 +498,7 @@ Public Class MasterCutPatternModelTest
 
 		' This ProdIx is captured while the first board holds only its original piece. Every
 		' later insert in this test targets the same ProdIx.
-		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection.Item(1), RecipeResults).CutPieces.Item(1).ProdIx
+		prodIXOfPieceToInsertBefore = DirectCast(prs.RecipeResultsCollection.Item(1), RecipeResults).CutPieces(1).ProdIx
 
 		'remove the piece added
 		Dim recipeResultsCount As Integer = prs.RecipeResultsCollection.Count

@@ -77,11 +77,13 @@ Imports NUnit.Framework
         ''' A prototype type key that is not known must end in a NullReferenceException. The assert
         ''' after the call is never reached.
         ''' </summary>
-        <ExpectedException(GetType(NullReferenceException))> Public Sub TestBadProtoTypeException()
+        <Test()> Public Sub TestBadProtoTypeException()
             Dim protoManager As ProtoManager = ProtoManager.GetInstance
             Dim prototype As IPrototype
+            Assert.Throws(Of NullReferenceException)(Sub()
             prototype = protoManager.GetPrototype("Bad", "Cut")
             Assert.AreEqual("Test", prototype.Name)
+            End Sub)
         End Sub
 
         ''' <summary>

@@ -37,11 +37,10 @@ Imports NUnit.Framework
     ''' A key that is not a known rating parameter name must make Add throw ArgumentException.
     ''' The Count assert after it never runs.
     ''' </summary>
-    <ExpectedException(GetType(ArgumentException))> Public _
+    <Test()> Public _
     Sub TestAddBadEntry()
         Dim badKey As New Object
-        _testDictionary.Add("BadEnumType", "IStock")
-        Assert.AreEqual(1, _testDictionary.Count)
+        Assert.Throws(Of ArgumentException)(Sub() _testDictionary.Add("BadEnumType", "IStock"))
     End Sub
 
     <Test()> Public _

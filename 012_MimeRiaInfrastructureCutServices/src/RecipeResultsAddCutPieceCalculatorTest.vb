@@ -80,23 +80,23 @@ Imports MimeRia.Infrastructure.Interface
 
         Dim PrepulledPieceCollection As PrepulledPieceCollection = PrepulledPieceCollection.GetInstance()
 
-        _recipeResultsAddCutPieceCalculator.SetCollectionCanAddCutPiece(RecipeResultsCollection, PrepulledPieceCollection, 0, 100)
+        _recipeResultsAddCutPieceCalculator.SetCollectionCanAddCutPiece(RecipeResultsCollection, PrepulledPieceCollection, 0, 100, Nothing)
 
         Assert.IsTrue(CType(RecipeResultsCollection(1), RecipeResults).CanAddCutPiece)
 
 
         ' Each call overwrites the flag in both directions, True to False here and False to True
         ' below, so every assert checks only the call just before it.
-        _recipeResultsAddCutPieceCalculator.SetCollectionCanAddCutPiece(RecipeResultsCollection, PrepulledPieceCollection, 0, 800)
+        _recipeResultsAddCutPieceCalculator.SetCollectionCanAddCutPiece(RecipeResultsCollection, PrepulledPieceCollection, 0, 800, Nothing)
 
         Assert.IsFalse(CType(RecipeResultsCollection(1), RecipeResults).CanAddCutPiece)
 
-        _recipeResultsAddCutPieceCalculator.SetCollectionCanAddCutPiece(RecipeResultsCollection, PrepulledPieceCollection, 0, 400)
+        _recipeResultsAddCutPieceCalculator.SetCollectionCanAddCutPiece(RecipeResultsCollection, PrepulledPieceCollection, 0, 400, Nothing)
         Assert.IsFalse(CType(RecipeResultsCollection(1), RecipeResults).CanAddCutPiece)
 
         ' 800 fails with third argument 0 but is expected to pass with 1, so the third argument
         ' alone changes the result.
-        _recipeResultsAddCutPieceCalculator.SetCollectionCanAddCutPiece(RecipeResultsCollection, PrepulledPieceCollection, 1, 800)
+        _recipeResultsAddCutPieceCalculator.SetCollectionCanAddCutPiece(RecipeResultsCollection, PrepulledPieceCollection, 1, 800, Nothing)
         Assert.IsTrue(CType(RecipeResultsCollection(1), RecipeResults).CanAddCutPiece)
 
     End Sub

@@ -1,3 +1,4 @@
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("CutServices.Tests")>
 ''' <summary>
 ''' Work process prototype: a name plus scheduling and production ratings, each kept in its own
 ''' RatingsDictionary.

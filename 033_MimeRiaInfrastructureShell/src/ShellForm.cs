@@ -7,14 +7,11 @@ using Microsoft.Practices.CompositeUI;
 using Microsoft.Practices.CompositeUI.Commands;
 using Microsoft.Practices.CompositeUI.EventBroker;
 using Microsoft.Practices.CompositeUI.SmartParts;  
-using MimeRia.Infrastructure.Library.Operations;  
 using Microsoft.Practices.CompositeUI.Utility;
 using MimeRia.Infrastructure.Library.UI;
-using MimeRia.Infrastructure.Shell.Workspaces;
 using MimeRia.Infrastructure.JalriTo;
 using Microsoft.Practices.CompositeUI.WinForms;
 using Infragistics.Win.UltraWinExplorerBar;
-using MimeRia.Infrastructure.Shell.Presenters;
 using Microsoft.Practices.EnterpriseLibrary.ExceptionHandling;
 using System.Diagnostics;
 

@@ -1,0 +1,23 @@
+using System.Drawing;
+using System.Windows.Forms;
+
+namespace MimeRia.Infrastructure.Shell
+{
+    /// <summary>The start-up picture that Main shows on its own thread while the program starts.</summary>
+    public class Splash : Form
+    {
+        public Splash()
+        {
+            PictureBox picture = new PictureBox();
+            picture.Dock = DockStyle.Fill;
+            picture.SizeMode = PictureBoxSizeMode.StretchImage;
+            picture.Image = Properties.Resources.Splash;
+            this.Controls.Add(picture);
+            this.ClientSize = new Size(400, 250);
+            this.FormBorderStyle = FormBorderStyle.None;
+            this.StartPosition = FormStartPosition.CenterScreen;
+            this.TopMost = true;
+            this.Name = "Splash";
+        }
+    }
+}
