@@ -1,0 +1,147 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Runtime.ExceptionServices;
+using System.Security.Principal;
+using System.Threading;
+using System.Windows.Forms;
+using Microsoft.Practices.CompositeUI;
+using Microsoft.Practices.CompositeUI.WinForms;
+using MimeRia.Infrastructure.Interface;
+using MimeRia.Infrastructure.JalriTo;
+using MimeRia.Infrastructure.Library.Services;
+using MimeRia.Infrastructure.Module.Services;
+using MimeRia.Infrastructure.Module.UI;
+using MimeRia.Infrastructure.Shell;
+using Xunit;
+
+namespace Shell.Tests
+{
+    /// <summary>The start-up behind Main's expiry check: 014's login on its own form, then ShellApplication.Run.</summary>
+    [Collection("db")]
+    public class StartupTests
+    {
+        readonly List<string> messages = new List<string>();
+
+        // The login saves the user's settings under LocalApplicationData: keep them out of the home folder.
+        static StartupTests()
+        {
+            string home = Path.Combine(Path.GetTempPath(), "mimeria-shell-tests");
+            if (Directory.Exists(home)) Directory.Delete(home, true);
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", home);
+        }
+
+        [Fact]
+        public void LoginRefusesAWrongPasswordAsksAgainAndAcceptsTheAdministrator()
+        {
+            bool ok = false;
+            IPrincipal principal = null;
+            OnUiThread(new[] { "wrong", "Administrator" }, () => { ok = new bribeLioLoginService(new bribeLioConfigService()).Login(); principal = Thread.CurrentPrincipal; });
+            Assert.True(ok);
+            Assert.Equal(new[] { "Invalid Login" }, messages);
+            var identity = (bribeLioIdentity)principal.Identity;
+            Assert.Equal("Administrator", identity.DisplayName);
+            Assert.Matches(@"^1\|[1-9]\d*$", identity.Name);
+            Assert.NotEmpty(((IiLevelPrincipal)principal).UserPolicy.Rows);
+        }
+
+        [Fact]
+        public void LoginGivesUpAfterTheAllowedAttempts()
+        {
+            bool ok = true;
+            OnUiThread(new[] { "a", "b", "c" }, () => ok = new bribeLioLoginService(new bribeLioConfigService()).Login());
+            Assert.False(ok);
+            Assert.Equal(new[] { "Invalid Login", "Invalid Login", "Login Failed" }, messages);
+        }
+
+        [Fact]
+        public void AfterLoginTheMainWindowHasTheShellMenusAndTheSessionInItsStatusLine()
+        {
+            RunShell(app =>
+            {
+                ToolStripItemCollection menu = app.Shell.MainMenuStrip.Items;
+                Assert.Contains("Exit", SubItems(menu, "File"));
+                Assert.Subset(new HashSet<string>(SubItems(menu, "Help")), new HashSet<string> { "About", "View License" });
+                string status = app.Shell.Controls.OfType<StatusStrip>().Single().Items.Cast<ToolStripItem>().Single().Text;
+                Assert.Matches(@"^Current User: Administrator  Session ID:[1-9]\d*$", status);
+                app.Shell.Close();
+            });
+            Assert.Empty(messages);
+        }
+
+        [Fact]
+        public void FileExitReleasesTheSessionsLocks()
+        {
+            string session = null;
+            RunShell(app =>
+            {
+                Util.GetUserId(out session);
+                Assert.True(LockFactory.GetLockMgr(LockFactory.OptiFabLockMgr, Config.Dsn).GetLock(LockResource.MaterialList, 4711).Success);
+                app.RootWorkItem.Commands["FileExit"].Execute();
+            });
+            DataManager dm = new DataManager(Config.Dsn);
+            dm.QueryCriteria.And(JoinPath.Lock.Columns.SessionID, session);
+            Assert.Empty(dm.GetLockCollection());
+        }
+
+        static string[] SubItems(ToolStripItemCollection menu, string text)
+        {
+            return ((ToolStripMenuItem)menu.Cast<ToolStripItem>().Single(i => i.Text == text)).DropDownItems.Cast<ToolStripItem>().Select(i => i.Text).ToArray();
+        }
+
+        /// <summary>Runs the shell's start-up (ShellApplication.Run), logs in as the Administrator and hands the shown main window on.</summary>
+        void RunShell(Action<FormShellApplication<WorkItem, ShellForm>> whenShown)
+        {
+            var app = (FormShellApplication<WorkItem, ShellForm>)Activator.CreateInstance(typeof(ShellForm).Assembly.GetType("MimeRia.Infrastructure.Shell.ShellApplication"), true);
+            OnUiThread(new[] { "Administrator" }, app.Run, () => whenShown(app));
+        }
+
+        /// <summary>
+        /// Runs body on a UI thread whose timer plays the user: it types the next password into the login form and presses
+        /// Login, notes and closes message boxes, and calls whenShown once the main window is up.
+        /// </summary>
+        void OnUiThread(string[] passwords, Action body, Action whenShown = null)
+        {
+            var typed = new Queue<string>(passwords);
+            Exception error = null;
+            var thread = new Thread(() =>
+            {
+                var timer = new System.Windows.Forms.Timer { Interval = 100 };
+                timer.Tick += (s, e) =>
+                {
+                    foreach (Form form in Application.OpenForms.Cast<Form>().ToArray())
+                        if (form is frmLogin && form.Visible && typed.Count > 0)
+                        {
+                            form.Controls["txtUserName"].Text = "Administrator";
+                            form.Controls["txtPassword"].Text = typed.Dequeue();
+                            form.AcceptButton.PerformClick();
+                        }
+                        else if (form.Modal && !(form is frmLogin) && form.Visible)
+                        {
+                            messages.Add(form.Text);
+                            form.Close();
+                        }
+                        else if (form is ShellForm && form.Visible && whenShown != null)
+                        {
+                            Action shown = whenShown;
+                            whenShown = null;
+                            try { shown(); }
+                            catch (Exception ex) { error = ex; form.Close(); }
+                        }
+                };
+                timer.Start();
+                try { body(); }
+                catch (Exception ex) { error = error ?? ex; }
+                timer.Dispose();
+            });
+            thread.IsBackground = true;
+            thread.SetApartmentState(ApartmentState.STA);
+            thread.Start();
+            bool ended = thread.Join(60000);
+            if (error != null)
+                ExceptionDispatchInfo.Capture(error).Throw();
+            Assert.True(ended, "The start-up did not end.");
+        }
+    }
+}
