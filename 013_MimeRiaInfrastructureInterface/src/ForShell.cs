@@ -12,7 +12,7 @@ namespace MimeRia.Infrastructure.Interface.Constants
 
 namespace MimeRia.Infrastructure.Interface.Services
 {
-    public interface IiLevelMessageBoxService
+    public partial interface IiLevelMessageBoxService
     {
         DialogResult ShowDialog(string message);
         DialogResult ShowDialog(string message, DisplayOption option);
@@ -58,7 +58,7 @@ namespace MimeRia.Infrastructure.Interface.Services
         void CloseLoadingScreen(Guid loadingGuid);
     }
 
-    public interface IiLevelValidationService
+    public partial interface IiLevelValidationService
     {
         bool Validate(string value, string validationId, string fieldName);
     }
@@ -108,7 +108,7 @@ namespace MimeRia.Infrastructure.Interface
     }
 
     /// <summary>The root work item service: the program's services, found through the work item chain.</summary>
-    public class bribeLioWorkItem : WorkItem
+    public partial class bribeLioWorkItem : WorkItem
     {
         public IiLevelShellService ShellService { get { return Services.Get<IiLevelShellService>(); } }
         public IiLevelMessageBoxService MessageBoxService { get { return Services.Get<IiLevelMessageBoxService>(); } }

@@ -9,7 +9,7 @@ namespace MimeRia.Infrastructure.Interface
     /// </summary>
     [Serializable]
     [XmlType(TypeName = "ValidationType")]
-    public class ValidationType
+    public partial class ValidationType
     {
         [XmlAttribute("ID", Form = System.Xml.Schema.XmlSchemaForm.Unqualified, DataType = "string")]
         [EditorBrowsable(EditorBrowsableState.Advanced)]

@@ -1765,6 +1765,8 @@ namespace MimeRia.Infrastructure.JalriTo {
             dataTable575.Columns["Initials"].AllowDBNull = true;
             dataTable575.Columns["Initials"].ReadOnly = false;
             dataTable575.Columns["Initials"].MaxLength = 50;
+            dataTable575.Columns.Add("UserConfig", typeof(string));
+            dataTable575.Columns["UserConfig"].AllowDBNull = true;
             DataTable dataTable588 = dataTable575;
             dataTable588.PrimaryKey = new DataColumn[] {
                     dataTable575.Columns["UserID"]};

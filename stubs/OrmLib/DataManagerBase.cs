@@ -58,13 +58,19 @@ namespace OrmLib
 			Query q = new Query();
 			Dictionary<string, Relation> joins = new Dictionary<string, Relation>();
 			string where = QueryCriteria.ToSql(this, q.Parameters, joins);
-			string[] criteriaJoins = joins.Keys.ToArray();
+			List<string> criteriaJoins = joins.Keys.ToList();
 			List<string> fetched = new List<string>();
 			foreach (FetchPathRelation path in relations ?? new FetchPathRelation[0])
 				foreach (Relation r in path.RelationList)
 				{
 					if (!joins.ContainsKey(r.ToAlias)) joins[r.ToAlias] = r;
 					if (!fetched.Contains(r.ToAlias)) fetched.Add(r.ToAlias);
+					// A criterion on a fetched table named by its own root path joins that table under its name.
+					if (where != null && r.ToTable != entityName && !joins.ContainsKey(r.ToTable) && where.Contains("[" + r.ToTable + "]."))
+					{
+						joins[r.ToTable] = new Relation(r.ParentTable, r.ParentColumn, r.ChildTable, r.ChildColumn, r.FromAlias, r.ToTable, r.ToParent);
+						criteriaJoins.Add(r.ToTable);
+					}
 				}
 			q.Parts.Add(new KeyValuePair<string, string>(entityName, Select(entityName, entityName, joins, criteriaJoins, where)));
 			foreach (string alias in fetched)
@@ -74,9 +80,9 @@ namespace OrmLib
 			return q.Sql;
 		}
 
-		static string Select(string entity, string alias, Dictionary<string, Relation> joins, string[] criteriaJoins, string where)
+		static string Select(string entity, string alias, Dictionary<string, Relation> joins, List<string> criteriaJoins, string where)
 		{
-			StringBuilder sql = new StringBuilder("SELECT [" + alias + "].* FROM [" + entity + "] [" + entity + "]");
+			StringBuilder sql = new StringBuilder("SELECT DISTINCT [" + alias + "].* FROM [" + entity + "] [" + entity + "]");
 			List<string> done = new List<string> { entity };
 			// The joins of the criteria, then the target's own chain.
 			foreach (string a in criteriaJoins.Concat(new[] { alias }))

@@ -5,7 +5,7 @@ namespace MimeRia.Infrastructure.Interface.Services
     /// <summary>
     /// The cut configuration being edited: each setting's value and default by its key.
     /// </summary>
-    public interface RenvoRaConfigService
+    public partial interface RenvoRaConfigService
     {
         CutConfigValue GetConfigValue(string name);
     }

@@ -106,7 +106,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.InventoryManager
             dbManager.QueryCriteria.Clear();
 
             //only need the schedulable locations
-            dbManager.QueryCriteria.And(JoinPath.Location.Columns.PropertyLocation, "%SCHE%", MatchType.Like);
+            dbManager.QueryCriteria.And(JoinPath.Location.Columns.PropertyLocation, "%SCHE%", MatchType.NotLike);
 
             LocationCollection lCol = dbManager.GetLocationCollection(FetchPath.Location);
 

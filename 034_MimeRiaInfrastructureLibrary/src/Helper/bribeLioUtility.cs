@@ -18,7 +18,7 @@ namespace MimeRia.Infrastructure.Library.Helper
         public bool IsRememberPasswordChecked { get; set; }
     }
 
-    public static class bribeLioUtility
+    public static partial class bribeLioUtility
     {
         private static bribeLioWorkItem levelWorkItem;
 

@@ -14,7 +14,7 @@ namespace MimeRia.Infrastructure.Library.Services
     /// parameter; the message's Title and Type serve when the caller gives no title or kind). A
     /// Yes/No box answers OK for Yes and Cancel for No; a ShowOnce text is shown once a run.
     /// </summary>
-    public class bribeLioMessageBoxService : IiLevelMessageBoxService
+    public partial class bribeLioMessageBoxService : IiLevelMessageBoxService
     {
         private readonly IiLevelConfigService configService;
         private readonly List<string> shownOnce = new List<string>();

@@ -97,7 +97,12 @@ namespace MimeRia.Infrastructure.Library.Services
         {
             foreach (Built b in built)
                 if (Is(b.Element.UIElementType, type) && Array.IndexOf(names, b.Element.Name) >= 0 && !(b.Item is ToolStripSeparator))
+                {
+                    // An enabled element fires its command, so the command is enabled with it.
+                    if (enabled && !string.IsNullOrEmpty(b.Element.CommandName))
+                        rootWorkItem.Commands[b.Element.CommandName].Status = Microsoft.Practices.CompositeUI.Commands.CommandStatus.Enabled;
                     b.Item.Enabled = enabled;
+                }
         }
 
         public void EnableUIElementsForCommandNames(params string[] commandNames) { SetCommands(commandNames, true); }
@@ -190,7 +195,7 @@ namespace MimeRia.Infrastructure.Library.Services
                 if (g.Name == groupName)
                     group = g;
             WorkItem workItem = workItemName == null ? rootWorkItem : bribeLioRegisterService.FindWorkItem(rootWorkItem, workItemName);
-            object smartPart = FindSmartPart(workItem, smartPartName);
+            object smartPart = FindSmartPart(workItem, smartPartName) ?? FindSmartPart(rootWorkItem.Services.Get<bribeLioWorkItem>(), smartPartName);
             IWorkspace workspace = rootWorkItem.Workspaces[WorkspaceNames.LeftWorkspace];
             workspace.SmartPartActivated += delegate(object sender, WorkspaceEventArgs e)
             {

@@ -12,7 +12,7 @@ namespace MimeRia.Infrastructure.Library.Services
     /// Checks a value against a rule of the config's ValidationRules (by ID); a value that fails
     /// shows the rule's message, with the field name as {0}, and answers false.
     /// </summary>
-    public class bribeLioValidationService : IiLevelValidationService
+    public partial class bribeLioValidationService : IiLevelValidationService
     {
         private readonly IiLevelConfigService configService;
         private readonly IiLevelMessageBoxService messageBoxService;

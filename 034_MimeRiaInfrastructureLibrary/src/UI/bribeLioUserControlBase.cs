@@ -5,7 +5,7 @@ using MimeRia.Infrastructure.Interface;
 namespace MimeRia.Infrastructure.Library.UI
 {
     /// <summary>Base of the program's views: the root work item service is injected when the view is built into a work item.</summary>
-    public class bribeLioUserControlBase : UserControl
+    public partial class bribeLioUserControlBase : UserControl
     {
         [ServiceDependency]
         public bribeLioWorkItem bribeLioWorkItem { get; set; }

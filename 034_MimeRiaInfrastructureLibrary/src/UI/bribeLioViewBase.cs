@@ -5,7 +5,7 @@ using MimeRia.Infrastructure.Interface;
 namespace MimeRia.Infrastructure.Library.UI
 {
     /// <summary>Base of the program's forms: the root work item service is injected when the form is built into a work item.</summary>
-    public class bribeLioViewBase : Form
+    public partial class bribeLioViewBase : Form
     {
         [ServiceDependency]
         public bribeLioWorkItem bribeLioWorkItem { get; set; }

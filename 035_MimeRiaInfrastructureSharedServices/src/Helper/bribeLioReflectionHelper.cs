@@ -6,7 +6,7 @@ namespace MimeRia.Infrastructure.bribeLioSharedServices.Helper
     /// <summary>
     /// Reads properties and attributes by name through reflection.
     /// </summary>
-    public static class bribeLioReflectionHelper
+    public static partial class bribeLioReflectionHelper
     {
         public static object GetPropertyValue(object obj, string propertyName)
         {

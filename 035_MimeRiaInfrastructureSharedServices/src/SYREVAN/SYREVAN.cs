@@ -9,7 +9,7 @@ namespace MimeRia.Infrastructure.bribeLioSharedServices.SYREVAN
     /// the items were declared.
     /// </summary>
     [Serializable]
-    public abstract class ISFT
+    public abstract partial class ISFT
     {
         public abstract string Name { get; }
         public abstract string Description { get; }

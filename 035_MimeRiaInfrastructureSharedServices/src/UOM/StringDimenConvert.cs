@@ -6,7 +6,7 @@ namespace MimeRia.Infrastructure.bribeLioSharedServices.UOM
     /// <summary>
     /// Reads and writes lengths as feet, inches and sixteenths: 5' 3 7/16" is 63.4375 inches.
     /// </summary>
-    public class StringDimenConvert
+    public partial class StringDimenConvert
     {
         private static readonly StringDimenConvert instance = new StringDimenConvert();
 

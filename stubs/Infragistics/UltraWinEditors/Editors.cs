@@ -243,7 +243,7 @@ namespace Infragistics.Win.UltraWinEditors
 
     public class UltraDateTimeEditor : UltraControlBase
     {
-        readonly DateTimePicker box = new DateTimePicker { Format = DateTimePickerFormat.Short, ShowCheckBox = false };
+        readonly DateTimePicker box = new DateTimePicker { Format = DateTimePickerFormat.Short, ShowCheckBox = false, Value = DateTime.Today };
         public UltraDateTimeEditor()
         {
             Host(box);
