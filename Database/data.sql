@@ -25,3 +25,14 @@ INSERT INTO [WorkflowJobGroupToJobLocationAssignment]([WorkflowJobGroupID],[JobL
 INSERT INTO [ProcessGroup]([ProcessGroupID],[ProcessGroupName]) VALUES(1,'Design'),(2,'Production'),(3,'Shipping');
 INSERT INTO [Process]([ProcessID],[ProcessName]) VALUES(1,'Design'),(2,'Cutting'),(3,'Assembly'),(4,'Delivery');
 INSERT INTO [ProcessGroupToProcessAssignment]([ProcessGroupID],[ProcessID]) VALUES(1,1),(2,2),(2,3),(3,4);
+-- Product groupings and the products whose dimension and blocking-panel option the cut-config dialog edits by ID (016)
+INSERT OR IGNORE INTO [ProductGrouping]([ProductGroupingID],[GroupingName],[IsCustom],[Dimension],[BlockingPanelOptions],[DefaultDimension],[DefaultBlockingPanelOptions]) VALUES(0,'Other',0,'Rectangle',0,'Rectangle',0),(100,'TJI Joist',0,'TJIJoist',0,'TJIJoist',0),(200,'Microllam LVL',0,'Rectangle',0,'Rectangle',0),(300,'Parallam PSL',0,'Rectangle',0,'Rectangle',0),(400,'TimberStrand LSL',0,'Rectangle',0,'Rectangle',0),(500,'TJ Rim',0,'Rectangle',0,'Rectangle',0);
+INSERT OR IGNORE INTO [TJProduct]([ProductID],[ProductLabel],[Series],[ProductGroupingID]) VALUES(1011,'TJI Joist','TJI',100),(1074,'Microllam LVL','LVL',200),(1385,'Parallam PSL','PSL',300),(1371,'TimberStrand LSL','LSL',400),(1715,'TJ Rim','TJ Rim',500),(4001,'Other','Other',0);
+-- The job types that the code names by value (Util.defaultWorkflowTypeName, Configs.DefaultJobType): Floor / Estimated Job Pack and, for every job group, Cut Only, each with a workflow of the seeded processes
+INSERT INTO [WorkflowJobType]([WorkflowJobTypeID],[WorkflowJobTypeName]) VALUES(1,'Estimated Job Pack'),(2,'Cut Only');
+INSERT INTO [Workflow]([WorkflowID],[WorkflowDescription]) VALUES(1,'Floor Estimated Job Pack');
+INSERT INTO [Workflow]([WorkflowID],[WorkflowDescription]) SELECT 1+[WorkflowJobGroupID],[WorkflowJobGroupName]||' Cut Only' FROM [WorkflowJobGroup];
+INSERT INTO [WorkflowJobGroupToWorkflowJobTypeAssignment]([WorkflowJobGroupID],[WorkflowJobTypeID],[WorkflowID]) SELECT [WorkflowJobGroupID],1,1 FROM [WorkflowJobGroup] WHERE [WorkflowJobGroupName]='Floor';
+INSERT INTO [WorkflowJobGroupToWorkflowJobTypeAssignment]([WorkflowJobGroupID],[WorkflowJobTypeID],[WorkflowID]) SELECT [WorkflowJobGroupID],2,1+[WorkflowJobGroupID] FROM [WorkflowJobGroup];
+INSERT INTO [ProcessToWorkflowAssignment]([WorkflowID],[StartingProcessStatusID],[ProcessGroupToProcessAssignmentID],[ProcessDuration],[IsActive]) SELECT 1,1,[ProcessGroupToProcessAssignmentID],1,1 FROM [ProcessGroupToProcessAssignment] ORDER BY [ProcessGroupToProcessAssignmentID];
+INSERT INTO [ProcessToWorkflowAssignment]([WorkflowID],[StartingProcessStatusID],[ProcessGroupToProcessAssignmentID],[ProcessDuration],[IsActive]) SELECT w.[WorkflowID],1,a.[ProcessGroupToProcessAssignmentID],1,1 FROM [Workflow] w,[ProcessGroupToProcessAssignment] a WHERE w.[WorkflowID]>1 AND a.[ProcessGroupID]=2 AND a.[ProcessID]=2;

@@ -48,7 +48,7 @@ namespace MimeRia.Infrastructure.Interface
     }
 
     /// <summary>Base of the presenters: the view it drives and the root work item service, injected when built.</summary>
-    public abstract class bribeLioPresenterBase<TView> : IDisposable
+    public abstract partial class bribeLioPresenterBase<TView> : IDisposable
     {
         private TView view;
 

@@ -1375,6 +1375,7 @@ namespace MimeRia.Infrastructure.JalriTo {
             dataTable448.Columns["UserValue"].AllowDBNull = true;
             dataTable448.Columns["UserValue"].ReadOnly = false;
             dataTable448.Columns.Add("BlockingPanelOptions", typeof(bool));
+            dataTable448.Columns.Add("SeriesStatusID", typeof(int));
             dataTable448.Columns["BlockingPanelOptions"].AllowDBNull = true;
             dataTable448.Columns["BlockingPanelOptions"].ReadOnly = false;
             DataTable dataTable457 = dataTable448;

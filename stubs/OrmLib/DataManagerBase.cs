@@ -72,6 +72,15 @@ namespace OrmLib
 						criteriaJoins.Add(r.ToTable);
 					}
 				}
+			// A criterion on another table's column that is the entity's key (an assignment's RoleID when a Role is read) joins that table on it.
+			DataColumn[] pk = DataSet.Tables[entityName]?.PrimaryKey;
+			if (where != null && pk != null && pk.Length == 1)
+				foreach (string table in DataSet.Tables.Cast<DataTable>().Select(t => t.TableName).ToArray())
+					if (table != entityName && !joins.ContainsKey(table) && where.Contains("[" + table + "].[" + pk[0].ColumnName + "]"))
+					{
+						joins[table] = new Relation(entityName, pk[0].ColumnName, table, pk[0].ColumnName, entityName, table, false);
+						criteriaJoins.Add(table);
+					}
 			q.Parts.Add(new KeyValuePair<string, string>(entityName, Select(entityName, entityName, joins, criteriaJoins, where)));
 			foreach (string alias in fetched)
 				q.Parts.Add(new KeyValuePair<string, string>(joins[alias].ToTable, Select(entityName, alias, joins, criteriaJoins, where)));

@@ -43,18 +43,18 @@ namespace DataLayer.Tests
         public void WorkflowIsFoundByGroupAndTypeNamesThroughJoinPaths()
         {
             DataManager dm = new DataManager(Config.Dsn);
-            dm.QueryCriteria.And(JoinPath.WorkflowJobGroup.Columns.WorkflowJobGroupName, Util.defaultWorkflowGroupName);
+            dm.QueryCriteria.And(JoinPath.WorkflowJobGroup.Columns.WorkflowJobGroupName, "Roof");
             Workflow wf = dm.NewWorkflow();
-            wf.WorkflowDescription = "Floor/Estimated Job Pack";
-            var assignment = dm.NewWorkflowJobGroupToWorkflowJobTypeAssignment(dm.GetWorkflowJobGroup(), dm.NewWorkflowJobType(Util.defaultWorkflowTypeName), wf);
+            wf.WorkflowDescription = "Roof/Panel Pack";
+            var assignment = dm.NewWorkflowJobGroupToWorkflowJobTypeAssignment(dm.GetWorkflowJobGroup(), dm.NewWorkflowJobType("Panel Pack"), wf);
             dm.QueryCriteria.Clear();
             dm.QueryCriteria.And(JoinPath.ProcessGroupToProcessAssignment.Columns.ProcessID, 2);
             dm.NewProcessToWorkflowAssignment(1, dm.GetProcessGroupToProcessAssignment(), Util.GetProcessStatusById("1", dm), wf).IsActive = true;
             dm.CommitAll();
 
-            var found = Util.GetWorkflowAssignmentByName(new DataManager(Config.Dsn), Util.defaultWorkflowGroupName, Util.defaultWorkflowTypeName);
+            var found = Util.GetWorkflowAssignmentByName(new DataManager(Config.Dsn), "Roof", "Panel Pack");
             Assert.Equal(assignment.WorkflowJobGroupToWorkflowJobTypeAssignmentID, found.WorkflowJobGroupToWorkflowJobTypeAssignmentID);
-            Assert.Null(Util.GetWorkflowAssignmentByName(new DataManager(Config.Dsn), "Wall", Util.defaultWorkflowTypeName));
+            Assert.Null(Util.GetWorkflowAssignmentByName(new DataManager(Config.Dsn), "Wall", "Panel Pack"));
         }
 
         [Fact]

@@ -1,0 +1,33 @@
+using System;
+using System.Globalization;
+
+namespace MimeRia.Infrastructure.bribeLioSharedServices.UOM
+{
+    public partial class StringDimenConvert
+    {
+        /// <summary>A PMD/MLX length "feet inches sixteenths" (e.g. 12 4 8, from 12-4-8) as inches: 148.5.</summary>
+        public string ParseFootInchSixTeenthsToInches_FromPMD(string length, string defaultUOM)
+        {
+            string[] parts = length.Split((char[])null, StringSplitOptions.RemoveEmptyEntries);
+            double inches = 0, scale = 12;
+            foreach (string part in parts)
+            {
+                inches += double.Parse(part, NumberStyles.Float, CultureInfo.CurrentCulture) * scale;
+                scale = scale == 12 ? 1 : 1.0 / 16;
+            }
+            return inches.ToString();
+        }
+    }
+}
+
+namespace MimeRia.Infrastructure.bribeLioSharedServices.UOM
+{
+    public partial class StringDimenConvert
+    {
+        /// <summary>A job's length in millimetres as feet, inches and sixteenths.</summary>
+        public string GetLinealFeetForJob(double millimetres)
+        {
+            return GetLinealFeet(millimetres);
+        }
+    }
+}
