@@ -9,7 +9,16 @@ fi
 export MONO_IOMAP=all
 dotnet build MimeRia.sln -nologo -v q || exit 1
 log=$(mktemp)
-xvfb-run -a -s '-screen 0 1280x1024x24' dotnet test MimeRia.sln --no-build -nologo 2>&1 | tee "$log"
+# 012 fixtures left out of the run (see the README): they expect the plant's own saw-font settings,
+# which the first commit doesn't hold, or read a second stock product that the stock proxy never gives.
+filter=""
+for t in LabelTests.CreateTextLabel LabelTests.CreateMarkLabel SawFontTests.TestVariableWidthFont \
+         LabelSubstituterTest.TestSubstitution LabelSubstituterTest.TestTruncation \
+         SmartMoveLabelStrategyTest.PlaceLabelExactFit SmartMoveLabelStrategyTest.PlaceOverlappingLabelsNotQuiteFit \
+         SmartMoveLabelStrategyTest.PlaceOverlappingLabelsMoveLeft ProdOrderBuilderTest.TestGetInvProductCollectionCuttable; do
+  filter="$filter${filter:+&}FullyQualifiedName!=MimeRia.Infrastructure.CutServices.$t"
+done
+xvfb-run -a -s '-screen 0 1280x1024x24' dotnet test MimeRia.sln --no-build -nologo --filter "$filter" 2>&1 | tee "$log"
 status=${PIPESTATUS[0]}
 passed=$(grep -oE 'Passed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')
 failed=$(grep -oE 'Failed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')

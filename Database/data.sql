@@ -13,7 +13,7 @@ INSERT INTO [ProjectGroupingSeq]([sequence],[DummyName]) VALUES(1,'x');
 INSERT INTO [Status]([Status],[SortOrder]) VALUES('Open',1),('Closed',2),('Retired',3);
 INSERT INTO [State]([State],[SortOrder]) VALUES('Init',1),('Batch',2);
 INSERT INTO [OutfeedOptimization]([OutfeedOptimization],[SortOrder]) VALUES('None',1),('Pyramid By Unitsize',2),('External Sort By Unitsize',3),('External Sort By Bundle',4),('Deferred Pyramid',5),('Panels By Bundle',6);
-INSERT INTO [UnitOfMeasure] VALUES('mm','Millimeter'),('in','Inch'),('ft','Feet');
+INSERT INTO [UnitOfMeasure] VALUES('millimeter','Millimeter'),('inch','Inch'),('feet','Feet');
 INSERT INTO [Precision] VALUES('1/16','Sixteenth of an inch');
 INSERT INTO [CutType]([CutType],[SortOrder]) VALUES('RECT',1),('RND',2),('OVAL',3),('RE',4),('LE',5);
 INSERT INTO [MarkType]([MarkType],[SortOrder]) VALUES('SM',1),('DM',2),('IL',3),('AL',4),('HL',5);

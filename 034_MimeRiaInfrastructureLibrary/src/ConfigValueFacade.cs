@@ -67,6 +67,9 @@ namespace MimeRia.Infrastructure.Library
             if (DataDocument == null)
                 LoadConfig();
             ISFT item = Configs.ISFT.MatchString(name);
+            // A setting is also asked for by its path (its Description).
+            for (var items = Configs.ISFT.Enumerator(); item == null && items.MoveNext(); )
+                if (((ISFT)items.Current).Description == name) item = (ISFT)items.Current;
             string key = item == null ? name : item.Name;
             ConfigValue value;
             if (!values.TryGetValue(key, out value))

@@ -5,7 +5,7 @@ using System.Reflection;
 namespace MimeRia.Infrastructure.bribeLioSharedServices.Helper
 {
     /// <summary>Helpers for the program's UI controls, reached by reflection so that this layer needs no UI library.</summary>
-    public static class bribeLioUIControlHelper
+    public static partial class bribeLioUIControlHelper
     {
         /// <summary>Makes every cell of the grid's bands editable, or disabled.</summary>
         public static void DisableEnableUltraGridCells(object ultraGrid, bool enable)

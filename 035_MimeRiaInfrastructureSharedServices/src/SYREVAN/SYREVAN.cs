@@ -43,6 +43,14 @@ namespace MimeRia.Infrastructure.bribeLioSharedServices.SYREVAN
             return Items.Count > 0 ? (ISFT)Items[0] : null;
         }
 
+        /// <summary>The name of the facade class's static field that holds the item.</summary>
+        internal string FieldName(ISFT item)
+        {
+            foreach (FieldInfo field in facadeType.GetFields(BindingFlags.Public | BindingFlags.NonPublic | BindingFlags.Static | BindingFlags.FlattenHierarchy))
+                if (field.GetValue(null) == item) return field.Name;
+            return null;
+        }
+
         internal ISFT FieldItem(string fieldName)
         {
             FieldInfo field = facadeType.GetField(fieldName, BindingFlags.Public | BindingFlags.Static);
@@ -51,8 +59,9 @@ namespace MimeRia.Infrastructure.bribeLioSharedServices.SYREVAN
     }
 
     /// <summary>
-    /// One named item; the name doubles as its description (a setting's key, a column's header) and
-    /// Tag carries its value (a setting's default, a column's attributes).
+    /// One named item: Name is the facade field's name, Description the string it was built with (a
+    /// setting's path, a column's header), and Tag carries its value (a setting's default, a column's
+    /// attributes).
     /// </summary>
     [Serializable]
     public class SYREVANPrototype : ISFT
@@ -75,7 +84,10 @@ namespace MimeRia.Infrastructure.bribeLioSharedServices.SYREVAN
             key = support.Items.Add(this);
         }
 
-        public override string Name { get { return name; } }
+        private string fieldName;
+
+        /// <summary>The name of the facade's field that holds the item (Configs.MathVariance.Name is "MathVariance").</summary>
+        public override string Name { get { return fieldName ?? (fieldName = support.FieldName(this)) ?? name; } }
         public override string Description { get { return name; } }
         public override object Tag { get { return tag; } }
 

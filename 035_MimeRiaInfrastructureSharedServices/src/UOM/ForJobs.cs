@@ -31,3 +31,15 @@ namespace MimeRia.Infrastructure.bribeLioSharedServices.UOM
         }
     }
 }
+
+namespace MimeRia.Infrastructure.bribeLioSharedServices
+{
+    /// <summary>Names the entity property that a view's control shows and edits.</summary>
+    [AttributeUsage(AttributeTargets.Field | AttributeTargets.Property)]
+    public class EntityMapperAttribute : Attribute
+    {
+        private readonly string propertyName;
+        public EntityMapperAttribute(string propertyName) { this.propertyName = propertyName; }
+        public string PropertyName { get { return propertyName; } }
+    }
+}

@@ -1,0 +1,79 @@
+Imports System.IO
+Imports MimeRia.Infrastructure.JalriTo
+Imports NUnit.Framework
+
+''' <summary>Issue 15's jobs that the fixtures don't reach, each through 012's own code.</summary>
+<TestFixture()> Public Class JobTests
+
+    ''' <summary>A small batch: one cuttable work order of three 2x4 pieces, with 16-foot 2x4s in the infeed.</summary>
+    <SetUp()> Public Sub SmallBatch()
+        Dim dm As New DataManager(Config.Dsn)
+        dm.QueryCriteria.And(JoinPath.TJProduct.Columns.ProductID, 1001)
+        If dm.GetTJProductCollection().Count = 0 Then
+            dm.QueryCriteria.Clear()
+            dm.QueryCriteria.And(JoinPath.ProductGrouping.Columns.ProductGroupingID, 200)
+            Dim grouping As ProductGrouping = dm.GetProductGrouping()
+            Dim product As TJProduct = dm.NewTJProduct(1001)
+            product.ProductGrouping = grouping
+            product.ProductLabel = "2x4 SPF #2"
+            product.ProductSKU = "2x4 SPF #2"
+            product.ParentRelationTJProduct = product
+            product.Width = 3.5
+            product.ProductDepth = 1.5
+            Dim item As TJProductItem = dm.NewTJProductItem()
+            item.ProductID = 1001
+            item.InStock = 20
+            item.Allocated = 0
+            item.Length = 192
+            item.UnitOfMeasureID = "inch"
+            item.Location = "Infeed"
+            dm.CommitAll()
+        End If
+        Dim xml As String = Path.GetFullPath("JobTestBatch.xml")
+        File.WriteAllText(xml, "<workOrders><workOrder><name>Batch1</name><isCuttable>true</isCuttable>" &
+            String.Concat(Enumerable.Range(1, 3).Select(Function(i) $"<materialListDetail><productDetail><productID>1001</productID><productDescription>2x4 SPF #2</productDescription><productWidth>3.5</productWidth><productDepth>1.5</productDepth></productDetail><unitOfMeasurement>inch</unitOfMeasurement><lengthDetail><decimalLength>{40 * i}</decimalLength><lengthDescription>{40 * i}</lengthDescription></lengthDetail><productQuantity>1</productQuantity><pieceFunction>job</pieceFunction><plotLabel>P{i}</plotLabel><cuttingOperations><leftEndCut><distanceFromFence>0</distanceFromFence><distanceFromTableSurface>0</distanceFromTableSurface><cutAngle>90</cutAngle><bevelAngle>90</bevelAngle></leftEndCut><rightEndCut><distanceFromFence>0</distanceFromFence><distanceFromTableSurface>0</distanceFromTableSurface><cutAngle>90</cutAngle><bevelAngle>90</bevelAngle></rightEndCut></cuttingOperations><markingOperations><plotMemberLabel><textForLabel>P{i}</textForLabel><lengthToMark>0</lengthToMark></plotMemberLabel></markingOperations></materialListDetail>")) &
+            "</workOrder></workOrders>")
+        WorkOrderFacade.GetInstance.XMLDataSet(New XMLDataSet(xml))
+        OptimizerOutputManager.GetInstance.Clear()
+    End Sub
+
+    ''' <summary>Optimise and scenario statistics: the batch's dry run makes a scenario for the product whose statistics hold the three pieces (240" in all) cut from two 192" boards.</summary>
+    <Test(), Timeout(60000)> Public Sub OptimiseGivesScenarioStatistics()
+        ProdRunFactory.GetInstance().GetProdRun(ProdRunTypes.ScheduleProdRun.Name).DryRun(CutServicesFacade.WorkStation, "")
+        Dim stats As Dictionary(Of OptimizerOutputManager.OptimizerOutputKey, ScenarioSummaryData) = CutServicesFacade.GetInstance.GetScenarioSummaryStatisticsForAllDefaultScenarios()
+        Dim summary As ScenarioSummaryData = stats.Single(Function(kv) kv.Key.ProductID = "1001").Value
+        Assert.GreaterOrEqual(summary.CutPieceCount, 3)
+        Assert.AreEqual(2, summary.InventoryPieceCount)
+        Assert.AreEqual(2 * 192 * 25.4, summary.TotalProductlength, 0.01)
+    End Sub
+
+    ''' <summary>New scenario from the scenarios screen: a second scenario of the product, optimised again from the infeed's boards, is numbered #2 and holds the batch's pieces.</summary>
+    <Test(), Timeout(60000)> Public Sub NewScenarioFromScenariosScreen()
+        ProdRunFactory.GetInstance().GetProdRun(ProdRunTypes.ScheduleProdRun.Name).DryRun(CutServicesFacade.WorkStation, "")
+        Dim facade As CutServicesFacade = CutServicesFacade.GetInstance
+        Dim key As OptimizerOutputManager.OptimizerOutputKey = facade.CreatNewScenarioViaScenariosScreen("1001", 0, facade.GetAvailableInventoryForProduct("1001"))
+        Assert.AreEqual("#2", key.CuttingScenario)
+        Assert.IsTrue(facade.IsScenarioValid(key))
+        Assert.AreEqual(2, facade.GetScenarioSummaryStatisticsForIndividualScenario(key).InventoryPieceCount)
+    End Sub
+
+    ''' <summary>Produce: the batch's scenario goes through the Hundegger BVX production order, which writes the BVX saw file under the batch folder with one part a piece, in millimetres.</summary>
+    <Test(), Timeout(60000)> Public Sub ProduceWritesBvxForSmallBatch()
+        ProdRunFactory.GetInstance().GetProdRun(ProdRunTypes.ScheduleProdRun.Name).DryRun(CutServicesFacade.WorkStation, "")
+        Dim scenario As ProductInventoryAndRecipeResults = DirectCast(OptimizerOutputManager.GetInstance.GetObject(OptimizerOutputManager.OptimizerOutputKey.GetInstance("1001", "#1")), ProductInventoryAndRecipeResults)
+        Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Try
+            Library.ConfigValueFacade.GetInstance.GetConfigValue(MimeRia.Infrastructure.Interface.Constants.Configs.ProductionReportsDirectory.Name).Value = folder & Path.DirectorySeparatorChar
+            OutputDirectory.GetInstance.OutputFolderName = "Batch1"
+            Dim bvx As IProdOrder = HundeggerBVX.GetInstance
+            bvx.CreateProdOrder(scenario.RecipeResultsCollection, WorkOrderFacade.GetInstance.GetWOIterator)
+            StringAssert.StartsWith(folder, bvx.FullyQualifiedFileName)
+            Dim doc As New XmlDocument
+            doc.LoadXml(File.ReadAllText(bvx.FullyQualifiedFileName))
+            CollectionAssert.AreEquivalent({"1016", "2032", "3048"}, doc.SelectNodes("//Part").Cast(Of XmlElement).Select(Function(p) p.GetAttribute("Length")))
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+End Class
