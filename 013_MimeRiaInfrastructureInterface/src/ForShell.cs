@@ -63,7 +63,7 @@ namespace MimeRia.Infrastructure.Interface.Services
         bool Validate(string value, string validationId, string fieldName);
     }
 
-    public interface IiLevelShellService
+    public partial interface IiLevelShellService
     {
         void BuildAllMenus(string moduleName);
         void BuildToolBar(string moduleName);

@@ -5,7 +5,6 @@ using MimeRia.Modules.Inventory.Interface.Services;
 using MimeRia.Modules.Inventory.Services;
 using Microsoft.Practices.CompositeUI;
 using System.Data;
-using MimeRia.Modules.Inventory.Interface.UI;
 
 namespace MimeRia.Modules.Inventory
 {

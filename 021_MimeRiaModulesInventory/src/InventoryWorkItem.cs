@@ -12,6 +12,10 @@ namespace MimeRia.Modules.Inventory
     using MimeRia.Infrastructure.bribeLioSharedServices.UOM;
     using MimeRia.Infrastructure.Interface.Constants;
     using MimeRia.Modules.Inventory.Constants;
+    using CommandNames = MimeRia.Modules.Inventory.Constants.CommandNames;
+    using EventTopicNames = MimeRia.Modules.Inventory.Constants.EventTopicNames;
+    using UIExtensionSiteNames = MimeRia.Modules.Inventory.Constants.UIExtensionSiteNames;
+    using WorkspaceNames = MimeRia.Modules.Inventory.Constants.WorkspaceNames;
     using MimeRia.Modules.Inventory.Interface.Services;
     using MimeRia.Modules.Inventory.Properties;
 

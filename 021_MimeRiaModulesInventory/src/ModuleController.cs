@@ -4,6 +4,9 @@ using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Interface.Constants;
 using MimeRia.Modules.Inventory.Constants;
 using MimeRia.Modules.Inventory.Interface.Services;
+using CommandNames = MimeRia.Modules.Inventory.Constants.CommandNames;
+using UIExtensionSiteNames = MimeRia.Modules.Inventory.Constants.UIExtensionSiteNames;
+using WorkspaceNames = MimeRia.Modules.Inventory.Constants.WorkspaceNames;
 
 namespace MimeRia.Modules.Inventory
 {
@@ -45,6 +48,7 @@ namespace MimeRia.Modules.Inventory
 
         private void ExtendMenu()
         {
+            WorkItem.ShellService.BuildAllMenus("Inventory");
             WorkItem.SmartParts.AddNew<InventoryNavigationBar>(UIExtensionSiteNames.InventoryNavigation);
 
             // Clicking the group raises InventoryClick, which workSpace_GroupClick handles.

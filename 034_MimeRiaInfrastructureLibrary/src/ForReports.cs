@@ -9,7 +9,7 @@ namespace MimeRia.Infrastructure.Library.Services
 namespace MimeRia.Infrastructure.Library
 {
     /// <summary>The job-tree node that was selected or saved.</summary>
-    public class JobNodeDataArgs : System.EventArgs
+    public partial class JobNodeDataArgs : System.EventArgs
     {
         public JobNodeDataArgs(MimeRia.Infrastructure.Interface.BusinessEntities.PSJData psjData)
         {

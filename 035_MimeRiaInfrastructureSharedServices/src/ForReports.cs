@@ -5,12 +5,12 @@ namespace MimeRia.Infrastructure.bribeLioSharedServices.SYREVAN
 {
     public abstract partial class ISFT
     {
-        /// <summary>The item of this item's list whose name is the given one, ignoring case, or null.</summary>
-        public ISFT MatchStringCaseInsensitive(string name)
+        /// <summary>The item of this item's list whose description is the given string, ignoring case, or null.</summary>
+        public ISFT MatchStringCaseInsensitive(string description)
         {
             IEnumerator items = Enumerator();
             while (items.MoveNext())
-                if (string.Equals(((ISFT)items.Current).Name, name, StringComparison.OrdinalIgnoreCase))
+                if (string.Equals(((ISFT)items.Current).Description, description, StringComparison.OrdinalIgnoreCase))
                     return (ISFT)items.Current;
             return null;
         }

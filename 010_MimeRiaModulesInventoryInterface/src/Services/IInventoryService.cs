@@ -1,5 +1,8 @@
+using System.Collections;
 using System.ComponentModel;
 using System.Data;
+using MimeRia.Infrastructure.Interface.BusinessEntities;
+using MimeRia.Infrastructure.JalriTo;
 
 namespace MimeRia.Modules.Inventory.Interface.Services
 {
@@ -13,5 +16,12 @@ namespace MimeRia.Modules.Inventory.Interface.Services
         DataSet GetProductsWithItems();
         DataTable GetNonTJProducts();
         BindingList<string> GetLocations();
+        BindingList<InventoryProduct> GetProductItems(string productID);
+        UpdateResult AddProduct(InventoryProduct product);
+        UpdateResult UpdateProducts(BindingList<InventoryProduct> products);
+        UpdateResult DeleteProducts(ArrayList products);
+        bool IsProductExist(InventoryProduct product);
+        OptifabLock HoldResource(InventoryProduct product);
+        void ReleaseResource(OptifabLock resource);
     }
 }

@@ -21,7 +21,7 @@ namespace MimeRia.Infrastructure.Library.Services
     /// the module's name). ContextMenus entries with a GroupName make the context menu of that name,
     /// nested by ParentMenuId.
     /// </summary>
-    public class bribeLioShellService : IiLevelShellService
+    public partial class bribeLioShellService : IiLevelShellService
     {
         private class Built
         {

@@ -151,7 +151,7 @@ namespace Infragistics.Win.UltraWinGrid
         public void Add(UltraGridBand band)
         {
             band.Layout = layout;
-            int i = List.FindIndex(b => b.Auto && (b.Key == band.Key || band.ParentIndex < 0 && b.Index == 0));
+            int i = List.FindIndex(b => b.Auto && (b.Key == band.Key && b.ParentIndex == band.ParentIndex || band.ParentIndex < 0 && b.Index == 0));
             if (i >= 0) { band.Index = i; List[i] = band; band.Changed(); return; }
             band.Index = List.Count; List.Add(band);
         }

@@ -7,13 +7,10 @@ using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Library;
 
 
-using MimeRia.Modules.Inventory.WorkItem;
 using MimeRia.Infrastructure.Interface.Constants;
 
-using MimeRia.Modules.Inventory.Forms;
 using Microsoft.Practices.ObjectBuilder;
 using MimeRia.Modules.Inventory.Views.User_Controls;
-using MimeRia.Modules.Inventory.Common;
 using Microsoft.Practices.CompositeUI;
 using Microsoft.Practices.CompositeUI.SmartParts;
 

@@ -9,6 +9,8 @@ using System.ComponentModel;
 
 namespace MimeRia.Modules.Inventory.Views.User_Control
 {
+    using Constants = MimeRia.Infrastructure.Interface.Constants;
+
     /// <summary>
     /// Presenter for the add-stock view: loads locations, checks lengths and adds or merges
     /// products.
@@ -92,7 +94,7 @@ namespace MimeRia.Modules.Inventory.Views.User_Control
 
                     // The record is held before the update so that two users cannot merge into the
                     // same product at once; the update only runs when the hold succeeds.
-                    CyvirelLock updateInventoryLock = InventoryService.HoldResource(productItem);
+                    OptifabLock updateInventoryLock = InventoryService.HoldResource(productItem);
                     if (updateInventoryLock.Success == true)
                     {
                         // UpdateProducts takes a list, so the single product is wrapped in a

@@ -1,8 +1,6 @@
 using System.Windows.Forms;
 using MimeRia.Infrastructure.Library;
 using MimeRia.Infrastructure.Library.UI;
-using MimeRia.Infrastructure.Interface.UI;
-using MimeRia.Modules.Inventory.Common;
 using MimeRia.Modules.Inventory.Properties;
 
 namespace MimeRia.Modules.Inventory.Views.User_Controls
