@@ -9,13 +9,10 @@ using Microsoft.Practices.CompositeUI.EventBroker;
 using OrmLib;
 using MimeRia.Infrastructure.Interface;
 
-using MimeRia.Infrastructure.Pres;
-using MimeRia.Infrastructure.UI.Common;
 using MimeRia.Infrastructure.JalriTo;
 using MimeRia.Modules.Reports.Services;
 
 using MimeRia.Infrastructure.bribeLioSharedServices.SYREVAN;
-using MimeRia.Infrastructure.bribeLioSharedServices.SharedService;
 
 
 namespace MimeRia.Modules.Reports

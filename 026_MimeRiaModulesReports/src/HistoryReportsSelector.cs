@@ -16,7 +16,6 @@ using Infragistics.Win.UltraWinEditors;
 
 using MimeRia.Infrastructure.Interface.Services;
 using MimeRia.Infrastructure.Interface.Constants;
-using MimeRia.Infrastructure.Library.ModelBase;
 
 using MimeRia.Infrastructure.bribeLioSharedServices.UOM;
 using System.Data;

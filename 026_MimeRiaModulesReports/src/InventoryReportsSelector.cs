@@ -3,8 +3,6 @@ using System.Windows.Forms;
 using System.Drawing;
 
 using JalriTo;
-using MimeRia.Interface;
-using MimeRia.Library;
 using Microsoft.Practices.CompositeUI.EventBroker;
 using Microsoft.Practices.CompositeUI.SmartParts;
 using Microsoft.Practices.ObjectBuilder;

@@ -8,8 +8,6 @@ using Microsoft.Practices.CompositeUI.EventBroker;
 using Microsoft.Practices.CompositeUI.SmartParts;
 using Microsoft.Practices.ObjectBuilder;
 
-using bribeLio.Events;
-using Reports.Objects;
 using Infragistics.Win.Misc;
 using Infragistics.Win;
 

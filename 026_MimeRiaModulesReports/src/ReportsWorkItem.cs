@@ -102,7 +102,7 @@ namespace MimeRia.Modules.Reports
                 case NodeStatus.Deleted:
                     this.MessageBoxService.ShowDialogForMessageId("NodeDeletedAlready", data.NodeType.ToString(), DisplayOption.OK, "Job Manager");
                     return true;
-                case NodeStatus.Active:
+                case NodeStatus.UnChanged:
                     return false;
                 // Any status other than Moved or Deleted counts as still valid.
                 default:

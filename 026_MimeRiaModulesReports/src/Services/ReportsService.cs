@@ -72,8 +72,8 @@ namespace MimeRia.Modules.Reports.Services
                     DataRow dr = dtProdRun.NewRow();
                     dr["ProductionRunID"] = pr.ProductionRunID;
                     dr["ProductionRunName"] = pr.ProductionRunName;
-                    dr["ProductionDateTime"] = pr.ProductionDateTime; ;
-                    dr["ProductionRunStatus"] = pr.ProductionStatus;
+                    dr["ProductionDateTime"] = pr.ProductionDateTime.Value;
+                    dr["ProductionRunStatus"] = pr.ProductionStatus.Value;
                     dtProdRun.Rows.Add(dr);
                 }
             }

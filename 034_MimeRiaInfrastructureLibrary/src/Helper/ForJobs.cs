@@ -1,5 +1,7 @@
 using System;
 using System.Collections;
+using System.Collections.Generic;
+using System.Drawing;
 using System.Reflection;
 using System.Windows.Forms;
 using MimeRia.Infrastructure.bribeLioSharedServices;
@@ -20,6 +22,17 @@ namespace MimeRia.Infrastructure.Library.Helper
         public static bribeLioAppSettings GetAppSettings()
         {
             return new bribeLioConfigService().GetConfig().bribeLioAppSettings;
+        }
+
+        private static readonly Dictionary<string, object> images = new Dictionary<string, object>();
+
+        /// <summary>The shared image of that name (an Icon where the name ends in Icon): blank placeholders, as the images are missing.</summary>
+        public static object GetImageFromResx(string name)
+        {
+            object image;
+            if (!images.TryGetValue(name, out image))
+                images[name] = image = name.EndsWith("Icon") ? (object)Icon.FromHandle(new Bitmap(16, 16).GetHicon()) : new Bitmap(16, 16);
+            return image;
         }
 
         public static bool IsCollectionNullOrEmpty(ICollection collection)
@@ -85,6 +98,7 @@ namespace MimeRia.Infrastructure.Library.Helper
         }
 
         public string[] Tokens { get; private set; }
+        public int Count { get { return Tokens.Length; } }
 
         public void Tokenize(string text, char[] separators)
         {
