@@ -1,3 +1,4 @@
+using ProjectGrouping = MimeRia.Infrastructure.Interface.BusinessEntities.ProjectGrouping; using Project = MimeRia.Infrastructure.Interface.BusinessEntities.Project; using Site = MimeRia.Infrastructure.Interface.BusinessEntities.Site;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using MimeRia.Infrastructure.JalriTo;
 using MimeRia.Modules.Jobs.Interface.Constants;
