@@ -194,7 +194,7 @@ namespace MimeRia.Infrastructure.Library.Services
             foreach (Group g in configService.GetConfig().ShellSettings.ExplorerBarGroups)
                 if (g.Name == groupName)
                     group = g;
-            WorkItem workItem = workItemName == null ? rootWorkItem : bribeLioRegisterService.FindWorkItem(rootWorkItem, workItemName);
+            WorkItem workItem = workItemName == null ? rootWorkItem : bribeLioRegisterService.FindWorkItem(rootWorkItem, workItemName) ?? bribeLioRegisterService.FindWorkItem(rootWorkItem.Services.Get<bribeLioWorkItem>(), workItemName);
             object smartPart = FindSmartPart(workItem, smartPartName) ?? FindSmartPart(rootWorkItem.Services.Get<bribeLioWorkItem>(), smartPartName);
             IWorkspace workspace = rootWorkItem.Workspaces[WorkspaceNames.LeftWorkspace];
             workspace.SmartPartActivated += delegate(object sender, WorkspaceEventArgs e)

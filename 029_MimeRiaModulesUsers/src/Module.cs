@@ -1,0 +1,25 @@
+using Microsoft.Practices.CompositeUI;
+using Microsoft.Practices.ObjectBuilder;
+using MimeRia.Infrastructure.Interface;
+
+namespace MimeRia.Modules.Users
+{
+    [ModulePermission("UsersModule")]
+    public class Module : ModuleInit
+    {
+        private WorkItem _rootWorkItem;
+
+        [InjectionConstructor]
+        public Module([ServiceDependency] WorkItem rootWorkItem)
+        {
+            _rootWorkItem = rootWorkItem;
+        }
+
+        public override void Load()
+        {
+            base.Load();
+            ControlledWorkItem<ModuleController> moduleWorkItem = _rootWorkItem.WorkItems.AddNew<ControlledWorkItem<ModuleController>>();
+            moduleWorkItem.Controller.Run();
+        }
+    }
+}
