@@ -51,7 +51,8 @@ namespace MimeRia.Modules.SharedServices.Services
 
         public bool IsJobTypeInUse(WorkflowJobTypeCollection jobTypes, ref string msg)
         {
-            bool inUse = manager.IsJobTypeInUse(jobTypes);
+            // The manager answers true when a type is unknown or has no job group, that is when it is free.
+            bool inUse = !manager.IsJobTypeInUse(jobTypes);
             if (inUse) msg = "The job type is in use and can't be removed.";
             return inUse;
         }

@@ -14,9 +14,9 @@ using MimeRia.Infrastructure.Library.UI;
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using MimeRia.Infrastructure.Library.Helper;
-using MimeRia.Modules.SharedServices.Helper;
 using MimeRia.Infrastructure.bribeLioSharedServices.Helper;
 using Infragistics.Win.UltraWinChart;
+using ContextMenu = System.Windows.Forms.ContextMenu;
 
 namespace MimeRia.Modules.WorkflowSetup
 {

@@ -61,6 +61,8 @@ namespace MimeRia.Modules.WorkflowSetup
 
             //Get Workflow job group and workflow job types collection.
             workflowJobGroupCollectionBindingSource.DataSource = _presenter.GetJobGroupCollection();
+            // Mono's combo box selects no item when its list is filled anew; the first one is chosen as on .NET.
+            if (jobGroupComboBox.Items.Count > 0) jobGroupComboBox.SelectedIndex = 0;
             //Bind job type list with respect to the first job group in the list.
             jobGroupComboBox_SelectedIndexChanged(null,null);
         }
@@ -74,6 +76,7 @@ namespace MimeRia.Modules.WorkflowSetup
             if (jobGroupComboBox.SelectedItem != null)
             {
                 workflowJobTypeCollectionBindingSource.DataSource = _presenter.GetJobTypes(((WorkflowJobGroup)jobGroupComboBox.SelectedItem).JobGroupId);
+                if (jobTypeComboBox.Items.Count > 0) jobTypeComboBox.SelectedIndex = 0;
             }
         }
 

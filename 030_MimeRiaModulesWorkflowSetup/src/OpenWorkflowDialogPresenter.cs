@@ -2,7 +2,6 @@ using Microsoft.Practices.CompositeUI;
 
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Interface.Services;
-using MimeRia.Infrastructure.Interface.Services.Constants;
 using MimeRia.Modules.SharedServices.Services.Interface.Services;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 

@@ -3,7 +3,6 @@ using Infragistics.UltraChart.Data;
 
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Interface.Services;
-using MimeRia.Infrastructure.Interface.Services.Constants;
 using MimeRia.Modules.SharedServices.Services.Interface.Services;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 

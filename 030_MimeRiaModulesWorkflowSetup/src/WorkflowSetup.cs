@@ -3,7 +3,6 @@ using System.Data;
 using System.Windows.Forms;
 using MimeRia.Infrastructure.Library.UI;
 using Infragistics.UltraChart.Data;
-using MimeRia.Infrastructure.Library.Constants;
 using MimeRia.Infrastructure.Library.Helper;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using Microsoft.Practices.CompositeUI.SmartParts;
@@ -35,8 +34,8 @@ namespace MimeRia.Modules.WorkflowSetup
             InitializeComponent();
             // Empty objects keep the bindings valid until the presenter supplies a workflow
             // through LoadWorkflow.
-            workflowBindingSource.DataSource = new Workflow();
             workflowProcessCollectionBindingSource.DataSource = new WorkflowProcessCollection();
+            workflowBindingSource.DataSource = new Workflow();
         }
 
         /// <summary>

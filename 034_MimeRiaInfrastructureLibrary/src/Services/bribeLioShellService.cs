@@ -197,6 +197,8 @@ namespace MimeRia.Infrastructure.Library.Services
             WorkItem workItem = workItemName == null ? rootWorkItem : bribeLioRegisterService.FindWorkItem(rootWorkItem, workItemName) ?? bribeLioRegisterService.FindWorkItem(rootWorkItem.Services.Get<bribeLioWorkItem>(), workItemName);
             object smartPart = FindSmartPart(workItem, smartPartName) ?? FindSmartPart(rootWorkItem.Services.Get<bribeLioWorkItem>(), smartPartName);
             IWorkspace workspace = rootWorkItem.Workspaces[WorkspaceNames.LeftWorkspace];
+            // Shown before the handler is added: adding a group fires no command, selecting it later does.
+            workspace.Show(smartPart, new SmartPartInfo(group == null || group.Title == null ? groupName : group.Title, ""));
             workspace.SmartPartActivated += delegate(object sender, WorkspaceEventArgs e)
             {
                 if (e.SmartPart != smartPart)
@@ -205,7 +207,6 @@ namespace MimeRia.Infrastructure.Library.Services
                 ShowToolBar(groupName);
                 rootWorkItem.Commands[commandName].Execute();
             };
-            workspace.Show(smartPart, new SmartPartInfo(group == null || group.Title == null ? groupName : group.Title, ""));
             if (group != null && Is(group.TopMost, "true"))
                 topMostGroup = smartPart;
             else if (topMostGroup != null)
