@@ -18,6 +18,8 @@ using Infragistics.Win.UltraWinSchedule.DayView;
 
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Modules.JobScheduling;
+using DayOfWeek = System.DayOfWeek;
+using UIElement = Infragistics.Win.UIElement;
 
 
 

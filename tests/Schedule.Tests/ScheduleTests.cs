@@ -1,0 +1,263 @@
+using System;
+using System.Collections.Generic;
+using System.Data.SqlClient;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using Infragistics.Practices.CompositeUI.WinForms;
+using Infragistics.Win.UltraWinSchedule;
+using Infragistics.Win.UltraWinToolbars;
+using Infragistics.Win.UltraWinTree;
+using Microsoft.Practices.CompositeUI;
+using Microsoft.Practices.CompositeUI.Commands;
+using Microsoft.Practices.CompositeUI.Menus;
+using Microsoft.Practices.CompositeUI.UIElements;
+using Microsoft.Practices.CompositeUI.WinForms;
+using MimeRia.Infrastructure.Interface;
+using MimeRia.Infrastructure.Interface.BusinessEntities;
+using MimeRia.Infrastructure.Interface.Services;
+using MimeRia.Infrastructure.Library.Services;
+using MimeRia.Infrastructure.PersistenceManager.JobManager;
+using MimeRia.Modules.JobScheduling;
+using MimeRia.Modules.SharedServices.Services.Interface.Services;
+using MimeRia.Schedule;
+using Xunit;
+using Orm = MimeRia.Infrastructure.JalriTo;
+
+namespace Schedule.Tests
+{
+    /// <summary>The Schedule module loaded under a shell-like root, over jobs that the Jobs module's way of saving made.</summary>
+    [Collection("db")]
+    public class ScheduleTests : IDisposable
+    {
+        static Job floorJob, cutJob;
+        static DateTime ship;
+        readonly Form shell = new Form { Width = 1100, Height = 700 };
+        readonly WorkItem root = new WorkItem();
+        readonly IWorkflowService workflow;
+        readonly JobSchedulingWorkItem work;
+        readonly ScheduleNavigationView nav;
+        readonly UltraMdiTabWorkspace tabs = new UltraMdiTabWorkspace();
+
+        public ScheduleTests()
+        {
+            Orm.Util.SetUserId("1", "schedule-test");
+            var adapters = new CommandAdapterMapService();
+            adapters.Register(typeof(ToolStripItem), typeof(ToolStripItemCommandAdapter));
+            root.Services.Add<ICommandAdapterMapService>(adapters);
+            var sites = new UIElementAdapterFactoryCatalog();
+            sites.RegisterFactory(new ToolStripUIAdapterFactory());
+            root.Services.Add<IUIElementAdapterFactoryCatalog>(sites);
+            var toolbar = new ToolStrip();
+            var left = new UltraExplorerBarWorkspace { Dock = DockStyle.Left, Width = 280, Style = Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarStyle.OutlookNavigationPane };
+            shell.Controls.Add(left);
+            shell.Controls.Add(toolbar);
+            tabs.MdiParent = shell;
+            root.UIExtensionSites.RegisterSite("MainToolbar", toolbar);
+            root.Workspaces.Add(left, "LeftWorkspace");
+            root.Workspaces.Add(tabs, "RightWorkspace");
+            root.Services.AddNew<bribeLioConfigService, IiLevelConfigService>();
+            root.Services.AddNew<bribeLioMessageBoxService, IiLevelMessageBoxService>();
+            root.Services.AddNew<bribeLioWorkItem, bribeLioWorkItem>();
+            root.Services.AddNew<bribeLioRegisterService, IiLevelRegisterService>();
+            root.Services.AddNew<bribeLioShellService, IiLevelShellService>();
+            root.Services.AddNew<bribeLioCutConfigService, RenvoRaConfigService>();
+            root.Items.AddNew<MimeRia.Modules.SharedServices.Services.Module>().Load();
+            workflow = root.Services.Get<IWorkflowService>();
+            MakeScheduledJobs();
+
+            // Modules load before the main window shows, as in ShellApplication.Run.
+            ((ModuleInit)root.Items.AddNew(typeof(MimeRia.Schedule.Module), null)).Load();
+            shell.Show();
+            Pump();
+            work = root.Services.Get<bribeLioWorkItem>().WorkItems.Get<JobSchedulingWorkItem>("JobSchedulingWorkItem");
+            nav = work.SchedNavView;
+            ClickDay(ship);
+        }
+
+        public void Dispose()
+        {
+            shell.Dispose();
+        }
+
+        static void Pump()
+        {
+            for (int i = 0; i < 5; i++) Application.DoEvents();
+        }
+
+        /// <summary>The user picks a day in the navigation calendar.</summary>
+        void ClickDay(DateTime day)
+        {
+            nav.scheduleMultiMonthView.SetDate(day);
+            typeof(MonthCalendar).GetMethod("OnDateSelected", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(nav.scheduleMultiMonthView, new object[] { new DateRangeEventArgs(day, day) });
+            Pump();
+        }
+
+        void Run(string command)
+        {
+            root.Commands[command].Execute();
+            Pump();
+        }
+
+        /// <summary>
+        /// Two open jobs of a new project as the Jobs module saves them: Floor/Estimated Job Pack shipping on a Monday a
+        /// week or more ahead (Design back from it), and Floor/Cut Only shipping the Wednesday after (Cutting).
+        /// </summary>
+        void MakeScheduledJobs()
+        {
+            if (floorJob != null) return;
+            ship = DateTime.Today.AddDays(7);
+            while (ship.DayOfWeek != System.DayOfWeek.Monday) ship = ship.AddDays(1);
+            floorJob = SaveJob("North", "Floor A", ship, "Estimated Job Pack");
+            cutJob = SaveJob("South", "Cut B", ship.AddDays(2), "Cut Only");
+        }
+
+        Job SaveJob(string siteName, string name, DateTime shipDate, string jobType)
+        {
+            var manager = new JobPersistenceManager();
+            var project = new Project { ProjectName = siteName, ParentID = 1, ParentVersion = VersionOf(1) };
+            Assert.True(manager.Insert(project).Result);
+            var site = new Site { SiteName = siteName, ParentID = project.UID, ParentVersion = VersionOf(project.UID) };
+            Assert.True(manager.Insert(site).Result);
+            var job = new Job { JobName = name, ParentID = site.UID, ParentVersion = VersionOf(site.UID), ShipDate = shipDate,
+                JobGroup = new WorkflowJobGroup { JobGroupName = "Floor" }, WorkflowJobType = new WorkflowJobType { JobTypeName = jobType } };
+            job = workflow.ScheduleJob(job, workflow.GetWorkflowProcesses(job.JobGroup, job.WorkflowJobType));
+            // The job tree reads the site it adds the job to.
+            manager.Read(site);
+            UpdateResult saved = manager.Insert(job);
+            Assert.True(saved.Result, saved.Message);
+            // The job is opened, as importing its material list does.
+            var dm = new Orm.DataManager(Orm.Config.Dsn);
+            dm.QueryCriteria.And(Orm.JoinPath.MaterialList.Columns.MaterialListID, job.JobID);
+            dm.GetMaterialList().Status = "Open";
+            dm.CommitAll();
+            return job;
+        }
+
+        static int VersionOf(int uid)
+        {
+            var dm = new Orm.DataManager(Orm.Config.Dsn);
+            dm.QueryCriteria.And(Orm.JoinPath.ProjectGrouping.Columns.Uid, uid);
+            return (int)dm.GetProjectGrouping().Version;
+        }
+
+        List<Appointment> AppointmentsOf(Job job)
+        {
+            return nav.ScheduleCalendarInfo.Appointments.Where(a => (string)a.DataKey == job.JobID.ToString()).ToList();
+        }
+
+        static UltraTreeNode Node(UltraTree tree, string text)
+        {
+            return tree.Nodes.Cast<UltraTreeNode>().SelectMany(g => new[] { g }.Concat(g.Nodes.Cast<UltraTreeNode>())).First(n => n.Text == text);
+        }
+
+        [Fact]
+        public void JobsViewShowsEachJobProcessOnEveryWorkingDayItSpans()
+        {
+            Assert.Equal("View: Jobs", ((Control)nav.Controls.Find("DropDownFilter", true).Single()).Text);
+            Assert.Equal(new[] { "Design", "Production", "Shipping" }, ((UltraTree)nav.Controls.Find("ProcessTree", true).Single()).Nodes.Cast<UltraTreeNode>().Select(n => n.Text));
+
+            // Design runs from the Friday before the Monday shipment: Friday and Monday, not the weekend.
+            List<Appointment> floor = AppointmentsOf(floorJob);
+            Assert.Equal(new[] { ship.AddDays(-3), ship }, floor.Select(a => a.StartDateTime.Date));
+            Assert.All(floor, a => Assert.Equal("North:Floor A", a.Subject));
+            Assert.All(floor, a => Assert.Equal("Design", a.Owner.Name));
+            Assert.All(floor, a => Assert.NotNull(a.Appearance.ImageBackground));
+            Assert.Equal(new[] { ship.AddDays(1), ship.AddDays(2) }, AppointmentsOf(cutJob).Select(a => a.StartDateTime.Date));
+            Assert.All(nav.ScheduleCalendarInfo.Appointments, a => Assert.True(workflow.IsWorkingDay(a.StartDateTime)));
+        }
+
+        [Fact]
+        public void RefreshLoadsAJobScheduledSinceTheScheduleOpened()
+        {
+            Job later = SaveJob("West", "Cut Later", ship.AddDays(3), "Cut Only");
+            Assert.Empty(AppointmentsOf(later));
+            Run("Refresh");
+            Assert.Equal(new[] { ship.AddDays(2), ship.AddDays(3) }, AppointmentsOf(later).Select(a => a.StartDateTime.Date));
+        }
+
+        [Fact]
+        public void EachCalendarViewShowsTheSharedCalendarAndTheMoreIndicatorOpensTheDay()
+        {
+            foreach (string view in new[] { "WeekView", "WorkWeekView", "DayView", "MonthView" })
+            {
+                Run(view);
+                Control shown = (Control)tabs.ActiveSmartPart;
+                Assert.Equal(view, shown.GetType().Name);
+                Assert.Equal(view, work.CalenderView);
+                Assert.Same(nav.ScheduleCalendarInfo, shown.Controls.OfType<ScheduleViewBase>().Single().CalendarInfo);
+                Assert.Single(work.SmartParts.FindByType<Control>().Where(c => !(c is ScheduleNavigationView)));
+            }
+
+            ClickDay(ship.AddDays(1));
+            var month = (MonthView)tabs.ActiveSmartPart;
+            typeof(MonthView).GetMethod("ultraMonthViewSingle1_MoreActivityIndicatorClicked", BindingFlags.NonPublic | BindingFlags.Instance)
+                .Invoke(month, new object[] { month, new MoreActivityIndicatorClickedEventArgs(nav.ScheduleCalendarInfo.ActiveDay) });
+            Pump();
+            Assert.IsType<DayView>(tabs.ActiveSmartPart);
+            Assert.Equal("Day", work.TabTitle);
+            Assert.Equal(ship.AddDays(1), nav.Presenter.ActiveDate);
+        }
+
+        [Fact]
+        public void ProcessFilterHidesAProcessAndIsKeptWhenTheScheduleCloses()
+        {
+            var tree = (UltraTree)nav.Controls.Find("ProcessTree", true).Single();
+            Node(tree, "Design").CheckedState = CheckState.Unchecked;
+            Pump();
+            Assert.False(nav.ScheduleCalendarInfo.Owners["1"].Visible);
+            Assert.True(nav.ScheduleCalendarInfo.Owners["2"].Visible);
+            Assert.Equal(CheckState.Unchecked, work.TreeProcessCollection.Single(p => p.Name == "Design").State);
+
+            Run("ScheduleTreeSelectAll");
+            Assert.True(nav.ScheduleCalendarInfo.Owners["1"].Visible);
+            Node(tree, "Cutting").CheckedState = CheckState.Unchecked;
+            Pump();
+            Assert.Equal(CheckState.Indeterminate, Node(tree, "Production").CheckedState);
+
+            shell.Dispose();
+            Process cutting = workflow.GetProcessGroupCollection().SelectMany(g => g.ProcessCollection).Single(p => p.ProcessName == "Cutting");
+            Assert.False(cutting.IsChecked);
+            Assert.True(workflow.GetProcessGroupCollection().SelectMany(g => g.ProcessCollection).Single(p => p.ProcessName == "Design").IsChecked);
+        }
+
+        /// <summary>The user picks "View: Jobs" (0) or "View: Batches" (1) from the filter's drop-down.</summary>
+        void ChooseView(int index)
+        {
+            var manager = (UltraToolbarsManager)typeof(ScheduleNavigationView).GetField("ultraToolbarsManager1", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(nav);
+            var menu = (ContextMenuStrip)typeof(PopupMenuTool).GetMethod("MakeMenu", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(manager.Tools["popupMenuTool1"], null);
+            menu.Items[index].PerformClick();
+            Pump();
+        }
+
+        [Fact]
+        public void BatchesViewShowsTheScheduledBatchesWithTheirJobs()
+        {
+            // A produced batch of the floor job on the shipment day, as the Cut Optimizer leaves it.
+            using (var db = new SqlConnection(Orm.Config.Dsn))
+            {
+                db.Open();
+                var insert = new SqlCommand(
+                    "INSERT INTO [ProductionRun]([ProductionRunID],[ProductionRunName],[ProductionStatus],[Version],[BatchScheduleDate]) VALUES(@run,'Batch 7',1,1,@day);" +
+                    "INSERT INTO [WorkOrder]([WorkOrderID],[ProductionRunID]) VALUES(@run,@run);" +
+                    "INSERT INTO [MaterialListDetail]([MaterialListDetailID],[MaterialListDetailRootID],[MaterialListID],[PieceFunction]) VALUES(@run,@run,@job,'Joist');" +
+                    "INSERT INTO [BatchedMaterialListDetail]([MaterialListDetailID],[WorkOrderID]) VALUES(@run,@run)", db);
+                insert.Parameters.AddWithValue("@run", 9700);
+                insert.Parameters.AddWithValue("@day", ship);
+                insert.Parameters.AddWithValue("@job", floorJob.JobID);
+                insert.ExecuteNonQuery();
+            }
+            var filter = nav.Controls.Find("DropDownFilter", true).Single();
+            ChooseView(1);
+
+            Assert.Equal("View: Batches", filter.Text);
+            Appointment batch = nav.ScheduleCalendarInfo.Appointments.Single();
+            Assert.Equal(new[] { "Batch 7", "Floor A" }, batch.Subject.Split(new[] { Environment.NewLine }, StringSplitOptions.RemoveEmptyEntries));
+            Assert.Equal(ship, batch.StartDateTime.Date);
+
+            ChooseView(0);
+            Assert.Equal("View: Jobs", filter.Text);
+            Assert.Equal(2, AppointmentsOf(floorJob).Count);
+        }
+    }
+}
