@@ -157,11 +157,12 @@ namespace Schedule.Tests
             Assert.Equal("View: Jobs", ((Control)nav.Controls.Find("DropDownFilter", true).Single()).Text);
             Assert.Equal(new[] { "Design", "Production", "Shipping" }, ((UltraTree)nav.Controls.Find("ProcessTree", true).Single()).Nodes.Cast<UltraTreeNode>().Select(n => n.Text));
 
-            // Design runs from the Friday before the Monday shipment: Friday and Monday, not the weekend.
+            // Four one-day processes back from the Monday shipment: Design Tuesday to Wednesday, and Delivery
+            // from the Friday before to Monday, not the weekend.
             List<Appointment> floor = AppointmentsOf(floorJob);
-            Assert.Equal(new[] { ship.AddDays(-3), ship }, floor.Select(a => a.StartDateTime.Date));
+            Assert.Equal(new[] { ship.AddDays(-6), ship.AddDays(-5) }, floor.Where(a => a.Owner.Name == "Design").Select(a => a.StartDateTime.Date));
+            Assert.Equal(new[] { ship.AddDays(-3), ship }, floor.Where(a => a.Owner.Name == "Delivery").Select(a => a.StartDateTime.Date));
             Assert.All(floor, a => Assert.Equal("North:Floor A", a.Subject));
-            Assert.All(floor, a => Assert.Equal("Design", a.Owner.Name));
             Assert.All(floor, a => Assert.NotNull(a.Appearance.ImageBackground));
             Assert.Equal(new[] { ship.AddDays(1), ship.AddDays(2) }, AppointmentsOf(cutJob).Select(a => a.StartDateTime.Date));
             Assert.All(nav.ScheduleCalendarInfo.Appointments, a => Assert.True(workflow.IsWorkingDay(a.StartDateTime)));
@@ -257,7 +258,7 @@ namespace Schedule.Tests
 
             ChooseView(0);
             Assert.Equal("View: Jobs", filter.Text);
-            Assert.Equal(2, AppointmentsOf(floorJob).Count);
+            Assert.Equal(8, AppointmentsOf(floorJob).Count);
         }
     }
 }
