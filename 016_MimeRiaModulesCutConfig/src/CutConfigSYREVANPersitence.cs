@@ -2,7 +2,6 @@ using System;
 using System.Collections;
 using System.Windows.Forms;
 using Infragistics.Win.UltraWinEditors;
-using MimeRia.Infrastructure.Data;
 using MimeRia.Modules.CutConfig.Constants;
 using MimeRia.Infrastructure.PersistenceManager;
 

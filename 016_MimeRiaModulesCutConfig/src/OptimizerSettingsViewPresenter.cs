@@ -49,7 +49,7 @@ namespace MimeRia.Modules.CutConfig
         {
             // Shows a modal dialog with only an OK option; the caller supplies the message text,
             // while the id and title stay fixed.
-            this.bribeLioWorkItem.MessageBoxService.ShowDialogForMessageId( "ConfigMessage", message, Constants.DisplayOption.OK, "Invalid Input Detected" );
+            this.bribeLioWorkItem.MessageBoxService.ShowDialogForMessageId( "ConfigMessage", message, MimeRia.Infrastructure.Interface.Constants.DisplayOption.OK, "Invalid Input Detected" );
         }
     }
 }

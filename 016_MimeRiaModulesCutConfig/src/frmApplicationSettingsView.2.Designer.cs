@@ -4,22 +4,6 @@ namespace MimeRia.Modules.CutConfig
 {
     partial class frmApplicationSettingsView 
     {
-        private Infragistics.Win.Misc.UltraLabel lblSettings;
-        private Infragistics.Win.Misc.UltraLabel lblSeperator;
-        private Infragistics.Win.Misc.UltraLabel lblSawType;
-        private Infragistics.Win.Misc.UltraLabel lblWasteLength;
-        private Infragistics.Win.Misc.UltraLabel lblInitialOffcut;
-        private Infragistics.Win.Misc.UltraLabel lblMinimumLength;
-        private Infragistics.Win.UltraWinEditors.UltraNumericEditor spnInitialOffcut;
-        private Infragistics.Win.UltraWinEditors.UltraNumericEditor spnWasteLength;
-        private Infragistics.Win.Misc.UltraLabel lblProductDimensions;
-        private Infragistics.Win.Misc.UltraLabel ultraLabel1;
-        private Infragistics.Win.Misc.UltraLabel lblTimberstrandProduct;
-        private Infragistics.Win.Misc.UltraLabel lblMicrollamProduct;
-        private Infragistics.Win.Misc.UltraLabel lblTJIJoistProduct;
-        private Infragistics.Win.Misc.UltraLabel lblTJRimProduct;
-        private Infragistics.Win.Misc.UltraLabel lblOtherProduct;
-        private Infragistics.Win.Misc.UltraLabel lblParallamProduct;
 
         private void InitializeComponentPart4() {
             Infragistics.Win.Appearance appearance1 = new Infragistics.Win.Appearance();

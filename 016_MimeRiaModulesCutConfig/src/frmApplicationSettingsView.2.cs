@@ -26,7 +26,6 @@ namespace MimeRia.Modules.CutConfig
     /// <summary>
     /// This is the view which is actual GUI window for the smart part application settings
     /// </summary>
-    [SmartPart]
     public partial class frmApplicationSettingsView : Form , IApplicationSettingsView
     {
         #region Variable Decelerations

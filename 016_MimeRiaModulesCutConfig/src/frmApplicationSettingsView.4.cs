@@ -11,15 +11,13 @@ using Microsoft.Practices.ObjectBuilder;
 
 using MimeRia.Infrastructure.Library;
 using MimeRia.Infrastructure.Library.Helper;
-using MimeRia.Modules.CutConfig.Presenters;
 using MimeRia.Infrastructure.Interface.Constants;
-using MimeRia.Infrastructure.Interface.BusinessEntity.CutConfig;
 using MimeRia.Modules.CutConfig.Properties;
 using MimeRia.Modules.CutConfig.Helper;
+using Infragistics.Win;
 using Infragistics.Win.Misc;
 using Infragistics.Win.UltraWinGrid;
 using Infragistics.Win.UltraWinEditors;
-using bribeLio2.Utility.ExceptionHandlerService;
 using System.Configuration;
 
 namespace MimeRia.Modules.CutConfig
@@ -82,7 +80,7 @@ namespace MimeRia.Modules.CutConfig
                 }
 
                 // validate the content of the panel assigned to bundle
-                String[] panelValues;
+                ArrayList panelValues;
                 // The text is normalised before splitting: spaces are removed and letters
                 // uppercased, so " a1, b2" becomes the entries "A1" and "B2".
                 string panelValue = grdPanelBundleMapping.ActiveCell.Text.ToString();
@@ -137,7 +135,7 @@ namespace MimeRia.Modules.CutConfig
             }
 
             // validate the content of the panel assigned to bundle
-            String[] panelValues;
+            ArrayList panelValues;
             // This normalises the text as the Leave handler does: spaces removed, uppercased,
             // split on commas.
             string panelValue = e.Cell.Text.ToString();

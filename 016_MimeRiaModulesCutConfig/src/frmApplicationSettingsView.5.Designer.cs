@@ -1,6 +1,5 @@
 using System;
 using System.Collections.Generic;
-using MimeRia.Interfaces.Modules;
 using System.Windows.Forms;
 using Infragistics.Win.Misc;
 using System.Diagnostics;
@@ -12,7 +11,6 @@ using Infragistics.Win;
 using Infragistics.Win.UltraWinGrid;
 using Infragistics.Win.UltraWinEditors;
 using Infragistics.Win.UltraWinTabControl;
-using MimeRia.Interfaces.Shared.Configuration;
 
 namespace MimeRia.Modules.CutConfig
 {

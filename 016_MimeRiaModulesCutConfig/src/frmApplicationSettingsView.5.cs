@@ -1,7 +1,6 @@
 namespace MimeRia.Modules.CutConfig
 {
   using System.Windows.Forms;
-  using Misc;
   using Microsoft.Practices.CompositeUI.SmartParts;
   // Controls
   using Infragistics.Win.UltraWinMaskedEdit;

@@ -2,16 +2,13 @@ using System.ComponentModel;
 using System.Windows.Forms;
 using MimeRia.Modules.CutConfig.Views.User_Control;
 using Microsoft.Practices.CompositeUI.SmartParts;
-using Infrastructure.Library;
-using Infrastructure.Interface.DataObjects;
+using MimeRia.Infrastructure.Library;
 using Infragistics.Win.UltraWinGrid;
 using Infragistics.Win.UltraWinTabControl;
 using Infragistics.Win;
-using Infrastructure.Interface;
-using OptiSuiteCore.Authentication;
+using MimeRia.Infrastructure.Interface;
 using System.IO.Ports;
-using Infrastructure.PersistenceManager;
-using MimeRia.Modules.CutConfig.Classes;
+using MimeRia.Infrastructure.PersistenceManager;
 using ReportingFramework;
 
 

@@ -14,7 +14,6 @@ using Infragistics.Win;
 
 namespace MimeRia.Modules.CutConfig
 {
-    [SmartPart]
     public partial class frmApplicationSettingsView : Form, IApplicationSettingsView
     {
        #region Windows Form Designer generated code

@@ -13,15 +13,11 @@ using Infragistics.Win.UltraWinGrid;
 using Infragistics.Win.UltraWinTabControl;
 
 using MimeRia.Modules.CutConfig.Interface;
-using ExtractPersistenceInfo;
-using Infrastructure.Interface;
-using Infrastructure.Library;
-using Infrastructure.Library.SqlHelper;
+using MimeRia.Infrastructure.Interface;
+using MimeRia.Infrastructure.Library;
 
 #region Global Directive
 
-using SQL_Tables = MimeRia.Modules.CutConfig.SQL_Tables;
-using Infrastructure.Library.License;
 
 #endregion
 

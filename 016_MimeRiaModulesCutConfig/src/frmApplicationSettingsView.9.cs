@@ -4,9 +4,9 @@ using System.Windows.Forms;
 
 // user defined namespaces
 using Microsoft.Practices.CompositeUI.SmartParts;
-using Infrastructure.Interface;
-using Infrastructure.Library;
-using Modules.CutConfig.Interface;
+using MimeRia.Infrastructure.Interface;
+using MimeRia.Infrastructure.Library;
+using MimeRia.Modules.CutConfig.Interface;
 using Microsoft.Practices.ObjectBuilder;
 using ReportingFramework;
 using Infragistics.Win.UltraWinEditors;

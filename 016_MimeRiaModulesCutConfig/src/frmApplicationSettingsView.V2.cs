@@ -13,11 +13,7 @@ using Infragistics.Win;
 using Infragistics.Win.UltraWinGrid;
 using Microsoft.Practices.CompositeUI.SmartParts;
 
-using FenvaZa.Interface;
-using FenvaZa.Library;
-using FenvaZa.PersistenceManager;
 
-using MimeRia.bribeLioSharedServices;
 
 using ReportingFramework;
 using Infragistics.Win.UltraWinEditors;

@@ -10,7 +10,7 @@ using Infragistics.Win.UltraWinGrid;
 using Infragistics.Win.UltraWinTabControl;
 using MimeRia.Modules.CutConfig.Interface;
 using MimeRia.Modules.CutConfig.Views.User_Control;
-using MimeRia.ReportingFramework;
+using ReportingFramework;
 
 namespace MimeRia.Modules.CutConfig
 {

@@ -8,10 +8,6 @@ using Infragistics.Win.UltraWinTabControl;
 using Infragistics.Win;
 using Infragistics.Win.UltraWinMaskedEdit;
 using MimeRia.Infrastructure.Library.UI;
-using MimeRia.Infrastructure.Library.Utilities;
-using MimeRia.Modules.CutConfig.Core.Services;
-using MimeRia.Infrastructures.PersistenceManager;
-using MimeRia.Infrastructure.bribeLioSharedServices.Services;
 using MimeRia.Modules.CutConfig.Interface;
 using MimeRia.Modules.CutConfig.Helper;
 

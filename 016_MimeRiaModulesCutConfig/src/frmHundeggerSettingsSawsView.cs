@@ -3,7 +3,6 @@ using System.Windows.Forms;
 using Microsoft.Practices.CompositeUI;
 using Microsoft.Practices.CompositeUI.SmartParts;
 using Microsoft.Practices.ObjectBuilder;
-using MimeRia.Infrastructure.Interface.SAL;
 using MimeRia.Infrastructure.Library.UI;
 using MimeRia.Modules.CutConfig.Helper;
 using MimeRia.Modules.CutConfig.Interface;

@@ -10,9 +10,6 @@ using Microsoft.Practices.ObjectBuilder;
 using Infragistics.Win.UltraWinTabControl;
 using MimeRia.Modules.CutConfig.Helper;
 using MimeRia.Infrastructure.Interface.Services;
-using MimeRia.Infrastructure.Interface.Views;
-using MimeRia.Infrastructure.Interface.Model;
-using MimeRia.Infrastructure.Library.Exceptions;
 
 namespace MimeRia.Modules.CutConfig
 {

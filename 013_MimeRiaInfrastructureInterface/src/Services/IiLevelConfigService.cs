@@ -3,7 +3,7 @@ namespace MimeRia.Infrastructure.Interface.Services
     /// <summary>
     /// Reads the application's configuration file (bribeLioConfigSettings.xml).
     /// </summary>
-    public interface IiLevelConfigService
+    public partial interface IiLevelConfigService
     {
         bribeLioConfigSettings GetConfig();
     }

@@ -90,7 +90,7 @@ namespace MimeRia.Infrastructure.Library.Helper
     }
 
     /// <summary>Splits text at any of the given separators; Tokens holds the parts of the last call.</summary>
-    public class StringTokenizer
+    public partial class StringTokenizer
     {
         public static StringTokenizer GetInstance()
         {

@@ -8,7 +8,7 @@ using MimeRia.Infrastructure.Interface.Services;
 namespace MimeRia.Infrastructure.Library.Services
 {
     /// <summary>Reads bribeLioConfigSettings.xml beside the program once, through the schema classes.</summary>
-    public class bribeLioConfigService : IiLevelConfigService
+    public partial class bribeLioConfigService : IiLevelConfigService
     {
         private bribeLioConfigSettings config;
 
