@@ -72,6 +72,8 @@ namespace ReportingFramework
             buttonClicked = 1;
             this.Hide();
         }
+        // Mono re-enables the forms that ShowDialog disabled (every open form, on all threads) only on FormClosed, which a hidden dialog without a DialogResult never raises.
+        protected override void OnVisibleChanged(EventArgs e) { base.OnVisibleChanged(e); if (!Visible && Modal) DialogResult = DialogResult.Cancel; }
         private void btnClose_Click_1(object sender, EventArgs e)
         {
             buttonClicked = 0;

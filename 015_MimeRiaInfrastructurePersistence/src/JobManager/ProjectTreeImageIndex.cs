@@ -9,11 +9,11 @@ namespace MimeRia.Infrastructure.PersistenceManager.JobManager
     }
 
     /// <summary>
-    /// Tree nodes of the tracking view: a concrete job is a job (material list) node.
+    /// Tree nodes of the tracking view: a concrete job is a site node, parent of the jobs (material lists).
     /// </summary>
     public enum DT
     {
-        ConcreteJob = ProjectTreeImageIndex.MaterialList
+        ConcreteJob = ProjectTreeImageIndex.Site
     }
 
     /// <summary>

@@ -420,7 +420,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.WorkflowManager
             {
                 PSJData parentPsjd = new PSJData();
                 parentPsjd.UID = Convert.ToInt32(row["Uid"]);
-                parentPsjd.NodeType = PSJNodeType.Project;
+                parentPsjd.NodeType = PSJNodeType.Site;
                 parentPsjd.ParentID = Convert.ToInt32(row["ParentID"]);
                 parentPsjd.Description = row["SName"].ToString();
                 // The parent's key comes from ChildID, while children get no ParentID or

@@ -31,7 +31,7 @@ namespace Infragistics.Win
         // The properties of the items of a list, or of the items of a child list reached through the given list properties.
         internal static PropertyDescriptorCollection ItemProps(IList list, PropertyDescriptor[] path)
         {
-            if (list is ITypedList tl)
+            if (list is ITypedList tl && !(list is BindingSource && path != null && path.Length > 1))
                 try { return tl.GetItemProperties(path == null || path.Length == 0 ? null : path); } catch (NotImplementedException) { }
             var t = list is BindingSource bs ? ItemType(bs.List?.GetType(), bs.List) : ItemType(list?.GetType(), list);
             foreach (var p in path ?? new PropertyDescriptor[0]) t = ItemType(p.PropertyType, null);
