@@ -40,3 +40,5 @@ INSERT INTO [ProcessToWorkflowAssignment]([WorkflowID],[StartingProcessStatusID]
 INSERT INTO [AuthorizationPermissionsMap]([RoleID],[AuthorizationTypeID],[AttributeName],[PropertyKey],[PropertyValue],[CRUDPermission]) VALUES(7,1,'CutOptimizerModule','NewBatch','true','CRUD'),(7,1,'CutOptimizerModule','RenameBatch','true','CRUD');
 -- Floor / Estimated Job Pack's processes follow one another in the order of their steps
 INSERT INTO [ProcessToProcessAssignment]([PredecessorProcessID],[SuccessorProcessID],[IsActive]) SELECT a.[ProcessToWorkflowAssignmentID],b.[ProcessToWorkflowAssignmentID],1 FROM [ProcessToWorkflowAssignment] a JOIN [ProcessToWorkflowAssignment] b ON b.[WorkflowID]=a.[WorkflowID] AND b.[ProcessToWorkflowAssignmentID]=a.[ProcessToWorkflowAssignmentID]+1 WHERE a.[WorkflowID]=1;
+-- Each seeded product is its own root product, as the inventory lookup (Inventory.GetProductInfo) expects
+UPDATE [TJProduct] SET [RootProductID]=[ProductID] WHERE [RootProductID] IS NULL;

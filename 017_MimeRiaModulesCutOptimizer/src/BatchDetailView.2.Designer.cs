@@ -81,7 +81,7 @@ namespace MimeRia.Modules.CutOptimizer
             
             this.ultraCalendarInfo1.DataBindingsForAppointments.BindingContextControl = this;
             this.ultraCalendarInfo1.DataBindingsForOwners.BindingContextControl = this;
-            this.ultraCalendarLook1.ViewStyle = ViewStyle.Office2007;
+            this.ultraCalendarLook1.ViewStyle = Infragistics.Win.UltraWinSchedule.ViewStyle.Office2007;
 
             
             Infragistics.Win.Appearance appearance = new Infragistics.Win.Appearance();

@@ -16,16 +16,12 @@ using Infragistics.Win.Misc;
 using MimeRia.Infrastructure.Interface;
 using Infragistics.Win.UltraWinSchedule;
 using Infragistics.Win.UltraWinEditors;
-using MimeRia.Infrastructure.Interface.Providers.Cut;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using MimeRia.Infrastructure.Interface.Constants;
 using MimeRia.Infrastructure.Library.Helper;
-using MimeRia.Infrastructure.Interface.Events;
-using MimeRia.Infrastructure.Library.Events;
 using MimeRia.Infrastructure.Library;
 using MimeRia.Modules.CutOptimizer.Constants;
 using MimeRia.Infrastructure.Library.UI;
-using MimeRia.Infrastructure.CutServices.WorkflowService;
 using MimeRia.Infrastructure.bribeLioSharedServices.UOM;
 
 
@@ -526,7 +522,7 @@ namespace MimeRia.Modules.CutOptimizer
                 // When a rename fails on a saved batch, the name is put back from the header text
                 // and editing is locked again. On a new batch the text box is reset to a fixed
                 // default name instead.
-                if (!_presenter.IsNewBatch)
+                if (!_presenter.BatchIsNew())
                 {
                     _presenter.Batch.BatchName = this.Header.Text;
                     this.txtBatchName.Text = this.Header.Text;
@@ -543,7 +539,7 @@ namespace MimeRia.Modules.CutOptimizer
             // The navigation view is refreshed only after a successful rename, so its list shows
             // the new name.
             RefreshBatchNavigationView();
-            if (!_presenter.IsNewBatch)
+            if (!_presenter.BatchIsNew())
             {
                 this.txtBatchName.Enabled = false;
                 this.Header.Text = _presenter.Batch.BatchName;

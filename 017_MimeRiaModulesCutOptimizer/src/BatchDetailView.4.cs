@@ -17,7 +17,6 @@ using MimeRia.Modules.CutOptimizer.Interface;
 
 namespace MimeRia.Modules.CutOptimizer
 {
-    [SmartPart]
     public partial class BatchDetailView : bribeLioUserControlBase, IBatchDetailView
     {
         #region Methods

@@ -10,7 +10,6 @@ using Microsoft.Practices.CompositeUI.SmartParts;
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using MimeRia.Infrastructure.Library.UI;
-using MimeRia.Modules.Jobs.Interface.Events;
 using MimeRia.Modules.CutOptimizer.Interface;
 
 namespace MimeRia.Modules.CutOptimizer

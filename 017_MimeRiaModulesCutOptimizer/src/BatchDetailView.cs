@@ -138,7 +138,7 @@ namespace MimeRia.Modules.CutOptimizer
             // This is here since Treeview session reset uses the same stuff tied to 'NewBatch' button
             txtBatchName.Enabled = (_presenter.State == CommandState.NewBatch);
             // Setting no popup menu for schedule rundate
-            CalenderSchedRunDate.ContextMenu = new ContextMenu();            
+            CalenderSchedRunDate.ContextMenu = new System.Windows.Forms.ContextMenu();            
             BatchNavigationView navView = _presenter.CutOptimizerWorkItem.GetSmartPart<BatchNavigationView>();
             // Rename permission is worked out once per load. GetNewBatch and RenameBatch reuse
             // this value instead of asking again.

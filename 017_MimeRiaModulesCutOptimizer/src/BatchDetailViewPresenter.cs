@@ -329,7 +329,7 @@ namespace MimeRia.Modules.CutOptimizer
         {
             foreach (Job job in availableJobs)
             {
-                job.ImageIcon = bribeLioUtility.GetImageFromResx(job.State.ToString());
+                job.ImageIcon = (System.Drawing.Image)bribeLioUtility.GetImageFromResx(job.State.ToString());
             }
         }
 
@@ -1300,7 +1300,7 @@ namespace MimeRia.Modules.CutOptimizer
             JobCollection jobs = cutOptimizerService.GetJobs(jobIds);
             Job refreshJob = jobs[0];
             refreshJob.State = EntityConstants.JobState.OPTIMIZED;
-            refreshJob.ImageIcon = bribeLioUtility.GetImageFromResx(refreshJob.State.ToString());
+            refreshJob.ImageIcon = (System.Drawing.Image)bribeLioUtility.GetImageFromResx(refreshJob.State.ToString());
             AvailableJobs[AvailableJobs.IndexOf(oldJob)] = refreshJob;
         }
 

@@ -136,7 +136,7 @@ namespace MimeRia.Modules.CutOptimizer
             // view. Convert.ToBoolean throws unless the value's text is "True" or "False",
             // ignoring case.
             bool UseProductionRules = Convert.ToBoolean(ConfigValueFacade.GetInstance().
-                                    GetConfigValue(Constants.Configs.UseProductionRules.Name).Value.ToString());
+                                    GetConfigValue(Infrastructure.Interface.Constants.Configs.UseProductionRules.Name).Value.ToString());
 
             //Get the batch status order
             //ie: last, first, only, 

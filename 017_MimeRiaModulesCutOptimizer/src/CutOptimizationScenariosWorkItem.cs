@@ -4,7 +4,6 @@ using Infragistics.Practices.CompositeUI.WinForms;
 using Microsoft.Practices.CompositeUI.Services;
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
-using MimeRia.Infrastructure.Library.LogMessage;
 using MimeRia.Modules.CutOptimizer.Constants;
 using MimeRia.Modules.SharedServices.Services.Interface;
 using MimeRia.Modules.CutOptimizer.Interface;

@@ -9,7 +9,6 @@ using Microsoft.Practices.CompositeUI.EventBroker;
 using Microsoft.Practices.CompositeUI.SmartParts;
 using MimeRia.Modules.CutOptimizer.Constants;
 using MimeRia.Infrastructure.Interface;
-using MimeRia.Infrastructure.Library.LogMessage;
 using MimeRia.Modules.CutOptimizer.Properties;
 
 namespace MimeRia.Modules.CutOptimizer

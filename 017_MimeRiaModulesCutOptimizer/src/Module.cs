@@ -1,7 +1,6 @@
 using Microsoft.Practices.ObjectBuilder;
 using Microsoft.Practices.CompositeUI;
 using MimeRia.Infrastructure.Interface;
-using MimeRia.Infrastructure.Library.LogMessage;
 using Microsoft.Practices.ObjectBuilder;
 
 

@@ -10,7 +10,6 @@ using Microsoft.Practices.CompositeUI.Commands;
 using System.Windows.Forms;
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Interface.Constants;
-using MimeRia.Infrastructure.Library.LogMessage;
 using MimeRia.Modules.CutOptimizer.Properties;
 
 namespace MimeRia.Modules.CutOptimizer
@@ -28,8 +27,8 @@ namespace MimeRia.Modules.CutOptimizer
             AddServices();
             ExtendToolStrip();
             AddWorkItems();
-            ExtendMenu();
             AddViews();
+            ExtendMenu();
         }
 
         private void AddWorkItems()

@@ -5,7 +5,6 @@ using System.Collections;
 using System.Collections.Generic;
 using System.Security.Principal;
 
-using MimeRia.Infrastructure.CutServices.BusinessEntity;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using Services = MimeRia.Modules.CutOptimizer.Interface.Services;
 
@@ -29,6 +28,8 @@ using MimeRia.Infrastructure.bribeLioSharedServices.SYREVAN;
 using MimeRia.Modules.CutOptimizer.Interface.Services;
 
 using Constants = MimeRia.Infrastructure.Interface.Constants;
+using Site = MimeRia.Infrastructure.Interface.BusinessEntities.Site;
+using SiteCollection = MimeRia.Infrastructure.Interface.BusinessEntities.SiteCollection;
 using BusinessConstants = MimeRia.Infrastructure.Interface.BusinessEntities.Constants;
 using ProcessStatusEnum = MimeRia.Modules.SharedServices.Services.Interface.Constants.ProcessStatusEnum;
 using MimeRia.Infrastructure.Library.Helper;

@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using Microsoft.Practices.CompositeUI.EventBroker;
 using MimeRia.Infrastructure.CutServices;
 using MimeRia.Infrastructure.Interface.BusinessEntities.Helper;
-using MimeRia.Infrastructure.Interface.Configurations.CutConfiguration;
 using MimeRia.Infrastructure.Interface.Services;
 using MimeRia.Infrastructure.Library;
 using MimeRia.Infrastructure.JalriTo;

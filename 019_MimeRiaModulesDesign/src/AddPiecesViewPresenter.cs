@@ -9,7 +9,6 @@ using System.Data;
 using MimeRia.Infrastructure.Interface.Services;
 using MimeRia.Infrastructure.Library.Helper;
 using MimeRia.Infrastructure.bribeLioSharedServices.UOM;
-using MimeRia.Infrastructure.Interface.Factory;
 using MimeRia.Infrastructure.Interface.BusinessEntities.Constants;
 
 namespace MimeRia.Modules.Design

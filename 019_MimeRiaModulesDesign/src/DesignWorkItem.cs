@@ -9,20 +9,16 @@ using Microsoft.Practices.CompositeUI.Services;
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Interface.Services;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
-using MimeRia.Infrastructure.Interface.Exceptions;
 using MimeRia.Infrastructure.Interface.Constants;
 using MimeRia.Infrastructure.Library;
 using MimeRia.Infrastructure.Library.Services;
 using MimeRia.Infrastructure.Library.Helper;
 using MimeRia.Infrastructure.bribeLioSharedServices.UOM;
-using MimeRia.Infrastructure.bribeLioSharedServices.Logging;
 using MimeRia.Modules.Jobs.Helper;
 using MimeRia.Modules.Jobs.Interface.Services;
 using MimeRia.Modules.Design.Interface.Services;
-using MimeRia.Modules.Jobs.Faces;
 using System.Collections.Generic;
 
-using presentation = MimeRia.Modules.Design.UserInterface.Presentation;
 
 namespace MimeRia.Modules.Design
 {	
@@ -213,7 +209,7 @@ namespace MimeRia.Modules.Design
 			{
 				switch (lengthType)
 				{
-					case Constants.EditTypes.Exact:
+					case Constants.EditTypes.New:
                         if (product.DecimalLength == Convert.ToDecimal(decimalNewLength))
                         {
                             foundChange = false;
@@ -222,7 +218,7 @@ namespace MimeRia.Modules.Design
                         product.DecimalLength = Convert.ToDecimal(decimalNewLength);
 						break;
 
-					case Constants.EditTypes.Additive:
+					case Constants.EditTypes.PlusOrMinus:
                         if(decimalNewLength == 0)
                         {
                             foundChange = false;

@@ -376,7 +376,7 @@ namespace MimeRia.Modules.Design
             {
                 // OK in the confirmation lets the close go ahead and discards the changes. Any
                 // other answer cancels the close.
-                if (DialogResult.OK == _presenter.DesignWorkItem.MessageBoxService.ShowDialogForMessageId("CancelMLI", Constants.DisplayOption.OKCancel, "Cancel Changes"))
+                if (DialogResult.OK == _presenter.DesignWorkItem.MessageBoxService.ShowDialogForMessageId("CancelMLI", MimeRia.Infrastructure.Interface.Constants.DisplayOption.OKCancel, "Cancel Changes"))
                 {
                     return;
                 }
@@ -712,7 +712,7 @@ namespace MimeRia.Modules.Design
             if (grdOperations.Selected.Rows.Count == 0)
                 return;
 
-            if (_presenter.bribeLioWorkItem.MessageBoxService.ShowDialogForMessageId("DeleteOperation", Constants.DisplayOption.OKCancel) == DialogResult.OK)
+            if (_presenter.bribeLioWorkItem.MessageBoxService.ShowDialogForMessageId("DeleteOperation", MimeRia.Infrastructure.Interface.Constants.DisplayOption.OKCancel) == DialogResult.OK)
             {
                 //Get selected operations' Hash Codes
                 ArrayList selectedOperations = new ArrayList();

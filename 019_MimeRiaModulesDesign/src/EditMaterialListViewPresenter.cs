@@ -446,7 +446,7 @@ namespace MimeRia.Modules.Design
                 AddMarkToEndOfBoard();
             }
 
-            DesignWorkItem.UpdateLength(modLength, EditTypes.Rel, false);
+            DesignWorkItem.UpdateLength(modLength, Constants.EditTypes.PlusOrMinus, false);
             // The flag is true only for a negative trim, which shortens the piece.
             DesignWorkItem.UpdatePlotLabelForJobTrim((newTrimLengthInMillimeters < 0));
             return true;

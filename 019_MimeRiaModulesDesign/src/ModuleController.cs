@@ -2,7 +2,6 @@ using MimeRia.Infrastructure.Interface;
 using MimeRia.Modules.Design.Constants;
 using MimeRia.Modules.Design.Views.AddPiecesView;
 using MimeRia.Modules.Design.Views.EditMaterialListView;
-using MimeRia.Modules.Design.Views.EditMaterialListView.Report;
 
 namespace MimeRia.Modules.Design
 {
@@ -59,7 +58,7 @@ namespace MimeRia.Modules.Design
             DesignWorkItem.SmartParts.AddNew<Views.EditMaterialListView.EditPlotLabel>("EditPlotLabel");
             DesignWorkItem.SmartParts.AddNew<Views.EditMaterialListView.EditProduct>("EditProduct");
             DesignWorkItem.SmartParts.AddNew<Views.EditMaterialListView.EditQuantity>("EditQuantity");
-            DesignWorkItem.SmartParts.AddNew<Views.EditMaterialListView.SplitItemView>("SplitItemView");
+            DesignWorkItem.SmartParts.AddNew<SplitItemView>("SplitItemView");
             DesignWorkItem.SmartParts.AddNew<Views.AddPiecesView.AvailableProductsView>("AvailableProductsView");
         }
     }

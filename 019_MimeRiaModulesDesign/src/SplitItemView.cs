@@ -12,11 +12,9 @@ using Infragistics.Win.UltraWinGrid;
 using MimeRia.Modules.Design;
 using MimeRia.Modules;
 using MimeRia.Modules.Design.Interface;
-using MimeRia.Modules.Design.Interface.DTO;
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Interface.Constants;
 using MimeRia.Infrastructure.bribeLioSharedServices;
-using MimeRia.Infrastructure.Library.Exceptions;
 using MimeRia.Infrastructure.Library.UI;
 
 

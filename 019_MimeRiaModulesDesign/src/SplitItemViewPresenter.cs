@@ -1,15 +1,14 @@
 using System;
 using System.Collections.Generic;
 using System.Data;
-using Infrastructure.Library;
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
-using MimeRia.Modules.Design.Interface.Views;
 using MimeRia.Modules.Jobs;
 using System.Collections;
 using System.Windows.Forms;
 using MimeRia.Infrastructure.Interface.Constants;
 using MimeRia.Modules.Jobs.Helper;
+using JobImporting = MimeRia.Modules.Jobs.Helper.JobImporting;
 
 namespace MimeRia.Modules.Design {
 

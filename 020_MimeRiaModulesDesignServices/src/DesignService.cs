@@ -4,7 +4,6 @@ using Microsoft.Practices.CompositeUI;
 using MimeRia.Modules.Design.Interface.Services;
 using MimeRia.Modules.Jobs.Interface.Services;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
-using MimeRia.Infrastructure.PersistenceManager.TES.Managers;
 using MimeRia.Infrastructure.PersistenceManager.OF4Design;
 
 namespace MimeRia.Modules.Design.Services

@@ -12,6 +12,7 @@ using MimeRia.Infrastructure.Interface.BusinessEntities;
 using MimeRia.Infrastructure.Interface.Services;
 using MimeRia.Modules.Jobs.Interface.Services;
 using MimeRia.Infrastructure.Interface.Constants;
+using Product = MimeRia.Infrastructure.Interface.BusinessEntities.Product;
 
 namespace MimeRia.Modules.Jobs
 {

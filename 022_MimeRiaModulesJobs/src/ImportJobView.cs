@@ -10,7 +10,6 @@ using Infragistics.Win.UltraWinGrid;
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Library.UI;
 using MimeRia.Infrastructure.Library.Helper;
-using MimeRia.Infrastructure.CutServices.CutConfigService;
 using Microsoft.Practices.CompositeUI.SmartParts;
 
 namespace MimeRia.Modules.Jobs
@@ -72,7 +71,7 @@ namespace MimeRia.Modules.Jobs
             if (JobProperty.TxtJobName.Text.Equals("")) 
             {
                 bribeLioWorkItem wi = bribeLioUtility.GetiLevelWorkItem();
-                wi.MessageBoxService.ShowDialogForMessageId("NameEmpty", "Job", Constants.DisplayOption.OK, "Import Job");
+                wi.MessageBoxService.ShowDialogForMessageId("NameEmpty", "Job", MimeRia.Infrastructure.Interface.Constants.DisplayOption.OK, "Import Job");
             }
             else 
             {

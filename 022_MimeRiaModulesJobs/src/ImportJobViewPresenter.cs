@@ -94,7 +94,7 @@ namespace MimeRia.Modules.Jobs
             {
                 if (pView.ButtonClicked == "Ok")
                 {
-                    Helper.bribeLioUtility.GetiLevelWorkItem().MessageBoxService.ShowDialogForMessageId("JobTypeRequired", DisplayOption.Warning, "Import Error");
+                    MimeRia.Infrastructure.Library.Helper.bribeLioUtility.GetiLevelWorkItem().MessageBoxService.ShowDialogForMessageId("JobTypeRequired", DisplayOption.Warning, "Import Error");
                     pView.ValidationSuccess = false;
                     return;
                 }

@@ -1,6 +1,5 @@
 using MimeRia.Infrastructure.Interface;
 using Microsoft.Practices.CompositeUI;
-using MimeRia.Modules.Jobs.Interface.Extension;
 
 namespace MimeRia.Modules.Jobs
 {

@@ -1,7 +1,6 @@
 using System;
 using System.Data;
 using System.Drawing;
-using JalriTo.Solver.Exceptions;
 using System.Collections;
 using System.Collections.Generic;
 using System.Windows.Forms;
@@ -49,7 +48,7 @@ namespace MimeRia.Modules.Jobs
             InitializeGroupBox();
             InitialDisplayForGroupBox();
             jobProperties1 = ((JobsWorkItem)ilWorkItem.WorkItems.Get("JobsWorkItem")).SmartParts.Get<JobProperties>("JobProperties");
-            nodetypeMapper.Add(PSJNodeType.Group, GroupPanel);
+            nodetypeMapper.Add(PSJNodeType.ProjectGrouping, GroupPanel);
             nodetypeMapper.Add(PSJNodeType.Site, SitePanel);
             nodetypeMapper.Add(PSJNodeType.Project, ProjectPanel);
             nodetypeMapper.Add(PSJNodeType.Job, jobProperties1);
@@ -168,7 +167,7 @@ namespace MimeRia.Modules.Jobs
                 return;
             }
             PSJData psjData = _presenter.JobsWorkItem.SelectedNode.Tag as PSJData;
-            if (_presenter.JobsWorkItem.PSJTree.SelectedNodes.Count > 0 && psjData != null && psjData.NodeType != PSJNodeType.Stellar)
+            if (_presenter.JobsWorkItem.PSJTree.SelectedNodes.Count > 0 && psjData != null && psjData.NodeType != PSJNodeType.Root)
             {
                 // If edit mode is refused, the workspace is rebuilt to reset menus and editors;
                 // when it is allowed, focus moves to the name editor and the job menus and toolbar
@@ -198,7 +197,7 @@ namespace MimeRia.Modules.Jobs
         {
             switch (_presenter.JobsWorkItem.SelectedPSJData.NodeType)
             {
-                case PSJNodeType.Group:
+                case PSJNodeType.ProjectGrouping:
                     txtProjectGroup.Focus();
                     _presenter.CurrentTextControl = txtProjectGroup;
                     break;
@@ -235,7 +234,7 @@ namespace MimeRia.Modules.Jobs
             // Enables according to the selected node type
             switch (nodeType)
             {
-                case PSJNodeType.Stellar:
+                case PSJNodeType.Root:
                     _presenter.bribeLioWorkItem.ShellService.EnableMenusItems("NewFromMenu", "RefreshJobs", "GroupFromMenu",
                         "ProjectFromMenu", "Reports", "ConfigurationReport");
                     _presenter.bribeLioWorkItem.ShellService.EnableToolbarItems("New", "Group", "RefreshJobTB", "Project", "JobReports");
@@ -244,7 +243,7 @@ namespace MimeRia.Modules.Jobs
 
                     break;
 
-                case PSJNodeType.Group:
+                case PSJNodeType.ProjectGrouping:
                     _presenter.bribeLioWorkItem.ShellService.EnableMenusItems("NewFromMenu", "RefreshJobs", "GroupFromMenu", "ProjectFromMenu",
                         "Properties", "DeleteJobMenu", "Reports", "ConfigurationReport");
                     _presenter.bribeLioWorkItem.ShellService.EnableToolbarItems("New", "Group", "RefreshJobTB", "Project", "EditToolItem", "RefreshJobTB", "DeleteToolItem", "JobReports");
@@ -315,7 +314,7 @@ namespace MimeRia.Modules.Jobs
             {
                 case PSJNodeType.Site:
                     if (_presenter.JobsWorkItem.CurrentFilter != null && _presenter.JobsWorkItem.CurrentFilter !=
-                        Constants.Status.Open.ToString())
+                        MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Open.ToString())
                     {
                         DisableImport();
                     }
@@ -374,15 +373,15 @@ namespace MimeRia.Modules.Jobs
             {
                 if ((job != null) && (job.NodeType == PSJNodeType.Job))
                 {
-                    if ((job.Status == Constants.Status.Closed) || (job.Status == Constants.Status.Retired)
-                        || (job.State == Constants.JobState.Melting))
+                    if ((job.Status == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Closed) || (job.Status == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Retired)
+                        || (job.State == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.JobState.Melting))
                     {
                         return result;
                     }
                 }
                 if ((product != null) && (product.NodeType == PSJNodeType.Product))
                 {
-                    if ((product.IsBatched) || (product.Status == Constants.Status.Closed) || (product.Status == Constants.Status.Retired))
+                    if ((product.IsBatched) || (product.Status == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Closed) || (product.Status == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Retired))
                     {
                         return result;
                     }
@@ -564,7 +563,7 @@ namespace MimeRia.Modules.Jobs
                     EnableUIElements(node.NodeType);
                     switch (node.NodeType)
                     {
-                        case PSJNodeType.Group:
+                        case PSJNodeType.ProjectGrouping:
                             Header.Text = "Group";
                             gBxPropertiesDisplay.Controls.Add(GroupPanel);
                             tabControlJobs.Tabs["Projects"].Visible = true;
@@ -614,16 +613,16 @@ namespace MimeRia.Modules.Jobs
                             PopulateJob(_presenter.JobService.GetJob(node));
                             if (_presenter.PSJEntity != null)
                             {
-                                if (((Job)_presenter.PSJEntity).Status == Constants.Status.Closed ||
-                                    ((Job)_presenter.PSJEntity).Status == Constants.Status.Retired)
+                                if (((Job)_presenter.PSJEntity).Status == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Closed ||
+                                    ((Job)_presenter.PSJEntity).Status == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Retired)
                                 {
                                     _presenter.bribeLioWorkItem.ShellService.DisableUIElementsForCommandNames("AddtoBatch", "EditNode", "DefineBundles", "EditMaterialListDetails");
                                 }
                             }
                             if (_presenter.PSJEntity != null)
                             {
-                                if (((Job)_presenter.PSJEntity).State == Constants.JobState.Melting ||
-                                    ((Job)_presenter.PSJEntity).State == Constants.JobState.Batch ||
+                                if (((Job)_presenter.PSJEntity).State == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.JobState.Melting ||
+                                    ((Job)_presenter.PSJEntity).State == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.JobState.Batch ||
                                     _presenter.JobsWorkItem.IsEntityInBatch(_presenter.JobsWorkItem.SelectedPSJData))
                                 {
                                     _presenter.bribeLioWorkItem.ShellService.DisableUIElementsForCommandNames("EditMaterialListDetails");
@@ -640,14 +639,14 @@ namespace MimeRia.Modules.Jobs
                             _presenter.JobsWorkItem.EnableDisableAddToBatch(node);
                             if (_presenter.PSJEntity != null)
                             {
-                                if (((Product)_presenter.PSJEntity).JobStatus == Constants.Status.Closed ||
-                                    ((Product)_presenter.PSJEntity).JobStatus == Constants.Status.Retired)
+                                if (((Product)_presenter.PSJEntity).JobStatus == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Closed ||
+                                    ((Product)_presenter.PSJEntity).JobStatus == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Retired)
                                 {
                                     _presenter.bribeLioWorkItem.ShellService.DisableUIElementsForCommandNames("AddtoBatch", "EditNode", "DefineBundles");
                                 }
                             }
                             break;
-                        case PSJNodeType.Stellar:
+                        case PSJNodeType.Root:
                             gBxPropertiesDisplay.Visible = false;
                             tabControlJobs.Visible = false;
                             Header.Text = "Stellar";
@@ -664,7 +663,7 @@ namespace MimeRia.Modules.Jobs
 
                     // Group and root nodes have no status here; OldStatus holds the status as
                     // loaded so a later status change can be compared against it.
-                    if (_presenter.PSJEntity != null && node.NodeType != PSJNodeType.Group && node.NodeType != PSJNodeType.Stellar)
+                    if (_presenter.PSJEntity != null && node.NodeType != PSJNodeType.ProjectGrouping && node.NodeType != PSJNodeType.Root)
                         _presenter.OldStatus = bribeLioReflectionHelper.GetPropertyValue(_presenter.PSJEntity, "Status").ToString();
 
                     // Nodes that have children cannot be deleted, except jobs.
@@ -777,7 +776,7 @@ namespace MimeRia.Modules.Jobs
             txtProductName.Text = product.ProductName;
 
             // Outfeed Optimization settings need to be captured.
-            cbOutfeedOpt.DataSource = bribeLioUtility.GetEnumDescAsCollection(typeof(Constants.OutfeedOptimization));
+            cbOutfeedOpt.DataSource = bribeLioUtility.GetEnumDescAsCollection(typeof(MimeRia.Infrastructure.Interface.BusinessEntities.Constants.OutfeedOptimization));
             // The combo holds enum descriptions, so the product's value is matched by its
             // description text; if none matches, FindString gives -1 and nothing is selected.
             cbOutfeedOpt.SelectedIndex = cbOutfeedOpt.FindString(bribeLioUtility.GetEnumDescription(product.OutfeedOptimization));
@@ -795,8 +794,8 @@ namespace MimeRia.Modules.Jobs
             // A product whose node is in "Batch" state, or whose status is closed or retired,
             // loses edit, bundle, batch and material list commands.
             if (_presenter.JobsWorkItem.SelectedPSJData.State == "Batch" ||
-                product.Status == Constants.Status.Closed ||
-                product.Status == Constants.Status.Retired)
+                product.Status == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Closed ||
+                product.Status == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Retired)
             {
                 DisableDefineBundles();
             }
@@ -833,9 +832,9 @@ namespace MimeRia.Modules.Jobs
                 UpdateUIToReflectJobWithMaterialList(job);
             }
 
-            if (job.State == Constants.JobState.Melting ||
-                job.Status == Constants.Status.Closed ||
-                job.Status == Constants.Status.Retired)
+            if (job.State == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.JobState.Melting ||
+                job.Status == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Closed ||
+                job.Status == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Retired)
             {
                 DisableDefineBundles();
             }
@@ -970,7 +969,7 @@ namespace MimeRia.Modules.Jobs
         {
             Header.Text = site.SiteName;
 
-            cbSiteStatus.DataSource = bribeLioUtility.GetEnumAsCollection(typeof(Constants.Status));
+            cbSiteStatus.DataSource = bribeLioUtility.GetEnumAsCollection(typeof(MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status));
 
             txtSiteName.Text = site.SiteName;
             _presenter.CurrentTextControl = txtSiteName;
@@ -990,8 +989,8 @@ namespace MimeRia.Modules.Jobs
 
             // The tree's current filter text is turned into a Status so the schedule shows only
             // sites and jobs matching that filter.
-            Constants.Status filterStatus = (Constants.Status)bribeLioUtility.GetEnumValue(_presenter.JobsWorkItem.CurrentFilter, typeof(Constants.Status));
-            siteScheduleView.PopulateDataForSite(site, (Constants.Status)filterStatus);
+            MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status filterStatus = (MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status)bribeLioUtility.GetEnumValue(_presenter.JobsWorkItem.CurrentFilter, typeof(MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status));
+            siteScheduleView.PopulateDataForSite(site, (MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status)filterStatus);
 
             siteScheduleViewAppearance();
 
@@ -1052,7 +1051,7 @@ namespace MimeRia.Modules.Jobs
 
             // The status list is bound before the null check, so the combo has its items even when
             // there is no project.
-            cbProjectStatus.DataSource = bribeLioUtility.GetEnumAsCollection(typeof(Constants.Status));
+            cbProjectStatus.DataSource = bribeLioUtility.GetEnumAsCollection(typeof(MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status));
 
             if (project != null)
             {

@@ -189,11 +189,11 @@ namespace MimeRia.Modules.Jobs
                     // named after its node type.
                     if (item.NodeType == PSJNodeType.Product && ((Product)item).IsBatched)
                     {
-                        item.ImageIcon = MimeRia.Infrastructure.Library.Helper.bribeLioUtility.GetImageFromResx("ProductBatched");
+                        item.ImageIcon = (System.Drawing.Image)MimeRia.Infrastructure.Library.Helper.bribeLioUtility.GetImageFromResx("ProductBatched");
                     }
                     else
                     {
-                        item.ImageIcon = MimeRia.Infrastructure.Library.Helper.bribeLioUtility.GetImageFromResx(item.NodeType.ToString());
+                        item.ImageIcon = (System.Drawing.Image)MimeRia.Infrastructure.Library.Helper.bribeLioUtility.GetImageFromResx(item.NodeType.ToString());
                     }
                 }
             }

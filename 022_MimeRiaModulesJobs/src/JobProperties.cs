@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.ComponentModel;
 using System.Windows.Forms;
 using MimeRia.Infrastructure.Library.UI;
-using MimeRia.Modules.Jobs.Views.Job;
 using Microsoft.Practices.ObjectBuilder;
 using Microsoft.Practices.CompositeUI.SmartParts;
 using Microsoft.Practices.CompositeUI.EventBroker;
@@ -13,7 +12,6 @@ using MimeRia.Infrastructure.Library.Helper;
 using MimeRia.Infrastructure.Interface.BusinessEntities.Helper;
 using UltraEventArgs = MimeRia.Infrastructure.Interface.EventArgs<MimeRia.Infrastructure.Interface.BusinessEntities.Job>;
 using MimeRia.Infrastructure.bribeLioSharedServices;
-using MimeRia.Infrastructure.Interface.BusinessEntities.Solutions;
 using System.Drawing;
 
 namespace MimeRia.Modules.Jobs

@@ -19,6 +19,9 @@ using MimeRia.Infrastructure.bribeLioSharedServices.Helper;
 using MimeRia.Infrastructure.Library;
 using MimeRia.Infrastructure.Library.Helper;
 using MimeRia.Infrastructure.JalriTo;
+using JobLocation = MimeRia.Infrastructure.Interface.BusinessEntities.JobLocation;
+using WorkflowJobGroup = MimeRia.Infrastructure.Interface.BusinessEntities.WorkflowJobGroup;
+using WorkflowJobType = MimeRia.Infrastructure.Interface.BusinessEntities.WorkflowJobType;
 
 using MimeRia.Modules.Jobs.Helper.JobImporting;
 using MimeRia.Modules.Jobs.Interface.Services;
@@ -51,7 +54,7 @@ namespace MimeRia.Modules.Jobs
         /// Holds the status filter applied to every tree load. It starts as "All", and
         /// FilterByStatus replaces it.
         /// </summary>
-        private string currentFilterStatus = Constants.Status.All.ToString();
+        private string currentFilterStatus = MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.All.ToString();
         private IJobDataService jobService;
         private IWorkflowService workflowService;
         private RenvoRaConfigService configService;
@@ -510,7 +513,7 @@ namespace MimeRia.Modules.Jobs
                         // Its site becomes the new selection and the job node is hidden below.
                         if (!CurrentFilterStatus.Contains(((PSJData)currentNode.Tag).Status) && CurrentFilterStatus != "Partial" && data.NodeType == PSJNodeType.Job)
                             queryNode = GetNextVisibleSite(currentNode);
-                        else if (((PSJData)currentNode.Tag).Status == Constants.Status.Open.ToString() || ((PSJData)currentNode.Tag).Status == Constants.Status.Closed.ToString())
+                        else if (((PSJData)currentNode.Tag).Status == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Open.ToString() || ((PSJData)currentNode.Tag).Status == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Closed.ToString())
                         {
                             if (CurrentFilterStatus == "Partial" && data.NodeType == PSJNodeType.Job)
                                 queryNode = GetNextVisibleSite(currentNode);
@@ -594,9 +597,9 @@ namespace MimeRia.Modules.Jobs
                 // "Status" suffix as a unit. For example, "OpenStatus" becomes "Open",
                 // "ClosedStatus" becomes "Closed" and "RetiredStatus" becomes "Retired". A command
                 // name that started or ended on one of those letters once the suffix was gone
-                // would lose them too, so the result must still parse as a Constants.Status name.
+                // would lose them too, so the result must still parse as a MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status name.
                 string updatedStatus = command.Name.Trim("Status".ToCharArray());
-                bribeLioReflectionHelper.SetPropertyValue(JobsWorkItem.PSJEntity, "Status", bribeLioUtility.ParseEnum<Constants.Status>(updatedStatus));
+                bribeLioReflectionHelper.SetPropertyValue(JobsWorkItem.PSJEntity, "Status", bribeLioUtility.ParseEnum<MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status>(updatedStatus));
 
                 UpdateResult result = jobService.Save(this.JobsWorkItem.PSJEntity, this.JobsWorkItem.SelectedPSJData) as UpdateResult;
                 if (!result.Result)
@@ -1693,7 +1696,7 @@ namespace MimeRia.Modules.Jobs
                         ((Job)entity).JobLocation.JobLocationName = configService.GetConfigValue(Configs.DefaultJobLocation.Name).NewValue.ToString();
                         ScheduleJob(((Job)entity));
                     }
-                    entity = JobService.NewPSJ(entity, ref ur);
+                    entity = JobService.NewPSJ(entity, out ur);
                     // If the save is refused, nothing is added to the tree, the message is shown,
                     // and null is returned.
                     if (!ur.Result)
@@ -1798,7 +1801,7 @@ namespace MimeRia.Modules.Jobs
                         PSJData currentData;
                         // Products are added in ascending order of product name, and only cuttable
                         // ones become nodes.
-                        foreach (Product product in ((ProductCollection)job.ProductCollection.FindBy("ProductName", Constants.FilterCriteria.Ascending)))
+                        foreach (Product product in ((ProductCollection)job.ProductCollection.FindBy("ProductName", MimeRia.Infrastructure.Interface.BusinessEntities.Constants.FilterCriteria.Ascending)))
                         {
                             if (product.IsCuttable)
                             {

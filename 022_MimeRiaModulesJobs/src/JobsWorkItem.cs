@@ -130,7 +130,7 @@ namespace MimeRia.Modules.Jobs
                     MessageBoxService.ShowDialogForMessageId("NodeDeletedAlready", data.NodeType.ToString(), DisplayOption.Ok, "Job Manager");
                     return true;
 
-                case NodeStatus.Exists:
+                case NodeStatus.UnChanged:
                     return false;
 
                 // Any unrecognised status is treated like Exists, so the operation goes ahead.

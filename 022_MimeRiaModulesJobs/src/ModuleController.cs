@@ -1,6 +1,5 @@
 using MimeRia.Infrastructure.Interface;
 using Microsoft.Practices.CompositeUI;
-using MimeRia.Infrastructure.Library.Utilities;
 using Infragistics.Shared;
 using MimeRia.Infrastructure.Interface.Services;
 using Infragistics.Win;
@@ -60,6 +59,7 @@ namespace MimeRia.Modules.Jobs
 
         private void ExtendToolStrip()
         {
+            WorkItem.ShellService.BuildAllMenus("Jobs");
             WorkItem.ShellService.BuildToolBar("Jobs");
             WorkItem.ShellService.ShowToolBar("Jobs");
             WorkItem.ShellService.ShowMenu("Jobs");

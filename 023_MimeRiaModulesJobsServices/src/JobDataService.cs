@@ -11,11 +11,16 @@ using MimeRia.Infrastructure.Interface.BusinessEntities;
 using MimeRia.Infrastructure.Interface.BusinessEntities.Constants;
 using MimeRia.Infrastructure.Interface.BusinessEntities.Helper;
 using MimeRia.Infrastructure.Interface.Services;
+using MimeRia.Infrastructure.Library;
 using MimeRia.Infrastructure.Library.Services;
 using MimeRia.Infrastructure.JalriTo;
 using MimeRia.Infrastructure.PersistenceManager.JobManager;
 using MimeRia.Infrastructure.bribeLioSharedServices.UOM;
 using MimeRia.Modules.SharedServices.Services.Interface;
+using ProjectGrouping = MimeRia.Infrastructure.Interface.BusinessEntities.ProjectGrouping;
+using Project = MimeRia.Infrastructure.Interface.BusinessEntities.Project;
+using Site = MimeRia.Infrastructure.Interface.BusinessEntities.Site;
+using Status = MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status;
 
 namespace MimeRia.Modules.Jobs.Services
 {
@@ -129,10 +134,10 @@ namespace MimeRia.Modules.Jobs.Services
 		public NodeStatus IsMovedOrDeleted(PSJData node)
 		{
 			NodeChangeType type = jobManager.IsMovedOrDeleted(node);
-			if (type == NodeChangeType.New) return NodeStatus.NEW;
-			if (type == NodeChangeType.Moved) return NodeStatus.MOVED;
+			if (type == NodeChangeType.Unchanged) return NodeStatus.UnChanged;
+			if (type == NodeChangeType.Moved) return NodeStatus.Moved;
 			// Any change type other than New or Moved is reported as deleted.
-			return NodeStatus.DELETED;
+			return NodeStatus.Deleted;
 		}
 
 		public int GetRootNodeVersion()
@@ -283,6 +288,7 @@ namespace MimeRia.Modules.Jobs.Services
 			{
 				switch (imageIndex)
 				{
+					case (int)MainTreeImages.PROJECT_GROUP: return PSJNodeType.ProjectGrouping;
 					case (int)MainTreeImages.CLOSED_JOB: return PSJNodeType.Job;
 					case (int)MainTreeImages.CLOSED_FOLDER: return PSJNodeType.Site;
 					case (int)MainTreeImages.PROJECT: return PSJNodeType.Project;
@@ -896,7 +902,7 @@ namespace MimeRia.Modules.Jobs.Services
 		{
 			try
 			{
-				return setJobsStatus(jobs, Constants.Status.CLOSED);
+				return setJobsStatus(jobs, Status.Closed);
 			}
 			catch (bribeLioException ex)
 			{
@@ -912,7 +918,7 @@ namespace MimeRia.Modules.Jobs.Services
 		{
 			try
 			{
-				return setJobsStatus(jobsInBatch, Constants.Status.OPEN);
+				return setJobsStatus(jobsInBatch, Status.Open);
 			}
 			catch (bribeLioException ex)
 			{
@@ -968,7 +974,7 @@ namespace MimeRia.Modules.Jobs.Services
 		/// <param name="jobs">Jobs to Set</param>
 		/// <param name="jobStatus">OPEN or CLOSED</param>
 		/// <returns>A collection of locked jobs, if any</returns>
-		private JobCollection setJobsStatus(JobCollection jobs, Constants.Status jobStatus)
+		private JobCollection setJobsStatus(JobCollection jobs, Status jobStatus)
 		{
 			JobCollection lockedJobs = new JobCollection();
 			jobs.ForEach(delegate(Job job)
@@ -986,7 +992,7 @@ namespace MimeRia.Modules.Jobs.Services
 					}
 					catch (System.Exception ex)
 					{
-						throw (jobStatus == Constants.Status.CLOSED)
+						throw (jobStatus == Status.Closed)
 							? new bribeLioException("MSG_CloseJobFailed", ex)
 							: new bribeLioException("MSG_OpenJobFailed", ex);
 					}
@@ -1027,7 +1033,7 @@ namespace MimeRia.Modules.Jobs.Services
 
 		public void UpdateJobStatusBasedOnWorkflowCompletionStatus(JobCollection jobs)
 		{
-			Constants.Status oldStatus;
+			Status oldStatus;
 			JobCollection jobsClosed = new JobCollection();
 			
 			foreach (Job job in jobs)
@@ -1036,11 +1042,11 @@ namespace MimeRia.Modules.Jobs.Services
 				// A job with no processes counts as complete and is closed.
 				if (JobWorkflowIsComplete(job))
 				{
-					job.Status = Constants.Status.CLOSED;
+					job.Status = Status.Closed;
 				}
 				else
 				{
-					job.Status = Constants.Status.OPEN;
+					job.Status = Status.Open;
 				}
 
 				// Only jobs whose status changed are written. The list also includes jobs that

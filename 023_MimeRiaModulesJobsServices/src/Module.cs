@@ -1,7 +1,5 @@
 using Microsoft.Practices.CompositeUI;
 using MimeRia.Infrastructure.Interface;
-using MimeRia.Infrastructure.Interface.Common;
-using MimeRia.Infrastructure.Common;
 using Microsoft.Practices.ObjectBuilder;
 using Microsoft.Practices.CompositeUI.Services;
 

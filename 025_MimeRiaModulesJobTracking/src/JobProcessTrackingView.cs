@@ -10,7 +10,6 @@ using System.Collections;
 using System.Windows.Forms;
 using MimeRia.Infrastructure.Library.UI.SharedSmartParts;
 using Infragistics.Win.Misc;
-using MimeRia.Infrastructure.Library.UI.SharedSmartParts.SiteCollectionScheduleGrid;
 
 namespace MimeRia.Modules.JobTracking
 {

@@ -1,11 +1,8 @@
 using MimeRia.Modules.JobTracking.Interface;
-using MimeRia.Modules.JobTracking.Resources;
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using System.Windows.Forms;
-using MimeRia.Infrastructure.Interface.DataEntryForm;
 using MimeRia.Infrastructure.Library.UI.SharedSmartParts;
-using MimeRia.Infrastructure.Library.UI.SharedSmartParts.SiteCollectionScheduleGrid;
 
 namespace MimeRia.Modules.JobTracking
 {

@@ -2,7 +2,6 @@ using System.Windows.Forms;
 using Microsoft.Practices.CompositeUI.Commands;
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
-using MimeRia.Infrastructure.Iservices.ToolStripConstruction.Library;
 using MimeRia.Modules.JobTracking.Constants;
 using MimeRia.Modules.JobTracking.Helper;
 using Infragistics.Win.UltraWinGrid;

@@ -6,11 +6,9 @@ using Microsoft.Practices.CompositeUI.EventBroker;
 using Microsoft.Practices.ObjectBuilder;
 using Microsoft.Practices.CompositeUI;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
-using MimeRia.Modules.JobTracking.Services.Interface;
 using MimeRia.Modules.Jobs.Interface.Services;
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Modules.SharedServices.Services.Interface.Services;
-using MimeRia.Modules.SharedServices.Services.Interface.Actions;
 using System.Collections;
 using MimeRia.Modules.SharedServices.Services.Interface;
 #endregion

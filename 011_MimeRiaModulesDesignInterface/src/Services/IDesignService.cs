@@ -1,5 +1,6 @@
 using System.Collections;
 using System.Data;
+using MimeRia.Infrastructure.Interface.BusinessEntities;
 
 namespace MimeRia.Modules.Design.Interface.Services
 {
@@ -17,5 +18,8 @@ namespace MimeRia.Modules.Design.Interface.Services
 		void SaveConsiderList(ArrayList considerList);
 		string GetLock();
 		void ReleaseLock();
+		PMD GetPMD(int jobId);
+		bool SaveProduct(Product product);
+		ProductProperties GetProductProperties(string productID);
 	}
 }

@@ -283,6 +283,11 @@ namespace MimeRia.Infrastructure.PersistenceManager.WorkflowManager
             var dm = GetDataManager();
             dm.QueryCriteria.Clear();
             dm.QueryCriteria.And(JoinPath.ProcessGroup.ProcessGroupToProcessAssignment.ProcessToWorkflowAssignment.ConcreteJobToProcessAssignment.JobToWorkflowAssignment.Columns.JobID, materialListIDsWithJobs, MatchType.In);
+            // The criteria pick the groups; their processes are then all fetched, tracked jobs or not.
+            ArrayList groupIDs = new ArrayList();
+            foreach (JalriTo.ProcessGroup matched in dm.GetProcessGroupCollection()) groupIDs.Add(matched.ProcessGroupID);
+            dm.QueryCriteria.Clear();
+            dm.QueryCriteria.And(JoinPath.ProcessGroup.Columns.ProcessGroupID, groupIDs, MatchType.In);
 
             JalriTo.ProcessGroupCollection processGroups = dm.GetProcessGroupCollection(
                 FetchPath.ProcessGroup.ProcessGroupToProcessAssignment.Process,

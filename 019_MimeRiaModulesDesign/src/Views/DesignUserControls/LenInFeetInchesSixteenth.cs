@@ -98,7 +98,7 @@ namespace MimeRia.Modules.Design.Views.DesignUserControls
             txtInches.Clear();
             txtDecimalInches.Clear();
         }
-        public bool Validate(string ControlName, MimeRia.Infrastructure.Interface.BusinessEntities.Constants.EditTypes Lengthtype)
+        public bool Validate(string ControlName, Constants.EditTypes Lengthtype)
         {
             // This joins the box texts, so 5, 3 and 7 become 537. It is only a numeric check, not
             // the length itself.

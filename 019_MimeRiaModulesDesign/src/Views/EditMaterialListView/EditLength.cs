@@ -254,7 +254,7 @@ namespace MimeRia.Modules.Design.Views.EditMaterialListView
             valueListItem1.DisplayText = "New Length";
             valueListItem2.DataValue = "PlusOrMinus";
             valueListItem2.DisplayText = "+/-Length";
-            valueListItem3.DataValue = "RoundOf";
+            valueListItem3.DataValue = "Roundup";
             valueListItem3.DisplayText = "Round Up to";
             this.rdoLength.Items.AddRange(new Infragistics.Win.ValueListItem[] {
             valueListItem1,

@@ -70,7 +70,7 @@ namespace MimeRia.Modules.Design.Views.EditMaterialListView
             this.rdoQuantity.BorderStyle = Infragistics.Win.UIElementBorderStyle.Solid;
             valueListItem1.DataValue = "New";
             valueListItem1.DisplayText = " New Quantity";
-            valueListItem2.DataValue = "PlusOrMinus";
+            valueListItem2.DataValue = "Manipulate";
             valueListItem2.DisplayText = " +/-Quantity";
             this.rdoQuantity.Items.AddRange(new Infragistics.Win.ValueListItem[] {
             valueListItem1,

@@ -3,9 +3,7 @@ using System.IO;
 using System.Text;
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Library;
-using MimeRia.Infrastructure.Library.Extensions;
 using MimeRia.Infrastructure.Library.Helper;
-using MimeRia.Infrastructure.PersistenceManager.Data;
 using Strings = Microsoft.VisualBasic.Strings;
 using DateAndTime = Microsoft.VisualBasic.DateAndTime;
 
@@ -110,7 +108,7 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
 
         private static string GetPath()
         {
-            string tempPath = bribeLioUtility.GetiLevelWorkItem().CutConfigService.GetConfigValue(Constants.Configs.ProductionReportsDirectory.Name).NewValue;
+            string tempPath = bribeLioUtility.GetiLevelWorkItem().CutConfigService.GetConfigValue(MimeRia.Infrastructure.Interface.Constants.Configs.ProductionReportsDirectory.Name).NewValue;
 
             // Falls back to the application folder when the config value is missing or names a
             // folder that does not exist.

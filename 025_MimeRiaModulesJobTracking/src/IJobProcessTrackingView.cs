@@ -1,0 +1,7 @@
+namespace MimeRia.Modules.JobTracking
+{
+    /// <summary>View contract for the selected sites' job process schedule.</summary>
+    public interface IJobProcessTrackingView
+    {
+    }
+}

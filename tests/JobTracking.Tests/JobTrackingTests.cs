@@ -1,0 +1,256 @@
+using System;
+using System.Data;
+using System.Linq;
+using System.Windows.Forms;
+using Infragistics.Practices.CompositeUI.WinForms;
+using Infragistics.Win.UltraWinGrid;
+using Infragistics.Win.UltraWinTree;
+using Microsoft.Practices.CompositeUI;
+using Microsoft.Practices.CompositeUI.Commands;
+using Microsoft.Practices.CompositeUI.Menus;
+using Microsoft.Practices.CompositeUI.UIElements;
+using Microsoft.Practices.CompositeUI.WinForms;
+using MimeRia.Infrastructure.Interface;
+using MimeRia.Infrastructure.Interface.BusinessEntities;
+using MimeRia.Infrastructure.Interface.Constants;
+using MimeRia.Infrastructure.Interface.Services;
+using MimeRia.Infrastructure.Library.Services;
+using MimeRia.Infrastructure.Library.UI.SharedSmartParts;
+using MimeRia.Infrastructure.PersistenceManager.JobManager;
+using MimeRia.Modules.JobTracking;
+using MimeRia.Modules.SharedServices.Services.Interface.Services;
+using Xunit;
+using Orm = MimeRia.Infrastructure.JalriTo;
+using Status = MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status;
+
+namespace JobTracking.Tests
+{
+    /// <summary>The Job Tracking module loaded under a shell-like root, over open jobs that the Jobs module's way of saving made.</summary>
+    [Collection("db")]
+    public class JobTrackingTests : IDisposable
+    {
+        static Job northJob, southJob, eastJob;
+        readonly Form shell = new Form { Width = 1100, Height = 700 };
+        readonly WorkItem root = new WorkItem();
+        readonly IWorkflowService workflow;
+        readonly JobTrackingWorkItem work;
+        readonly TrackingNavigationView nav;
+        readonly UltraMdiTabWorkspace tabs = new UltraMdiTabWorkspace();
+
+        public JobTrackingTests()
+        {
+            Orm.Util.SetUserId("1", "tracking-test");
+            var adapters = new CommandAdapterMapService();
+            adapters.Register(typeof(ToolStripItem), typeof(ToolStripItemCommandAdapter));
+            adapters.Register(typeof(MenuItem), typeof(MimeRia.Infrastructure.Library.CABExtensions.MenuItemCommandAdapter));
+            root.Services.Add<ICommandAdapterMapService>(adapters);
+            var sites = new UIElementAdapterFactoryCatalog();
+            sites.RegisterFactory(new ToolStripUIAdapterFactory());
+            root.Services.Add<IUIElementAdapterFactoryCatalog>(sites);
+            var toolbar = new ToolStrip();
+            var left = new UltraExplorerBarWorkspace { Dock = DockStyle.Left, Width = 280, Style = Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarStyle.OutlookNavigationPane };
+            shell.Controls.Add(left);
+            shell.Controls.Add(toolbar);
+            tabs.MdiParent = shell;
+            root.UIExtensionSites.RegisterSite("MainToolbar", toolbar);
+            root.Workspaces.Add(left, "LeftWorkspace");
+            root.Workspaces.Add(tabs, "RightWorkspace");
+            root.Services.AddNew<bribeLioConfigService, IiLevelConfigService>();
+            root.Services.AddNew<bribeLioMessageBoxService, IiLevelMessageBoxService>();
+            root.Services.AddNew<bribeLioWorkItem, bribeLioWorkItem>();
+            root.Services.AddNew<bribeLioRegisterService, IiLevelRegisterService>();
+            root.Services.AddNew<bribeLioShellService, IiLevelShellService>();
+            root.Services.AddNew<bribeLioCutConfigService, RenvoRaConfigService>();
+            root.Services.AddNew<bribeLioProgressFormService, IiLevelProgressBarService>();
+            root.Services.AddNew<EventBrokerService, IEventBrokerService>();
+            root.Items.AddNew<MimeRia.Modules.SharedServices.Services.Module>().Load();
+            root.Items.AddNew<MimeRia.Modules.Jobs.Services.Module>().Load();
+            workflow = root.Services.Get<IWorkflowService>();
+            if (northJob == null)
+            {
+                northJob = SaveJob("North", "Floor A", "Estimated Job Pack");
+                southJob = SaveJob("South", "Cut B", "Cut Only");
+                eastJob = SaveJob("East", "Cut C", "Cut Only");
+            }
+
+            ((ModuleInit)root.Items.AddNew(typeof(MimeRia.Modules.JobTracking.Module), null)).Load();
+            shell.Show();
+            Pump();
+            work = Find(root) ?? Find(root.Services.Get<bribeLioWorkItem>());
+            nav = (TrackingNavigationView)work.SmartParts.Get("TrackingNavigationView");
+            // The user opens the Tracking group.
+            left.Activate(nav);
+            Pump();
+        }
+
+        static JobTrackingWorkItem Find(WorkItem parent)
+        {
+            return parent.WorkItems.Select(w => w.Value as JobTrackingWorkItem ?? Find(w.Value)).FirstOrDefault(w => w != null);
+        }
+
+        public void Dispose()
+        {
+            shell.Dispose();
+        }
+
+        static void Pump()
+        {
+            for (int i = 0; i < 5; i++) Application.DoEvents();
+        }
+
+        /// <summary>An open job in a workflow, saved as the Jobs module saves it, under a new project and site.</summary>
+        Job SaveJob(string siteName, string name, string jobType)
+        {
+            var manager = new JobPersistenceManager();
+            var project = new Project { ProjectName = siteName, ParentID = 1, ParentVersion = VersionOf(1) };
+            UpdateResult made = manager.Insert(project);
+            Assert.True(made.Result, made.Message);
+            var site = new Site { SiteName = siteName, ParentID = project.UID, ParentVersion = VersionOf(project.UID) };
+            Assert.True(manager.Insert(site).Result);
+            var job = new Job { JobName = name, ParentID = site.UID, ParentVersion = VersionOf(site.UID), ShipDate = DateTime.Today.AddDays(14),
+                JobGroup = new WorkflowJobGroup { JobGroupName = "Floor" }, WorkflowJobType = new WorkflowJobType { JobTypeName = jobType } };
+            job = workflow.ScheduleJob(job, workflow.GetWorkflowProcesses(job.JobGroup, job.WorkflowJobType));
+            manager.Read(site);
+            UpdateResult saved = manager.Insert(job);
+            Assert.True(saved.Result, saved.Message);
+            var dm = new Orm.DataManager(Orm.Config.Dsn);
+            dm.QueryCriteria.And(Orm.JoinPath.MaterialList.Columns.MaterialListID, job.JobID);
+            dm.GetMaterialList().Status = "Open";
+            dm.CommitAll();
+            return job;
+        }
+
+        static int VersionOf(int uid)
+        {
+            var dm = new Orm.DataManager(Orm.Config.Dsn);
+            dm.QueryCriteria.And(Orm.JoinPath.ProjectGrouping.Columns.Uid, uid);
+            return (int)dm.GetProjectGrouping().Version;
+        }
+
+        T Find<T>(Control parent, string name) where T : Control
+        {
+            return (T)parent.Controls.Find(name, true).Single();
+        }
+
+        static UltraTreeNode Node(UltraTree tree, string text)
+        {
+            return tree.Nodes.Cast<UltraTreeNode>().SelectMany(g => new[] { g }.Concat(g.Nodes.Cast<UltraTreeNode>())).First(n => n.Text == text);
+        }
+
+        ProcessTrackingView ProcessView { get { return (ProcessTrackingView)work.SmartParts.Get("ProcessTrackingView"); } }
+
+        DataRow[] Rows(string job)
+        {
+            return ProcessView.ProcessTable.Select("Job = '" + job + "'");
+        }
+
+        void CheckSite(string site)
+        {
+            Node(Find<UltraTree>(nav, "SiteJobTree"), site).CheckedState = CheckState.Checked;
+            Pump();
+        }
+
+        SiteCollection ShownSites
+        {
+            get { return Find<SiteCollectionScheduleGridView>((Control)work.SmartParts.Get("JobProcessTrackingView"), "siteCollectionScheduleGridView1").SiteCollection; }
+        }
+
+        [Fact]
+        public void ProcessGridShowsOneRowPerJobAndProcessWithLengthAndStatus()
+        {
+            Assert.IsType<ProcessTrackingView>(tabs.ActiveSmartPart);
+            DataRow[] rows = Rows("North : Floor A");
+            Assert.Equal(new[] { "Design", "Cutting", "Assembly", "Delivery" }, rows.Select(r => (string)r["ProcessName"]));
+            Assert.All(rows, r => Assert.NotNull(r["LinFtg"] as string));
+            Assert.All(rows, r => Assert.IsAssignableFrom<System.Drawing.Image>(r["NotStarted"]));
+            Assert.Equal(new[] { "Cutting" }, Rows("South : Cut B").Select(r => (string)r["ProcessName"]));
+
+            var groups = Find<UltraGrid>(ProcessView, "ProcessGrid").Rows.Cast<UltraGridGroupByRow>().ToList();
+            Assert.Equal("Process Group Design (1 Processes)", groups[0].Description);
+            Assert.Equal("Process Design (1 Jobs)", ((UltraGridGroupByRow)groups[0].Rows[0]).Description);
+        }
+
+        [Fact]
+        public void ProcessFilterHidesUncheckedProcessesAndIsSavedWhenTheViewCloses()
+        {
+            var tree = Find<UltraTree>(nav, "ProcessesTree");
+            Node(tree, "Cutting").CheckedState = CheckState.Unchecked;
+            Pump();
+            Assert.Equal(CheckState.Indeterminate, Node(tree, "Production").CheckedState);
+            DataView shown = ProcessView.ProcessTable.DefaultView;
+            Assert.DoesNotContain(shown.Cast<DataRowView>(), r => (string)r["ProcessName"] == "Cutting");
+            Assert.Contains(shown.Cast<DataRowView>(), r => (string)r["ProcessName"] == "Assembly");
+
+            Node(tree, "Design").CheckedState = CheckState.Unchecked;
+            Pump();
+            Assert.DoesNotContain(shown.Cast<DataRowView>(), r => (string)r["ProcessGroupName"] == "Design");
+
+            shell.Dispose();
+            var processes = workflow.GetJobTrackingProcessGroupCollection().SelectMany(g => g.ProcessCollection).ToList();
+            Assert.False(processes.Single(p => p.ProcessName == "Cutting").IsChecked);
+            Assert.True(processes.Single(p => p.ProcessName == "Assembly").IsChecked);
+            // The schedule's own filter is another.
+            Assert.True(workflow.GetProcessGroupCollection().SelectMany(g => g.ProcessCollection).Single(p => p.ProcessName == "Cutting").IsChecked);
+        }
+
+        [Fact]
+        public void CheckingSitesShowsTheirOpenJobsAndProcessesSortedBySite()
+        {
+            Find<Infragistics.Win.UltraWinTabControl.UltraTabControl>(nav, "TrackingTabControl").SelectedTab = Find<Infragistics.Win.UltraWinTabControl.UltraTabControl>(nav, "TrackingTabControl").Tabs[1];
+            Pump();
+            Assert.IsType<JobProcessTrackingView>(tabs.ActiveSmartPart);
+            Assert.Equal("Jobs", work.TrackingView);
+            CheckSite("South");
+            CheckSite("North");
+            Assert.Equal(new[] { "North", "South" }, ShownSites.Cast<Site>().Select(s => s.SiteName));
+            Job north = ShownSites[0].JobCollection.Cast<Job>().Single();
+            Assert.Equal("Floor A", north.JobName);
+            Assert.Equal(4, north.JobProcessCollection.Count);
+            Assert.Single(ShownSites[1].JobCollection);
+
+            Node(Find<UltraTree>(nav, "SiteJobTree"), "North").CheckedState = CheckState.Unchecked;
+            Pump();
+            Assert.Equal(new[] { "South" }, ShownSites.Cast<Site>().Select(s => s.SiteName));
+        }
+
+        /// <summary>The user marks every process of East's job Completed in the schedule grid and saves, which fires RefreshTracking.</summary>
+        void CompleteAndRefresh()
+        {
+            CheckSite("East");
+            Site east = ShownSites.Cast<Site>().Single(s => s.SiteName == "East");
+            foreach (JobProcess jp in east.JobCollection.Cast<Job>().Single().JobProcessCollection)
+            {
+                jp.ProcessStatus = new ProcessStatus { ProcessStatusID = 4, ProcessStatusName = "Completed" };
+                jp.EntityAction = EntityAction.Update;
+            }
+            SiteCollection saved = new SiteCollection();
+            saved.Add(east);
+            Assert.True(workflow.SaveJobProcessCollection(saved).Result);
+            root.EventTopics[EventTopicNames.RefreshTracking].Fire(this, EventArgs.Empty, null, Microsoft.Practices.CompositeUI.EventBroker.PublicationScope.Global);
+            Pump();
+        }
+
+        static Status StatusOf(Job job)
+        {
+            var dm = new Orm.DataManager(Orm.Config.Dsn);
+            dm.QueryCriteria.And(Orm.JoinPath.MaterialList.Columns.MaterialListID, job.JobID);
+            return (Status)Enum.Parse(typeof(Status), dm.GetMaterialList().Status);
+        }
+
+        [Fact]
+        public void RefreshClosesJobsWithCompleteWorkflowOnlyWhenAutomaticClosingIsEnabled()
+        {
+            var setting = root.Services.Get<RenvoRaConfigService>().GetConfigValue(Configs.AutomaticallyCloseJobs.Name);
+            setting.NewValue = "Never";
+            CompleteAndRefresh();
+            Assert.Equal(Status.Open, StatusOf(eastJob));
+            Assert.Single(ShownSites.Cast<Site>().Single(s => s.SiteName == "East").JobCollection);
+
+            setting.NewValue = "Enabled";
+            CompleteAndRefresh();
+            Assert.Equal(Status.Closed, StatusOf(eastJob));
+            Assert.Empty(ShownSites.Cast<Site>().Single(s => s.SiteName == "East").JobCollection);
+            Assert.Equal(Status.Open, StatusOf(northJob));
+        }
+    }
+}

@@ -1,0 +1,233 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Runtime.ExceptionServices;
+using System.Threading;
+using System.Windows.Forms;
+using Microsoft.Practices.CompositeUI;
+using Microsoft.Practices.CompositeUI.WinForms;
+using MimeRia.Infrastructure.Interface;
+using MimeRia.Infrastructure.Interface.BusinessEntities;
+using MimeRia.Infrastructure.JalriTo;
+using MimeRia.Infrastructure.Module.UI;
+using MimeRia.Infrastructure.Shell;
+using MimeRia.Modules.Jobs;
+using MimeRia.Modules.Jobs.Interface.Constants;
+using MimeRia.Modules.Jobs.Interface.Services;
+using Xunit;
+
+namespace Jobs.Tests
+{
+    /// <summary>The Jobs module in the running shell: its tree, commands and service on the database stand-in.</summary>
+    [Collection("db")]
+    public class JobsTests
+    {
+        JobsWorkItem jobs;
+        JobsNavigationBarPresenter tree;
+        IJobDataService service;
+
+        static JobsTests()
+        {
+            string home = Path.Combine(Path.GetTempPath(), "mimeria-jobs-tests");
+            if (Directory.Exists(home)) Directory.Delete(home, true);
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", home);
+            File.WriteAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ProfileCatalog.xml"), "<Modules>" + string.Concat(
+                new[] { "MimeRia.Infrastructure.Module", "MimeRia.Modules.SharedServices.Services", "MimeRia.Modules.Jobs.Services", "MimeRia.Modules.Jobs" }
+                .Select(m => "<Module AssemblyFile=\"" + m + ".dll\" />")) + "</Modules>");
+        }
+
+        [Fact]
+        public void NewGroupProjectSiteAndJobAreSavedUnderEachOtherAndShownInTheTree()
+        {
+            RunShell(() =>
+            {
+                PSJData job = NewJob("ProjectGrouping");
+                Assert.Equal(new[] { "New Job", "New Site", "New Project", "New ProjectGroup" }, Ancestors(job).Select(n => n.Description).Take(4));
+                PSJData saved = Find(service.GetPSJData("All"), job.GetTreeNodeKey());
+                Assert.Equal(PSJNodeType.ProjectGrouping, saved.Parent.Parent.Parent.NodeType);
+                Job entity = service.GetJob(saved);
+                Assert.NotNull(entity.WorkflowJobType.JobTypeName);
+            });
+        }
+
+        [Fact]
+        public void StatusCommandsSaveTheStatusAndTheFilterShowsOnlyJobsOfIt()
+        {
+            RunShell(() =>
+            {
+                PSJData job = NewJob("Project");
+                Exec("ClosedStatus");
+                Assert.Equal(MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Closed, service.GetJob(job).Status);
+                tree.RefreshTree("Open");
+                Assert.Null(jobs.PSJTree.GetNodeByKey(job.GetTreeNodeKey()));
+                tree.RefreshTree("Closed");
+                Assert.NotNull(jobs.PSJTree.GetNodeByKey(job.GetTreeNodeKey()));
+            });
+        }
+
+        [Fact]
+        public void DeleteRemovesTheNodeFiresJobDeletedAndTheDeletedNodeIsSeenAsSuch()
+        {
+            RunShell(() =>
+            {
+                PSJData job = NewJob("Project");
+                object deleted = null;
+                jobs.EventBrokerService.Subscribe("topic://bribeLioEventBroker/JobDeleted", new Action<object, object>((t, a) => deleted = ((MimeRia.Infrastructure.Interface.Services.EventBrokerArgs)a).Data));
+                Exec("DeleteNode");
+                Assert.Equal(job.PrimaryKey, deleted);
+                Assert.Null(Find(service.GetPSJData("All"), job.GetTreeNodeKey()));
+                Assert.Equal(NodeStatus.Deleted, service.IsMovedOrDeleted(job));
+                boxes.Clear();
+                Assert.True(jobs.ValidateForDeleteOrMove(job));
+                Assert.Equal(new[] { "Job Manager" }, boxes);
+            });
+        }
+
+        [Fact]
+        public void AMovedSiteIsSavedUnderItsNewProjectAndItsOldNodeIsSeenAsMoved()
+        {
+            RunShell(() =>
+            {
+                PSJData site = Ancestors(NewJob("Project")).ElementAt(1);
+                Select(jobs.PSJTree.Nodes[0]);
+                Exec("Project");
+                PSJData other = jobs.SelectedPSJData;
+                Assert.True(tree.ValidateDragDrop(other, site));
+                Assert.True(tree.MoveTreeNode(other, site));
+                Assert.Equal(NodeStatus.Moved, service.IsMovedOrDeleted(site));
+                Assert.Equal(other.UID, Find(service.GetPSJData("All"), site.GetTreeNodeKey()).Parent.UID);
+            });
+        }
+
+        [Fact]
+        public void AJobLockedByAnotherSessionCannotBeEdited()
+        {
+            RunShell(() =>
+            {
+                PSJData job = NewJob("Project");
+                string session;
+                Util.GetUserId(out session);
+                Util.SetUserId("1", "99001");
+                Assert.True(LockFactory.GetLockMgr(LockFactory.OptiFabLockMgr, Config.Dsn).GetLock(LockResource.MaterialList, job.PrimaryKey).Success);
+                Util.SetUserId("1", session);
+                boxes.Clear();
+                Exec("EditNode");
+                Assert.Equal(new[] { "Job Manager" }, boxes);
+            });
+        }
+
+        [Fact]
+        public void LinearFootageShowsTheSelectedJobsTotal()
+        {
+            RunShell(() =>
+            {
+                NewJob("Project");
+                Exec("LinearFtg");
+                Assert.Contains("Total Linear Footage", shownFootage ?? "");
+            });
+        }
+
+        /// <summary>From the root: a new group (or project), project, site and job through the New commands; the job stays selected.</summary>
+        PSJData NewJob(string first)
+        {
+            Select(jobs.PSJTree.Nodes[0]);
+            foreach (string command in first == "Project" ? new[] { "Project", "Site", "Job" } : new[] { first, "Project", "Site", "Job" })
+                Exec(command);
+            Assert.Equal(PSJNodeType.Job, jobs.SelectedPSJData.NodeType);
+            return jobs.SelectedPSJData;
+        }
+
+        static IEnumerable<PSJData> Ancestors(PSJData node)
+        {
+            for (; node != null; node = node.Parent) yield return node;
+        }
+
+        static PSJData Find(PSJData node, string key)
+        {
+            if (node.GetTreeNodeKey() == key) return node;
+            return node.Children.Select(c => Find(c, key)).FirstOrDefault(n => n != null);
+        }
+
+        void Select(TreeNode node)
+        {
+            jobs.PSJTree.SelectedNode = node;
+        }
+
+        void Exec(string command)
+        {
+            jobs.RootWorkItem.Commands[command].Execute();
+            Application.DoEvents();
+        }
+
+        static ShellForm shell;
+        static bribeLioWorkItem work;
+        static readonly List<string> boxes = new List<string>();
+        static string shownFootage;
+
+        /// <summary>
+        /// Runs body in the main window of one shell for all the tests (the shell's start-up, logged in as the Administrator);
+        /// its timer answers Yes to message boxes, noting their titles, and notes and closes the linear-footage dialog.
+        /// </summary>
+        void RunShell(Action body)
+        {
+            lock (boxes)
+                if (shell == null)
+                {
+                    var ready = new ManualResetEvent(false);
+                    var app = (FormShellApplication<WorkItem, ShellForm>)Activator.CreateInstance(typeof(ShellForm).Assembly.GetType("MimeRia.Infrastructure.Shell.ShellApplication"), true);
+                    int logins = 0;
+                    var thread = new Thread(() =>
+                    {
+                        var timer = new System.Windows.Forms.Timer { Interval = 100 };
+                        timer.Tick += (s, e) =>
+                        {
+                            foreach (Form form in Application.OpenForms.Cast<Form>().ToArray())
+                                if (form is frmLogin && form.Visible && logins++ < 3)
+                                {
+                                    form.Controls["txtUserName"].Text = form.Controls["txtPassword"].Text = "Administrator";
+                                    form.AcceptButton.PerformClick();
+                                }
+                                else if (form is TotalLinearFtgView && form.Visible)
+                                {
+                                    shownFootage = ((TotalLinearFtgView)form).LinearFootage;
+                                    form.Close();
+                                }
+                                else if (form.Modal && !(form is frmLogin) && form.Visible)
+                                {
+                                    boxes.Add(form.Text);
+                                    form.DialogResult = DialogResult.Yes;
+                                }
+                                else if (form is ShellForm && form.Visible && shell == null)
+                                {
+                                    work = app.RootWorkItem.Services.Get<bribeLioWorkItem>();
+                                    shell = (ShellForm)form;
+                                    ready.Set();
+                                }
+                        };
+                        timer.Start();
+                        app.Run();
+                    });
+                    thread.IsBackground = true;
+                    thread.SetApartmentState(ApartmentState.STA);
+                    thread.Start();
+                    Assert.True(ready.WaitOne(120000), "The shell did not start.");
+                }
+            Exception error = null;
+            shell.Invoke(new Action(() =>
+            {
+                try
+                {
+                    jobs = work.WorkItems.Get<JobsWorkItem>("JobsWorkItem");
+                    tree = jobs.Items.FindByType<JobsNavigationBarPresenter>().Single();
+                    service = work.Services.Get<IJobDataService>();
+                    boxes.Clear();
+                    body();
+                }
+                catch (Exception ex) { error = ex; }
+            }));
+            if (error != null)
+                ExceptionDispatchInfo.Capture(error).Throw();
+        }
+    }
+}
