@@ -511,7 +511,7 @@ namespace MimeRia.Modules.Jobs
                         // A job whose status is not in the current filter string, or an open or
                         // closed job under the "Partial" filter, no longer belongs in the view.
                         // Its site becomes the new selection and the job node is hidden below.
-                        if (!CurrentFilterStatus.Contains(((PSJData)currentNode.Tag).Status) && CurrentFilterStatus != "Partial" && data.NodeType == PSJNodeType.Job)
+                        if (!CurrentFilterStatus.Contains(((PSJData)currentNode.Tag).Status) && CurrentFilterStatus != "Partial" && CurrentFilterStatus != "All" && data.NodeType == PSJNodeType.Job)
                             queryNode = GetNextVisibleSite(currentNode);
                         else if (((PSJData)currentNode.Tag).Status == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Open.ToString() || ((PSJData)currentNode.Tag).Status == MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Closed.ToString())
                         {
@@ -549,7 +549,7 @@ namespace MimeRia.Modules.Jobs
                         // those whose status is excluded.
                         foreach (UltraTreeNode child in currentNode.Nodes)
                         {
-                            if (!CurrentFilterStatus.Contains(((PSJData)child.Tag).Status) && CurrentFilterStatus != "Partial")
+                            if (!CurrentFilterStatus.Contains(((PSJData)child.Tag).Status) && CurrentFilterStatus != "Partial" && CurrentFilterStatus != "All")
                                 child.Visible = false;
                         }
                         break;

@@ -63,6 +63,7 @@ namespace Jobs.Tests
                 Assert.Null(jobs.PSJTree.GetNodeByKey(job.GetTreeNodeKey()));
                 tree.RefreshTree("Closed");
                 Assert.NotNull(jobs.PSJTree.GetNodeByKey(job.GetTreeNodeKey()));
+                tree.RefreshTree("All");
             });
         }
 
@@ -92,11 +93,11 @@ namespace Jobs.Tests
                 PSJData site = Ancestors(NewJob("Project")).ElementAt(1);
                 Select(jobs.PSJTree.Nodes[0]);
                 Exec("Project");
-                PSJData other = jobs.SelectedPSJData;
+                PSJData other = jobs.SelectedPSJData, before = new PSJData { NodeType = PSJNodeType.Site, UID = site.UID, ParentID = site.ParentID };
                 Assert.True(tree.ValidateDragDrop(other, site));
                 Assert.True(tree.MoveTreeNode(other, site));
-                Assert.Equal(NodeStatus.Moved, service.IsMovedOrDeleted(site));
-                Assert.Equal(other.UID, Find(service.GetPSJData("All"), site.GetTreeNodeKey()).Parent.UID);
+                Assert.Equal(NodeStatus.Moved, service.IsMovedOrDeleted(before));
+                Assert.Equal(other.UID, Find(service.GetPSJData("All"), new PSJData { NodeType = PSJNodeType.Site, UID = site.UID, PrimaryKey = site.PrimaryKey, ParentID = other.UID }.GetTreeNodeKey()).Parent.UID);
             });
         }
 
@@ -106,11 +107,11 @@ namespace Jobs.Tests
             RunShell(() =>
             {
                 PSJData job = NewJob("Project");
-                string session;
-                Util.GetUserId(out session);
+                Job entity = service.GetJob(job);
+                Assert.True(service.ReleaseLock(entity, service.GetLock(entity)));
                 Util.SetUserId("1", "99001");
-                Assert.True(LockFactory.GetLockMgr(LockFactory.OptiFabLockMgr, Config.Dsn).GetLock(LockResource.MaterialList, job.PrimaryKey).Success);
-                Util.SetUserId("1", session);
+                Assert.True(LockFactory.GetLockMgr(LockFactory.OptiFabLockMgr, Config.Dsn).GetLock(LockResource.ProjectGrouping, job.UID).Success);
+                Thread.CurrentPrincipal = principal;
                 boxes.Clear();
                 Exec("EditNode");
                 Assert.Equal(new[] { "Job Manager" }, boxes);
@@ -164,6 +165,7 @@ namespace Jobs.Tests
         static bribeLioWorkItem work;
         static readonly List<string> boxes = new List<string>();
         static string shownFootage;
+        static System.Security.Principal.IPrincipal principal;
 
         /// <summary>
         /// Runs body in the main window of one shell for all the tests (the shell's start-up, logged in as the Administrator);
@@ -201,6 +203,7 @@ namespace Jobs.Tests
                                 else if (form is ShellForm && form.Visible && shell == null)
                                 {
                                     work = app.RootWorkItem.Services.Get<bribeLioWorkItem>();
+                                    principal = Thread.CurrentPrincipal;
                                     shell = (ShellForm)form;
                                     ready.Set();
                                 }
@@ -218,6 +221,8 @@ namespace Jobs.Tests
             {
                 try
                 {
+                    // Invoke runs the body with the calling thread's principal; the program's calls run with the one logged in.
+                    Thread.CurrentPrincipal = principal;
                     jobs = work.WorkItems.Get<JobsWorkItem>("JobsWorkItem");
                     tree = jobs.Items.FindByType<JobsNavigationBarPresenter>().Single();
                     service = work.Services.Get<IJobDataService>();

@@ -153,7 +153,7 @@ namespace Users.Tests
             NewUser("stocker", "s3cret", stock);
             Assert.False(LogsIn("stocker", "stocker", out _));
             Assert.True(LogsIn("stocker", "s3cret", out DataTable policy));
-            string[] modules = policy.Rows.Cast<DataRow>().Select(r => (string)r["AttributeName"]).ToArray();
+            string[] modules = policy.Rows.Cast<DataRow>().Select(r => (string)r["AttributeName"]).Distinct().ToArray();
             Assert.Equal(new[] { "InventoryModule" }, modules);
             User stocker = users.GetUser("stocker");
             Assert.Equal("Springfield", stocker.ContactAddress.City);

@@ -42,15 +42,17 @@ namespace Infragistics.Win.UltraWinEditors
     public class TextEditorControlBase : UltraControlBase
     {
         internal readonly TextBox Box = new TextBox { BorderStyle = BorderStyle.FixedSingle };
-        public TextEditorControlBase() { Host(Box); Box.TextChanged += (s, e) => ValueChanged?.Invoke(this, e); }
+        public TextEditorControlBase() : this(true) { }
+        // A combo editor hosts its own list box instead of the text box.
+        protected TextEditorControlBase(bool hostBox) { if (hostBox) Host(Box); Box.TextChanged += (s, e) => ValueChanged?.Invoke(this, e); }
         public event EventHandler ValueChanged;
         public event Infragistics.Win.PropertyChangedEventHandler PropertyChanged;
-        public bool ReadOnly
+        public virtual bool ReadOnly
         {
             get => Box.ReadOnly;
             set { if (Box.ReadOnly == value) return; Box.ReadOnly = value; PropertyChanged?.Invoke(this, new Infragistics.Win.PropertyChangedEventArgs(new PropChangeInfo(this, "ReadOnly"))); }
         }
-        public object Value { get => Box.Text; set => Box.Text = value == null || value is DBNull ? "" : value.ToString(); }
+        public virtual object Value { get => Box.Text; set => Box.Text = value == null || value is DBNull ? "" : value.ToString(); }
         public int MaxLength { get => Box.MaxLength; set => Box.MaxLength = value; }
         public bool Multiline { get => Box.Multiline; set => Box.Multiline = value; }
         public bool AcceptsTab { get => Box.AcceptsTab; set => Box.AcceptsTab = value; }
@@ -138,12 +140,12 @@ namespace Infragistics.Win.UltraWinEditors
         public void EndInit() { }
     }
 
-    public class UltraComboEditor : UltraControlBase
+    public class UltraComboEditor : TextEditorControlBase
     {
         readonly ComboBox box = new ComboBox { DropDownStyle = ComboBoxStyle.DropDownList };
         readonly ValueList list = new ValueList();
         bool filling;
-        public UltraComboEditor()
+        public UltraComboEditor() : base(false)
         {
             Host(box);
             list.ValueListItems.Changed = Fill;
@@ -151,7 +153,8 @@ namespace Infragistics.Win.UltraWinEditors
             box.DropDown += (s, e) => BeforeDropDown?.Invoke(this, new CancelEventArgs());
             box.DropDownClosed += (s, e) => AfterCloseUp?.Invoke(this, e);
         }
-        public event EventHandler SelectionChanged, ValueChanged, AfterCloseUp;
+        public event EventHandler SelectionChanged, AfterCloseUp;
+        public new event EventHandler ValueChanged;
         public event CancelEventHandler BeforeDropDown;
         public ValueListItemsCollection Items => list.ValueListItems;
         public Infragistics.Win.DropDownStyle DropDownStyle
@@ -159,10 +162,12 @@ namespace Infragistics.Win.UltraWinEditors
             get => box.DropDownStyle == ComboBoxStyle.DropDown ? Infragistics.Win.DropDownStyle.DropDown : Infragistics.Win.DropDownStyle.DropDownList;
             set => box.DropDownStyle = value == Infragistics.Win.DropDownStyle.DropDown ? ComboBoxStyle.DropDown : ComboBoxStyle.DropDownList;
         }
-        public bool ReadOnly { get => !box.Enabled; set => box.Enabled = !value; }
-        public object DataSource { get; set; }
-        public string DisplayMember { get; set; }
-        public string ValueMember { get; set; }
+        public override bool ReadOnly { get => !box.Enabled; set => box.Enabled = !value; }
+        object dataSource; string displayMember, valueMember;
+        // Setting the source or a member binds the items again.
+        public object DataSource { get => dataSource; set { dataSource = value; DataBind(); } }
+        public string DisplayMember { get => displayMember; set { displayMember = value; if (dataSource != null) DataBind(); } }
+        public string ValueMember { get => valueMember; set { valueMember = value; if (dataSource != null) DataBind(); } }
 
         void Fill()
         {
@@ -175,7 +180,7 @@ namespace Infragistics.Win.UltraWinEditors
             filling = false;
         }
 
-        // Fills the items from DataSource: DisplayMember gives the text, ValueMember the value, the object is ListObject.
+        // Fills the items from DataSource: DisplayMember gives the text, ValueMember (else the first property) the value, the object is ListObject.
         public void DataBind()
         {
             var items = DataSource == null ? null : ListHelper.ListOf(DataSource, null);
@@ -185,7 +190,7 @@ namespace Infragistics.Win.UltraWinEditors
             if (items != null)
                 foreach (var o in items)
                 {
-                    var v = string.IsNullOrEmpty(ValueMember) ? o : ps.Find(ValueMember, true)?.GetValue(o);
+                    var v = !string.IsNullOrEmpty(ValueMember) ? ps.Find(ValueMember, true)?.GetValue(o) : string.IsNullOrEmpty(DisplayMember) || ps.Count == 0 ? o : ps[0].GetValue(o);
                     var t = string.IsNullOrEmpty(DisplayMember) ? o?.ToString() : ps.Find(DisplayMember, true)?.GetValue(o)?.ToString();
                     list.ValueListItems.Add(new ValueListItem(v, t) { ListObject = o });
                 }
@@ -195,9 +200,10 @@ namespace Infragistics.Win.UltraWinEditors
 
         public ValueListItem SelectedItem { get => box.SelectedItem as ValueListItem; set => box.SelectedItem = value; }
         public int SelectedIndex { get => box.SelectedIndex; set => box.SelectedIndex = value < box.Items.Count ? value : -1; }
-        public object Value { get => SelectedItem?.DataValue ?? (box.DropDownStyle == ComboBoxStyle.DropDown ? box.Text : null); set => SelectedItem = list.FindByDataValue(value); }
+        public override object Value { get => SelectedItem?.DataValue ?? (box.DropDownStyle == ComboBoxStyle.DropDown ? box.Text : null); set => SelectedItem = list.FindByDataValue(value); }
         public int FindString(string text) => box.FindString(text);
-        public void Clear() { Items.Clear(); box.Text = ""; }
+        public new void Clear() { Items.Clear(); box.Text = ""; }
+        public new bool Focus() => box.Focus();
     }
 
     public class UltraOptionSet : Panel, ISupportInitialize

@@ -51,7 +51,7 @@ namespace Infragistics.Win.UltraWinTree
         public UltraTreeNode Add(UltraTreeNode node) { inner.Add(node); node.ShowImage(); return node; }
         public UltraTreeNode Add(string key) => Add(key, key);
         public UltraTreeNode Add(string key, string text) => Add(new UltraTreeNode(key, text));
-        public void Clear() { inner.Clear(); tree?.Hidden.RemoveAll(h => h.hiddenParent == null); }
+        public void Clear() { inner.Clear(); if (tree != null) { tree.Hidden.RemoveAll(h => h.hiddenParent == null); tree.hiddenSelected = null; } }
         // A copy, so that hiding nodes while walking them misses none.
         public IEnumerator GetEnumerator() => new ArrayList(inner).GetEnumerator();
     }
@@ -95,10 +95,12 @@ namespace Infragistics.Win.UltraWinTree
                 if (visible == value) return;
                 visible = value;
                 // A hidden node leaves the TreeView; the tree keeps it for GetNodeByKey.
-                if (!value && TreeView is UltraTree t) { hiddenParent = base.Parent as UltraTreeNode; hiddenFrom = base.Parent != null ? base.Parent.Nodes : t.Nodes_; hiddenAt = Index; t.Hidden.Add(this); base.Remove(); }
+                if (!value && TreeView is UltraTree t) { if (t.SelectedNode == this) t.hiddenSelected = this; hiddenParent = base.Parent as UltraTreeNode; hiddenFrom = base.Parent != null ? base.Parent.Nodes : t.Nodes_; hiddenAt = Index; t.Hidden.Add(this); base.Remove(); }
                 else if (value && hiddenFrom != null) { hiddenFrom.Insert(Math.Min(hiddenAt, hiddenFrom.Count), this); (TreeView as UltraTree)?.Hidden.Remove(this); hiddenFrom = null; hiddenParent = null; }
             }
         }
+        // A hidden node keeps its path under its old parent.
+        public new string FullPath => TreeView == null && hiddenParent != null ? hiddenParent.FullPath + "\\" + Text : base.FullPath;
         public void BringIntoView() => EnsureVisible();
         internal void SyncFromCheckBox() => CheckedState = Checked ? CheckState.Checked : CheckState.Unchecked;
     }
@@ -107,6 +109,7 @@ namespace Infragistics.Win.UltraWinTree
     {
         internal int syncing;
         internal readonly List<UltraTreeNode> Hidden = new List<UltraTreeNode>();
+        internal UltraTreeNode hiddenSelected;
         internal TreeNodeCollection Nodes_ => base.Nodes;
         object dataSource; string dataMember;
         public UltraTree() { HideSelection = false; }
@@ -120,7 +123,7 @@ namespace Infragistics.Win.UltraWinTree
             return i;
         }
         public new TreeNodesCollection Nodes => new TreeNodesCollection(base.Nodes, this);
-        public SelectedNodesCollection SelectedNodes { get { var s = new SelectedNodesCollection(); if (SelectedNode is UltraTreeNode n) s.Add(n); return s; } }
+        public SelectedNodesCollection SelectedNodes { get { var s = new SelectedNodesCollection(); if ((SelectedNode ?? hiddenSelected) is UltraTreeNode n) s.Add(n); return s; } }
         public Override Override { get => ovr; set { ovr = value ?? new Override(); CheckBoxes = ovr.NodeStyle == NodeStyle.CheckBox || ovr.NodeStyle == NodeStyle.CheckBoxTriState; } }
         Override ovr = new Override();
         public ViewStyle ViewStyle { get; set; }
@@ -148,7 +151,7 @@ namespace Infragistics.Win.UltraWinTree
             if (syncing == 0 && e.Node is UltraTreeNode n) { var h = BeforeCheck; BeforeCheck = null; try { n.SyncFromCheckBox(); } finally { BeforeCheck = h; } }
         }
         protected override void OnBeforeSelect(TreeViewCancelEventArgs e) { base.OnBeforeSelect(e); if (e.Node is UltraTreeNode n && !n.Enabled) e.Cancel = true; }
-        protected override void OnAfterSelect(TreeViewEventArgs e) { base.OnAfterSelect(e); AfterSelect?.Invoke(this, new SelectEventArgs(SelectedNodes)); }
+        protected override void OnAfterSelect(TreeViewEventArgs e) { hiddenSelected = null; base.OnAfterSelect(e); AfterSelect?.Invoke(this, new SelectEventArgs(SelectedNodes)); }
         protected override void OnMouseDown(MouseEventArgs e)
         {
             base.OnMouseDown(e);
