@@ -37,8 +37,12 @@ INSERT INTO [WorkflowJobGroupToWorkflowJobTypeAssignment]([WorkflowJobGroupID],[
 INSERT INTO [ProcessToWorkflowAssignment]([WorkflowID],[StartingProcessStatusID],[ProcessGroupToProcessAssignmentID],[ProcessDuration],[IsActive]) SELECT 1,1,[ProcessGroupToProcessAssignmentID],1,1 FROM [ProcessGroupToProcessAssignment] ORDER BY [ProcessGroupToProcessAssignmentID];
 INSERT INTO [ProcessToWorkflowAssignment]([WorkflowID],[StartingProcessStatusID],[ProcessGroupToProcessAssignmentID],[ProcessDuration],[IsActive]) SELECT w.[WorkflowID],1,a.[ProcessGroupToProcessAssignmentID],1,1 FROM [Workflow] w,[ProcessGroupToProcessAssignment] a WHERE w.[WorkflowID]>1 AND a.[ProcessGroupID]=2 AND a.[ProcessID]=2;
 -- The Cut Optimizer's operations (017, 018) for its role
-INSERT INTO [AuthorizationPermissionsMap]([RoleID],[AuthorizationTypeID],[AttributeName],[PropertyKey],[PropertyValue],[CRUDPermission]) VALUES(7,1,'CutOptimizerModule','NewBatch','true','CRUD'),(7,1,'CutOptimizerModule','RenameBatch','true','CRUD');
+INSERT INTO [AuthorizationPermissionsMap]([RoleID],[AuthorizationTypeID],[AttributeName],[PropertyKey],[PropertyValue],[CRUDPermission]) VALUES(7,1,'CutOptimizerModule','NewBatch','true','CRUD'),(7,1,'CutOptimizerModule','RenameBatch','true','CRUD'),(5,1,'JobManagerModule','EditToolItem','true','CRUD'),(6,1,'InventoryModule','EditToolBar','true','CRUD');
 -- Floor / Estimated Job Pack's processes follow one another in the order of their steps
 INSERT INTO [ProcessToProcessAssignment]([PredecessorProcessID],[SuccessorProcessID],[IsActive]) SELECT a.[ProcessToWorkflowAssignmentID],b.[ProcessToWorkflowAssignmentID],1 FROM [ProcessToWorkflowAssignment] a JOIN [ProcessToWorkflowAssignment] b ON b.[WorkflowID]=a.[WorkflowID] AND b.[ProcessToWorkflowAssignmentID]=a.[ProcessToWorkflowAssignmentID]+1 WHERE a.[WorkflowID]=1;
 -- Each seeded product is its own root product, as the inventory lookup (Inventory.GetProductInfo) expects
 UPDATE [TJProduct] SET [RootProductID]=[ProductID] WHERE [RootProductID] IS NULL;
+-- The joist's depth and width in inches, which the design checks of holes and end cuts read (019)
+UPDATE [TJProduct] SET [ProductDepth]=11.875,[Width]=1.75 WHERE [ProductID]=1011;
+-- The other seeded products' depth and width in inches, which the optimiser writes into each piece (012)
+UPDATE [TJProduct] SET [ProductDepth]=11.875,[Width]=CASE [ProductID] WHEN 1385 THEN 3.5 WHEN 1715 THEN 1.25 ELSE 1.75 END WHERE [ProductDepth] IS NULL;

@@ -152,7 +152,7 @@ namespace MimeRia.Modules.Design
             if (DesignWorkItem.Job != null)
             {
                 //Get products for the job.
-                ProductCollection filteredCollection = DesignWorkItem.Job.ProductCollection.FindBy("ProductName", FilterCriteria.Begins) as ProductCollection;
+                ProductCollection filteredCollection = DesignWorkItem.Job.ProductCollection.FindBy("ProductName", FilterCriteria.Unique) as ProductCollection;
                 //Filter only cut product for the materiallist
                 filteredCollection = filteredCollection.FindBy("IsCuttable", "True") as ProductCollection;
 

@@ -9,7 +9,10 @@ using MimeRia.Infrastructure.Interface.BusinessEntities;
 using System.Collections;
 using System.Windows.Forms;
 using MimeRia.Infrastructure.Library.UI.SharedSmartParts;
+using Infragistics.Win;
 using Infragistics.Win.Misc;
+using MimeRia.Infrastructure.Library.Helper;
+using MimeRia.Modules.SharedServices.Services.Interface.Constants;
 
 namespace MimeRia.Modules.JobTracking
 {
@@ -25,6 +28,15 @@ namespace MimeRia.Modules.JobTracking
             // Starts with an empty collection so the grid has something bound before the first
             // tree click.
             siteCollectionScheduleGridView1.SiteCollection = new SiteCollection();
+            // A process's status is picked in the schedule, and each pick is saved once the edit ends.
+            ValueList statuses = new ValueList();
+            foreach (ProcessStatusEnum status in Enum.GetValues(typeof(ProcessStatusEnum)))
+                statuses.ValueListItems.Add(bribeLioUtility.GetEnumDescription(status), bribeLioUtility.GetEnumDescription(status));
+            siteCollectionScheduleGridView1.ProcessStatusList = statuses;
+            siteCollectionScheduleGridView1.SiteScheduleGrid.AfterCellUpdate += delegate
+            {
+                BeginInvoke((MethodInvoker)delegate { _presenter.SaveProcesses(siteCollectionScheduleGridView1.SiteCollection); });
+            };
         }
 
         [CreateNew]

@@ -1,4 +1,9 @@
+using System;
+using Microsoft.Practices.CompositeUI;
+using Microsoft.Practices.CompositeUI.EventBroker;
+using MimeRia.Infrastructure.Interface.Constants;
 using MimeRia.Modules.JobTracking.Interface;
+using MimeRia.Modules.SharedServices.Services.Interface.Services;
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using System.Windows.Forms;
@@ -15,6 +20,22 @@ namespace MimeRia.Modules.JobTracking
         public override void OnViewReady()
         {
             base.OnViewReady();
+        }
+
+        [ServiceDependency]
+        public IWorkflowService WorkflowService { get; set; }
+
+        [EventPublication(EventTopicNames.RefreshTracking, PublicationScope.Global)]
+        public event EventHandler RefreshTracking;
+
+        /// <summary>Saves the processes edited in the schedule; the tracking views then refresh themselves.</summary>
+        public void SaveProcesses(SiteCollection sites)
+        {
+            UpdateResult result = WorkflowService.SaveJobProcessCollection(sites);
+            if (!result.Result)
+                bribeLioWorkItem.MessageBoxService.ShowDialog(result.Message, DisplayOption.Ok, "Job Tracking");
+            else if (RefreshTracking != null)
+                RefreshTracking(this, EventArgs.Empty);
         }
 
         public void OnCloseView()

@@ -1668,6 +1668,9 @@ namespace MimeRia.Infrastructure.JalriTo {
             dataTable533.Columns.Add("Width", typeof(decimal));
             dataTable533.Columns["Width"].AllowDBNull = true;
             dataTable533.Columns["Width"].ReadOnly = false;
+            dataTable533.Columns.Add("ProductStatusID", typeof(byte));
+            dataTable533.Columns["ProductStatusID"].AllowDBNull = true;
+            dataTable533.Columns["ProductStatusID"].ReadOnly = false;
             DataTable dataTable550 = dataTable533;
             dataTable550.PrimaryKey = new DataColumn[] {
                     dataTable533.Columns["ProductID"]};

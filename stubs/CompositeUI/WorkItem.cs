@@ -80,6 +80,7 @@ namespace Microsoft.Practices.CompositeUI
         }
 
         internal bool IsBuilt(object item) => wired.ContainsKey(item);
+        static readonly System.Runtime.CompilerServices.ConditionalWeakTable<object, WorkItem> builtAnywhere = new System.Runtime.CompilerServices.ConditionalWeakTable<object, WorkItem>();
 
         /// <summary>Injects [ServiceDependency]/[CreateNew] properties, wires publications, subscriptions and command handlers, and takes in a control's workspaces and smart parts.</summary>
         internal void BuildUp(object item)
@@ -87,6 +88,8 @@ namespace Microsoft.Practices.CompositeUI
             if (item == null || wired.ContainsKey(item)) return;
             var undo = new List<Action>();
             wired[item] = undo;
+            builtAnywhere.Remove(item);
+            builtAnywhere.Add(item, this);
             if (item is WorkItem child && child != this)
             {
                 if (child.Parent == null) child.Parent = this;
@@ -118,16 +121,26 @@ namespace Microsoft.Practices.CompositeUI
             if (item is Control control) TakeInChildren(control);
         }
 
-        void TakeInChildren(Control control)
+        readonly HashSet<Control> watched = new HashSet<Control>();
+
+        void TakeInChildren(Control control, bool late = false)
         {
+            // A tab page shown after being hidden is taken in then.
+            if (control is TabControl && watched.Add(control)) control.ControlAdded += (s, e) => TakeIn(e.Control, true);
             var children = new Control[control.Controls.Count];
             control.Controls.CopyTo(children, 0);
-            foreach (var c in children)
+            foreach (var c in children) TakeIn(c, late);
+        }
+
+        void TakeIn(Control c, bool late)
+        {
+            if (c is IWorkspace ws && !string.IsNullOrEmpty(c.Name) && !Workspaces.Contains(c.Name)) Workspaces.Add(ws, c.Name);
+            if (c.GetType().IsDefined(typeof(SmartPartAttribute), true) && !IsBuilt(c))
             {
-                if (c is IWorkspace ws && !string.IsNullOrEmpty(c.Name) && !Workspaces.Contains(c.Name)) Workspaces.Add(ws, c.Name);
-                if (c.GetType().IsDefined(typeof(SmartPartAttribute), true) && !IsBuilt(c)) SmartParts.Add(c);
-                else TakeInChildren(c);
+                // A smart part that another work item built and a workspace shows stays that work item's.
+                if (!late || !builtAnywhere.TryGetValue(c, out _)) SmartParts.Add(c);
             }
+            else TakeInChildren(c, late);
         }
 
         /// <summary>Unwires what BuildUp wired for the item.</summary>

@@ -153,8 +153,34 @@ namespace OrmLib
 					}
 				return 0;
 			});
-			// Fetched rows join this manager's DataSet, so that relations, Delete and CommitAll reach them.
-			if (dataSet != DataSet) DataSet.Merge(dataSet, true, MissingSchemaAction.Ignore);
+			// Fetched rows join this manager's DataSet, so that relations, Delete and CommitAll reach them;
+			// rows held unchanged take the fetched values, rows changed here keep their changes.
+			if (dataSet == DataSet) return;
+			bool enforce = DataSet.EnforceConstraints;
+			DataSet.EnforceConstraints = false;
+			foreach (DataTable fetched in dataSet.Tables)
+			{
+				DataTable own = DataSet.Tables[fetched.TableName];
+				if (own == null) continue;
+				if (own.PrimaryKey.Length == 0) { own.Merge(fetched, true, MissingSchemaAction.Ignore); continue; }
+				foreach (DataRow r in fetched.Rows)
+				{
+					DataRow o = own.Rows.Find(own.PrimaryKey.Select(k => r[k.ColumnName]).ToArray());
+					if (o == null) own.ImportRow(r);
+					else if (o.RowState == DataRowState.Unchanged)
+					{
+						foreach (DataColumn c in fetched.Columns)
+							if (own.Columns.Contains(c.ColumnName) && !own.Columns[c.ColumnName].ReadOnly) o[c.ColumnName] = r[c];
+						o.AcceptChanges();
+					}
+				}
+			}
+			try { DataSet.EnforceConstraints = enforce; } catch (ConstraintException) { }
+			// The entity's rows added here and not yet committed are found too, where the criteria name only its own columns.
+			DataTable mine = q == null ? null : DataSet.Tables[q.Parts[0].Key], into = mine == null ? null : dataSet.Tables[mine.TableName];
+			if (into != null)
+				foreach (DataRow row in mine.Select(null, null, DataViewRowState.Added))
+					if (QueryCriteria.Matches(row) == true) into.ImportRow(row);
 		}
 
 		public DataRow GetRow(DataSet dataSet, string tableName)

@@ -2,6 +2,7 @@
 using System;
 using System.Collections;
 using System.Collections.Generic;
+using System.Data;
 using System.Data.SqlClient;
 using System.Linq;
 
@@ -75,6 +76,36 @@ namespace OrmLib
 					if (part != null) sql = sql == null ? "(" + part + ")" : "(" + sql + " " + term[0] + " (" + part + "))";
 				}
 				return sql;
+			}
+
+			// Whether a row of the table meets the terms: null where a term joins another table or is no plain (list) match.
+			internal bool? Matches(DataRow row)
+			{
+				bool? all = true;
+				foreach (object[] term in terms)
+				{
+					bool? part;
+					if (term[1] is CriteriaGroup g) part = g.Matches(row);
+					else
+					{
+						Relation[] path = (Relation[])term[1];
+						DataColumn c = row.Table.Columns[path[0].ParentColumn];
+						object value = BusinessBase.Plain(term[2]);
+						if (path.Length > 1 || path[0].ParentTable != row.Table.TableName || c == null || (MatchType)term[3] != MatchType.Exact && (MatchType)term[3] != MatchType.In) return null;
+						part = value is IEnumerable list && !(value is string) ? list.Cast<object>().Any(v => Same(row[c], v)) : Same(row[c], value);
+					}
+					if (part == null) return null;
+					all = term == terms[0] ? part : (string)term[0] == "AND" ? all & part : all | part;
+				}
+				return all;
+			}
+
+			static bool Same(object cell, object value)
+			{
+				value = BusinessBase.Plain(value);
+				if (cell == DBNull.Value || value == null) return cell == DBNull.Value && value == null;
+				try { value = Convert.ChangeType(value, cell.GetType()); } catch (Exception) { return false; }
+				return cell is string s ? string.Equals(s, (string)value, StringComparison.OrdinalIgnoreCase) : cell.Equals(value);
 			}
 
 			static string Test(DataManagerBase dm, List<SqlParameter> ps, Dictionary<string, Relation> joins, Relation[] path, object value, MatchType match)

@@ -14,8 +14,13 @@ using MimeRia.Infrastructure.JalriTo;
 using MimeRia.Infrastructure.Library.Services;
 using MimeRia.Modules.CutOptimizer;
 using MimeRia.Modules.CutOptimizer.Interface.Services;
+using MimeRia.Modules.Jobs.Interface.Constants;
+using MimeRia.Modules.Jobs.Interface.Services;
+using MimeRia.Modules.SharedServices.Services.Interface.Services;
 using Xunit;
 using BatchStatus = MimeRia.Infrastructure.Interface.BusinessEntities.Constants.SYREVANBatchStatus;
+using BE = MimeRia.Infrastructure.Interface.BusinessEntities;
+using Status = MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status;
 
 namespace CutOptimizer.Tests
 {
@@ -37,7 +42,7 @@ namespace CutOptimizer.Tests
     }
 
     [Collection("db")]
-    public class CutOptimizerTests
+    public partial class CutOptimizerTests
     {
         readonly TestMessageBox box = new TestMessageBox();
         readonly CutOptimizerWorkItem work;
@@ -92,39 +97,55 @@ namespace CutOptimizer.Tests
         }
 
         static int next = 0;
+        readonly Dictionary<int, PSJData> made = new Dictionary<int, PSJData>();
 
-        /// <summary>A job of three LVL pieces (40", 80", 120") under a new project and site, with its tree node, as the Jobs module's import writes them.</summary>
-        static int NewJob()
+        /// <summary>A Cut Only job of three LVL pieces (40", 80", 120") under a new project and site, made, imported and opened through 023's job service as the Jobs module does; 20 boards of 16' in stock.</summary>
+        int NewJob()
         {
-            var dm = new DataManager(Config.Dsn);
-            MaterialList job = DbFixture.NewJob(dm, "Job" + Interlocked.Increment(ref next));
-            job.DeliveryDateTime = DateTime.Today.AddDays(7);
-            job.CreationDateTime = job.LastMaintDate = DateTime.Now;
-            job.PlanLevel = "First Floor";
-            var node = dm.NewProjectGrouping(Util.GetPKForProjectGrouping(dm));
-            node.IsDelete = false; node.ParentID = 1; node.ChildID = job.MaterialListID; node.ImageIndex = node.SelectedImageIndex = 4;
-            node.SName = job.MaterialListName; node.FullName = @"Root\" + job.MaterialListName;
-            node.CreationDateTime = node.LastModifiedTime = DateTime.Now;
-            for (int i = 1; i <= 3; i++)
+            IJobDataService jobs = work.Services.Get<IJobDataService>();
+            IWorkflowService workflow = work.Services.Get<IWorkflowService>();
+            string n = "Job" + Interlocked.Increment(ref next);
+            PSJData job = New(jobs, New(jobs, New(jobs, jobs.GetPSJData("All"), PSJNodeType.Project, "Project " + n, null), PSJNodeType.Site, "Site " + n, null), PSJNodeType.Job, n, e =>
             {
-                int id = Util.GetPKForMaterialDetail(dm);
-                MaterialListDetail d = dm.NewMaterialListDetail(id, id, job);
-                d.ProductID = "1074"; d.ProductDescription = "Microllam LVL"; d.ProductQuantity = 1;
-                d.DecimalLength = 1016m * i; d.UnitOfMeasurement = "millimeter"; d.ArchiCADID = id; d.LengthDescription = (40 * i) + "\"";
-                d.PieceFunction = "job"; d.PlotLabel = "P" + i; d.State = Util.State_Init; d.IsCuttable = true; d.IsBlocking = false;
-            }
+                var j = (Job)e;
+                j.PlanLevel = "First Floor"; j.PlanName = "UserAdd";
+                j.JobLocation = new BE.JobLocation { JobLocationName = "First Floor" };
+                j.JobGroup = new BE.WorkflowJobGroup { JobGroupName = "Floor" };
+                j.WorkflowJobType = new BE.WorkflowJobType { JobTypeName = "Cut Only" };
+                var steps = workflow.GetWorkflowProcesses(j.JobGroup, j.WorkflowJobType);
+                j.ShipDate = workflow.GetDefaultShipmentDate(steps);
+                workflow.ScheduleJob(j, steps);
+            });
+            var doc = new System.Xml.XmlDataDocument();
+            doc.LoadXml("<materialList><materialListHeader><projectInformation>Plan</projectInformation><planLevel>First Floor</planLevel></materialListHeader>"
+                + string.Concat(new[] { 1, 2, 3 }.Select(i => "<materialListDetail><plotLabel>P" + i + "</plotLabel><panelID>P1</panelID><bundleID>1</bundleID><productQuantity>1</productQuantity><archicadID>" + i
+                + "</archicadID><productDetail><productID>1074</productID><productDescription>Microllam LVL</productDescription><isCuttable>true</isCuttable><isBlocking>false</isBlocking></productDetail>"
+                + "<lengthDetail><unitOfMeasurement>millimeter</unitOfMeasurement><lengthDescription>" + 40 * i + "&quot;</lengthDescription><decimalLength>" + 1016 * i + "</decimalLength></lengthDetail></materialListDetail>")) + "</materialList>");
+            Assert.True(jobs.Import(new List<ProcessEntity>(), jobs.GetJob(job), doc, out JobImportResult imported).Result);
+            Job opened = jobs.GetJob(job);
+            opened.Status = Status.Open;
+            Assert.True(jobs.Save(opened, job).Result);
             if (next == 1)
             {
+                var dm = new DataManager(Config.Dsn);
                 TJProductItem stock = dm.NewTJProductItem();
                 stock.ProductID = 1074; stock.InStock = 20; stock.Allocated = 0; stock.Length = 192; stock.UnitOfMeasureID = "inch"; stock.Location = "Infeed";
-                // The product's catalogue row as the plant's holds it (its own root, depth, width): the optimiser reads them.
-                dm.QueryCriteria.Clear();
-                dm.QueryCriteria.And(JoinPath.TJProduct.Columns.ProductID, 1074);
-                TJProduct product = dm.GetTJProduct();
-                product.ParentRelationTJProduct = product; product.ProductDepth = 1.75m; product.Width = 11.875m;
+                dm.CommitAll();
             }
-            dm.CommitAll();
-            return job.MaterialListID;
+            made[job.PrimaryKey] = job;
+            return job.PrimaryKey;
+        }
+
+        static PSJData New(IJobDataService jobs, PSJData parent, PSJNodeType type, string name, Action<PSJBase> fill)
+        {
+            var data = new PSJData { NodeType = type, Parent = parent, Description = name };
+            PSJBase e = data.NewEntity();
+            e.CopyFromPsjData(data);
+            fill?.Invoke(e);
+            e = jobs.NewPSJ(e, out UpdateResult result);
+            Assert.True(result.Result, result.Message);
+            data.PrimaryKey = e.ChildID; data.UID = e.UID; data.Version = e.Version; parent.Version = e.ParentVersion;
+            return data;
         }
 
         /// <summary>New batch, the job ticked in the available jobs and added whole, as the view's commands do.</summary>
@@ -157,16 +178,129 @@ namespace CutOptimizer.Tests
             Assert.Equal(2, scenario.InventoryPieces);
         }
 
+        /// <summary>Optimises the batch by the view's command; once the scenarios dialog shows, its named button is pressed. Whether it showed.</summary>
+        bool Optimise(string button, Action before = null)
+        {
+            bool shown = false;
+            var timer = new System.Windows.Forms.Timer { Interval = 100 };
+            timer.Tick += (s, e) =>
+            {
+                Form dialog = Application.OpenForms.OfType<CutOptimizationScenariosView>().FirstOrDefault(f => f.Visible);
+                if (dialog == null) return;
+                timer.Stop();
+                shown = true;
+                before?.Invoke();
+                ((Button)dialog.Controls.Find(button, true)[0]).PerformClick();
+            };
+            timer.Start();
+            detail.OptimizeBatch();
+            timer.Stop();
+            return shown;
+        }
+
+        /// <summary>A new job batched, optimised and committed; the batch that the batch list then selects.</summary>
+        Batch Committed()
+        {
+            NewBatchWith(NewJob());
+            Optimise("BtnCommit");
+            return service.GetBatch(int.Parse(nav.SelectedBatchID));
+        }
+
+        /// <summary>The locks held on the job's tree node.</summary>
+        int Locks(int job) => Scalar("SELECT COUNT(*) FROM [Lock] WHERE [ResourceName]='ProjectGrouping' AND [LockItemID]=" + made[job].UID);
+
+        static int Scalar(string sql)
+        {
+            using (var c = new System.Data.SqlClient.SqlConnection(Config.Dsn))
+            {
+                c.Open();
+                return Convert.ToInt32(new System.Data.SqlClient.SqlCommand(sql, c).ExecuteScalar());
+            }
+        }
+
+        [Fact]
+        public void CommitWritesTheBatchAndTheBatchListShowsIt()
+        {
+            Batch batch = Committed();
+            Assert.Empty(box.Shown);
+            Assert.Equal(BatchStatus.Optimized, batch.BatchStatus.SelectedItem);
+            // BatchCommitted reached the batch list, which selected the new batch; the optimiser's locks are gone.
+            int job = made.Keys.Single();
+            Assert.Equal(job, batch.JobsInBatch.Cast<Job>().Single().JobID);
+            Assert.Equal(3, batch.ProductsInBatch.Cast<Product>().Single().ProductQuantity);
+            Assert.Equal(0, Locks(job));
+        }
+
+        [Fact]
+        public void CancelReleasesTheLocksRestoresTheBacklashAndDeletesTheOutput()
+        {
+            int job = NewJob(), runs = Scalar("SELECT COUNT(*) FROM [ProductionRun]");
+            NewBatchWith(job);
+            var config = work.Services.Get<RenvoRaConfigService>().GetConfigValue(Configs.DropLengthBacklash.Name);
+            string backlash = config.NewValue, output = null;
+            // A new scenario from the slider would have saved another backlash.
+            Optimise("BtnCancel", () => { config.NewValue = "0.25"; output = MimeRia.Infrastructure.CutServices.OutputDirectory.GetInstance().FinalDirectory; });
+            Assert.Equal(backlash, config.NewValue);
+            Assert.NotNull(output);
+            Assert.False(System.IO.Directory.Exists(output));
+            Assert.Equal(0, Locks(job));
+            Assert.Equal(runs, Scalar("SELECT COUNT(*) FROM [ProductionRun]"));
+        }
+
+        [Fact]
+        public void ProduceWritesTheSawFilesAndTakesTheBoardsFromStock()
+        {
+            Batch batch = Committed();
+            int inStock = Scalar("SELECT SUM([InStock]) FROM [TJProductItem] WHERE [ProductID]=1074 AND [Location]='Infeed'");
+            work.RootWorkItem.Commands["ProduceBatch"].Execute();
+            Assert.Empty(box.Shown);
+            Assert.DoesNotContain(service.GetAllBatches().Cast<Batch>(), b => b.BatchID == batch.BatchID);
+            Assert.NotEmpty(System.IO.Directory.GetFiles(batch.BatchFilePath));
+            Assert.Equal(inStock - 2, Scalar("SELECT SUM([InStock]) FROM [TJProductItem] WHERE [ProductID]=1074 AND [Location]='Infeed'"));
+        }
+
+        [Fact]
+        public void UndoTakesTheBatchBackItsStockFreedAndItsJobCanBeBatchedAgain()
+        {
+            const string allocated = "SELECT COALESCE(SUM([Allocated]), 0) FROM [TJProductItem] WHERE [ProductID]=1074 AND [Location]='Infeed'";
+            int before = Scalar(allocated);
+            Batch batch = Committed();
+            int job = batch.JobsInBatch.Cast<Job>().Single().JobID;
+            Assert.Equal(before + 2, Scalar(allocated));
+            work.RootWorkItem.Commands["UndoBatch"].Execute();
+            Assert.Empty(box.Shown);
+            Assert.Equal(before, Scalar(allocated));
+            Assert.DoesNotContain(service.GetAllBatches().Cast<Batch>(), b => b.BatchID == batch.BatchID);
+            Assert.False(System.IO.Directory.Exists(batch.BatchFilePath));
+            detail.GetNewBatch();
+            Assert.Contains(detail.GetAvailableProductsForSelectedJobIds(new System.Collections.ArrayList { job }).Cast<Product>(), p => p.ProductQuantity == 3);
+        }
+
+        [Fact]
+        public void AStaleBatchIsRefusedForOptimisation()
+        {
+            int job = NewJob();
+            NewBatchWith(job);
+            // The job changes elsewhere after it was put into the batch.
+            IJobDataService jobs = work.Services.Get<IJobDataService>();
+            Job changed = jobs.GetJob(made[job]);
+            changed.Status = Status.Closed;
+            Assert.True(jobs.Save(changed, made[job]).Result);
+            Assert.False(Optimise("BtnCancel"));
+            Assert.Equal(new[] { "MSG_OptimizationStale" }, box.Shown);
+        }
+
         /// <summary>An optimised batch of the job, rows as the optimiser's commit writes them (production run, work order, batched details).</summary>
         static int OptimisedBatch(int job, string name)
         {
             var dm = new DataManager(Config.Dsn);
             dm.QueryCriteria.And(JoinPath.MaterialListDetail.Columns.MaterialListID, job);
             MaterialListDetailCollection details = dm.GetMaterialListDetailCollection();
-            int id = 500 + Interlocked.Increment(ref next);
+            var keys = MimeRia.Infrastructure.CutServices.PersistServices.GetInstance();
+            int id = keys.GetProductRunSequence();
             ProductionRun run = dm.NewProductionRun(id);
             run.ProductionRunName = name; run.ProductionStatus = 1; run.ProductionDateTime = run.BatchScheduleDate = DateTime.Today;
-            WorkOrder wo = dm.NewWorkOrder(id, run);
+            WorkOrder wo = dm.NewWorkOrder(keys.GetWorkOrderSequence(), run);
             wo.WorkOrderName = name + " Microllam LVL";
             foreach (MaterialListDetail d in details)
             {

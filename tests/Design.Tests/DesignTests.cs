@@ -1,5 +1,6 @@
 using System;
 using System.Collections;
+using System.Collections.Generic;
 using System.Data;
 using System.IO;
 using System.Linq;
@@ -7,28 +8,38 @@ using System.Reflection;
 using System.Runtime.ExceptionServices;
 using System.Threading;
 using System.Windows.Forms;
+using Infragistics.Win.UltraWinEditors;
+using Infragistics.Win.UltraWinGrid;
 using Microsoft.Practices.CompositeUI;
 using Microsoft.Practices.CompositeUI.WinForms;
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
+using MimeRia.Infrastructure.JalriTo;
 using MimeRia.Infrastructure.Module.UI;
 using MimeRia.Infrastructure.Shell;
 using MimeRia.Modules.Design;
+using MimeRia.Modules.Design.Views.DesignUserControls;
 using MimeRia.Modules.Design.Interface.Services;
 using MimeRia.Modules.Jobs;
+using MimeRia.Modules.Jobs.Adapters;
 using MimeRia.Modules.Jobs.Helper;
 using Xunit;
 using EditTypes = MimeRia.Modules.Design.Constants.EditTypes;
+using Product = MimeRia.Infrastructure.Interface.BusinessEntities.Product;
 
 namespace Design.Tests
 {
-    /// <summary>The Design module in the running shell, opened from the Jobs tree, on the database stand-in.</summary>
+    /// <summary>The Design module in the running shell, its Edit Material List opened from the Jobs tree, on the database stand-in.</summary>
     [Collection("db")]
     public class DesignTests
     {
         JobsWorkItem jobs;
+        DesignWorkItem design;
         IDesignService designService;
-        Action<EditMaterialListView> onEdit;
+        /// <summary>What to do with a form of that type when it shows (once); message boxes are answered with answer and their titles kept.</summary>
+        readonly Dictionary<string, Action<Form>> on = new Dictionary<string, Action<Form>>();
+        readonly List<string> boxes = new List<string>();
+        DialogResult answer = DialogResult.OK;
 
         static DesignTests()
         {
@@ -40,53 +51,189 @@ namespace Design.Tests
                 .Select(m => "<Module AssemblyFile=\"" + m + ".dll\" />")) + "</Modules>");
         }
 
-        [Fact(Skip = "Until the Jobs module hands the selected Job to EditMaterialListClick (its PSJEntity is no Job yet)")]
-        public void PiecesAddedInEditMaterialListAreSavedOnOkReopenedAndExported()
+        [Fact]
+        public void EditMaterialListAsksBeforeDroppingChangesSavesOnOkShowsThemReopenedAndExportsThem()
         {
             RunShell(() =>
             {
-                int jobId = NewJob().PrimaryKey, editedId = 0;
-                Edit(view =>
+                NewJob();
+                Edit(v =>
                 {
-                    DesignWorkItem design = Design(view);
-                    editedId = design.Job.JobID;
-                    AddPiecesViewPresenter add = design.Items.AddNew<AddPiecesViewPresenter>();
-                    DataTable pieces = new DataTable();
-                    foreach (string c in new[] { "ProductID", "Product", "Quantity", "Length", "Label" }) pieces.Columns.Add(c);
-                    pieces.Rows.Add("1011", "TJI Joist", "2", "10'", "");
-                    Assert.True(add.ValidateEmptyString(pieces) && add.AddMaterialListItems(pieces));
-                    Assert.True(design.MaterialListHasChanged);
-                    Click(view, "BtnOK_Click");
+                    Assert.Equal("0' 3\"", Find<LenInFeetInchesSixteenth>(v, "JobTrimLength").Length());
+                    AddPieces(v, "10'", "(auto)", "2");
+                    answer = DialogResult.Cancel;
+                    v.Close();
+                    Assert.True(v.Visible && boxes.Contains("Cancel Changes"));
+                    answer = DialogResult.OK;
+                    Click(v, "BtnOK_Click");
                 });
-                Assert.Equal(jobId, editedId);
-                string file = Path.Combine(Path.GetTempPath(), "design-test-" + Guid.NewGuid().ToString("N") + ".PMD");
-                PMD pmd = designService.GetPMD(jobId);
-                pmd.FileType = FileType.PMD;
-                new PMDMLXExporter().ExportToFile(pmd, file);
-                string text = File.ReadAllText(file);
-                File.Delete(file);
-                Assert.Contains("TJI Joist", text);
+                Edit(v =>
+                {
+                    Assert.Equal(new[] { "10' 0\"|2" }, Rows(v));
+                    Assert.StartsWith("UserAdd|varies|1|1|10' 0\"|P#|B#|CO#|2|NC|1011|TJI Joist|True|False|", Export(v, ".pmd"));
+                    Assert.Contains("11011,TJI Joist,10,2,10' 0\"", Export(v, ".MLX"));
+                    v.Close();
+                });
             });
         }
 
         [Fact]
-        public void LengthEditsAddSubtractAndRoundAndHolesMayNotOverlap()
+        public void PiecesAreRelabelledRecountedResizedSplitAndDeletedAndTheEditsSaved()
         {
             RunShell(() =>
             {
-                DesignWorkItem design = jobs.RootWorkItem.Services.Get<bribeLioWorkItem>().WorkItems.Get<DesignWorkItem>("DesignWorkItem");
-                Product p = new Product { ProductID = "1011", PlotLabel = "A1", ProductQuantity = 1, LengthDescription = "7' 3\"" };
+                NewJob();
+                Edit(v =>
+                {
+                    AddPieces(v, "7' 3\"", "A", "5");
+                    AddPieces(v, "4'", "D", "1");
+                    Select(v, "A");
+                    Dialog(v, "tBtnEditPlotLabel_Click", "EditPlotLabel", f => { Find<Control>(f, "txtNewPlotLabel").Text = "B"; Click(f, "BtnOK_Click"); });
+                    Dialog(v, "tBtnEditQuantity_Click", "EditQuantity", f => { Find<UltraOptionSet>(f, "rdoQuantity").CheckedIndex = 1; Find<Control>(f, "txtManipulateQty").Text = "-2"; Click(f, "BtnOK_Click"); });
+                    Dialog(v, "tBtnEditQuantity_Click", "EditQuantity", f => { Find<Control>(f, "txtNewQuantity").Text = "5"; Click(f, "BtnOK_Click"); });
+                    Dialog(v, "tBtnEditLength_Click", "EditLength", f => { Find<UltraOptionSet>(f, "rdoLength").CheckedIndex = 1; Length(f, "ctrlModifyLength", "", "-3"); Click(f, "BtnOK_Click"); });
+                    Assert.Equal(new[] { "B|5|7' 0\"", "D|1|4' 0\"" }, Rows(v, true));
+                    Dialog(v, "tBtnEditLength_Click", "EditLength", f =>
+                    {
+                        Find<UltraOptionSet>(f, "rdoLength").CheckedIndex = 2;
+                        Find<UltraCheckEditor>(f, "chkIncludeMarkAndLabel").Checked = true;
+                        Click(f, "BtnOK_Click");
+                    });
+                    Select(v, "B+ ");
+                    Assert.Equal(new[] { "Single Mark|7' 0\"", "Accessory Label|7' 0 13/16\"" }, Operations(v));
+                    Dialog(v, "tBtnSplitItem_Click", "SplitItemView", f => { Click(f, "btnSplitSelectedLineItem_Click"); Click(f, "BtnOK_Click"); });
+                    Select(v, "D");
+                    Click(v, "tBtnDelete_Click");
+                    Click(v, "BtnOK_Click");
+                });
+                Edit(v => { Assert.Equal(new[] { "B+ _1|3|8' 0\"", "B+ |2|8' 0\"" }, Rows(v, true)); v.Close(); });
+            });
+        }
+
+        [Fact]
+        public void OperationsAreAddedCheckedForPlaceAndOverlapDeletedAndSaved()
+        {
+            RunShell(() =>
+            {
+                NewJob();
+                Edit(v =>
+                {
+                    AddPieces(v, "10'", "P", "1");
+                    Select(v, "P");
+                    Click(v, "BtnAddJobTrim_Click");
+                    Length(v, "LabelsLocationLength", "2"); Find<Control>(v, "tbLabelsLabel").Text = "L1"; Click(v, "BtnAddLabel_Click");
+                    Length(v, "IntersectionLength", "4"); Length(v, "DeltaLength", "", "2"); Click(v, "btnAddIntersectionMarks_Click");
+                    Length(v, "cntrlHoleHeight", "", "2"); Length(v, "cntrlHoleDistance", "5"); Click(v, "BtnAddHole_Click");
+                    Length(v, "cntrlHoleHeight", "", "2"); Length(v, "cntrlHoleDistance", "5", "1"); Click(v, "BtnAddHole_Click");
+                    Assert.Equal("Invalid Entry", boxes.Last());
+                    Find<UltraOptionSet>(v, "rdFrontAngleCuts").CheckedIndex = 1;
+                    Click(v, "BtnAddAngleCuts_Click");
+                    Find<UltraOptionSet>(v, "rdBackBevelCuts").CheckedIndex = 2;
+                    Click(v, "BtnAddBevelCuts_Click");
+                    Assert.Equal(new[] { "Front Cuts|", "Single Mark|2' 0\"", "Accessory Label|2' 0\"", "Double Mark|4' 0\"", "Round Hole|5' 0\"", "Back Cuts|" }, Operations(v).Where(o => !o.StartsWith("Intersection")).Take(6));
+                    UltraGrid ops = Find<UltraGrid>(v, "grdOperations");
+                    ops.Rows.First(r => r.Cells["Operation"].Value.ToString() == "Double Mark").Selected = true;
+                    Click(v, "BtnDeleteOperation_Click");
+                    Click(v, "BtnOK_Click");
+                });
+                PMD pmd = designService.GetPMD(jobs.SelectedPSJData.PrimaryKey);
+                Assert.Equal("P+JT", pmd.Items[0].PlotLabel);
+                Assert.Equal(new[] { "LE", "RE", "RND" }, pmd.Items[0].CutOperations.Select(c => c.CutType).OrderBy(t => t));
+                Assert.Equal(new[] { "AL", "AL", "IL", "SM" }, pmd.Items[0].MarkOperations.Select(m => m.MarkType).OrderBy(t => t));
+            });
+        }
+
+        [Fact]
+        public void TheConsiderListIsChosenUnderTheLockAndOffersTheProductsThatAPieceMayChangeTo()
+        {
+            RunShell(() =>
+            {
+                NewJob();
+                string session;
+                Util.GetUserId(out session);
+                Util.SetUserId("1", "99002");
+                var other = LockFactory.GetLockMgr(LockFactory.OptiFabLockMgr, Config.Dsn);
+                OptifabLock held = other.GetLock(LockResource.OPTITABLE, 0);
+                Util.SetUserId("1", session);
+                Edit(v =>
+                {
+                    AddPieces(v, "8'", "A", "1");
+                    Select(v, "A");
+                    Dialog(v, "tBtnEditProduct_Click", "EditProduct", f =>
+                    {
+                        on["AvailableProductsView"] = p => p.Close();
+                        Click(f, "btnAvailableProducts_Click");
+                        Assert.True(on.Remove("AvailableProductsView") && boxes.Count == 1);
+                        other.ReleaseLock(held);
+                        on["AvailableProductsView"] = p =>
+                        {
+                            foreach (DataRow r in ((DataTable)Find<UltraGrid>(p, "").DataSource).Rows) r["IsSelected"] = r["ProductName"].ToString() == "Microllam LVL";
+                            Click(p, "btnOK_Click");
+                        };
+                        Click(f, "btnAvailableProducts_Click");
+                        on["AvailableProductsView"] = p => { Find<UltraGrid>(p, "").ActiveRow = Find<UltraGrid>(p, "").Rows[0]; Click(p, "btnOK_Click"); };
+                        f.GetType().GetMethod("txtProduct_EditorButtonClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(f, new object[] { f, null });
+                        Click(f, "btnOK_Click");
+                    });
+                    Assert.Equal("Microllam LVL", Find<UltraComboEditor>(v, "CboProducts").Text);
+                    Click(v, "BtnOK_Click");
+                });
+                Assert.Equal(new[] { "Microllam LVL" }, designService.GetProducts().Tables[0].Rows.Cast<DataRow>().Select(r => r["ProductName"]));
+                Assert.Equal("1074", designService.GetPMD(jobs.SelectedPSJData.PrimaryKey).Items[0].XpertID);
+            });
+        }
+
+        [Fact]
+        public void LengthsAddSubtractAndRoundToEvenOrWholeFeetAndSplitsShareTheQuantity()
+        {
+            RunShell(() =>
+            {
+                Product p = new Product { ProductID = "1011", PlotLabel = "A1", ProductQuantity = 7, LengthDescription = "7' 3\"" };
                 p.DecimalLength = design.ConvertStringToDecimal(p.LengthDescription);
                 design.Job = new Job { ProductCollection = new ProductCollection { p } };
                 design.CurrentProductID = 1011;
                 design.SelectedPlotLabels = new ArrayList { "A1" };
-                design.UpdateLength("1'", EditTypes.PlusOrMinus, false);
+                design.UpdateLength("1' 2 1/2\"", EditTypes.PlusOrMinus, false);
+                Assert.Equal(" 8' 5 8/16\"", p.LengthDescription);
+                Assert.True(design.UpdateLength("-0' 2 1/2\"", EditTypes.PlusOrMinus, false));
                 Assert.Equal(2514.6m, Math.Round(p.DecimalLength, 1));
-                design.UpdateLength("-1'", EditTypes.PlusOrMinus, false);
-                Assert.Equal(2209.8m, Math.Round(p.DecimalLength, 1));
-                p.CutOperations.Add(new Cutoperation { CutType = "RND", X = "100", Y = "50", Diameter = "40" });
-                Assert.False(design.ValidateNoHoleOverlaps(20, 20, 110, 50));
-                Assert.True(design.ValidateNoHoleOverlaps(20, 20, 200, 50));
+                Assert.True(design.UpdateLength("", EditTypes.RoundUpToWholeFootAndMark, false));
+                Assert.Equal(" 9'", p.LengthDescription);
+                Assert.True(design.UpdateLength("", EditTypes.RoundToEvenFoot, false));
+                Assert.Equal(" 10'", p.LengthDescription);
+                Assert.Equal(3048m, Math.Round(p.DecimalLength, 1));
+                Assert.False(design.UpdateLength("", EditTypes.RoundToEvenFoot, false));
+                var split = new SplitItemViewPresenter { WorkItem = design };
+                split.GetMLIDetails();
+                split.SplitSelectedMLI("A1", 3, false);
+                Assert.Equal(new[] { "A1:2", "A1_1:2", "A1_2:3" }, split.Splits().Values.Cast<SplitMLIData>().Select(s => s.plotLabel + ":" + s.quantity).OrderBy(s => s));
+                Assert.False(split.VerifySplitQuantities(2, 3));
+            });
+        }
+
+        [Fact]
+        public void PmdAndMlxFilesHoldTheListAndAnMlxIsReadBack()
+        {
+            RunShell(() =>
+            {
+                var item = new PMDItem { CADID = 7, PlotLabel = "A", Quantity = 2, XpertID = "1011", ProductName = "TJI Joist", Length = "10' 0\"", DecimalLength = "3048.0" };
+                item.CutOperations.Add(new Cutoperation { CutType = "RND", X = "100", Y = "50", Diameter = "40" });
+                item.MarkOperations.Add(new Markoperation { MarkType = "SM", X1 = "200" });
+                var pmd = new PMD { JobName = "J" };
+                pmd.Items.Add(item);
+                string file = Path.GetTempFileName();
+                pmd.FileType = FileType.PMD;
+                new PMDMLXExporter().ExportToFile(pmd, file);
+                string[] lines = File.ReadAllLines(file);
+                Assert.StartsWith("MLX|floor|7|1|A|P#|B#|CO#|2||1011|TJI Joist|True|False|mm|10' 0\"|3048.0|", lines[0]);
+                Assert.Equal(new[] { "MLX|floor|7|2|RND|100|50|40|", "MLX|floor|7|3|SM|200||" }, lines.Skip(1));
+                pmd.FileType = FileType.MLX;
+                new PMDMLXExporter().ExportToFile(pmd, file);
+                lines = File.ReadAllLines(file);
+                Assert.Equal(new[] { "Job Name: J", "11011,TJI Joist,10,2,A", "EOF" }, lines.Where(l => l.StartsWith("Job") || l.Contains(",") || l == "EOF"));
+                PMD back = new MLXPMDAdapter().GetToPMDObject(file);
+                File.Delete(file);
+                Assert.Equal("J|1011|10' 0\"|3048|2|A", string.Join("|", back.JobName, back.Items[0].XpertID, back.Items[0].Length, back.Items[0].DecimalLength, back.Items[0].Quantity, back.Items[0].PlotLabel));
             });
         }
 
@@ -95,10 +242,19 @@ namespace Design.Tests
             return w as DesignWorkItem ?? w.WorkItems.Select(c => FindDesign(c.Value)).FirstOrDefault(d => d != null);
         }
 
-        static DesignWorkItem Design(EditMaterialListView view)
+        static object Presenter(Form view)
         {
-            object presenter = typeof(EditMaterialListView).GetField("_presenter", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(view);
-            return ((EditMaterialListViewPresenter)presenter).DesignWorkItem;
+            return view.GetType().GetField("_presenter", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(view);
+        }
+
+        static T Find<T>(Control form, string name) where T : Control
+        {
+            return name.Length == 0 ? Descendants(form).OfType<T>().First() : (T)form.Controls.Find(name, true)[0];
+        }
+
+        static IEnumerable<Control> Descendants(Control c)
+        {
+            return c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(Descendants(x)));
         }
 
         static void Click(Form form, string handler)
@@ -106,27 +262,81 @@ namespace Design.Tests
             form.GetType().GetMethod(handler, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(form, new object[] { form, EventArgs.Empty });
         }
 
-        void Edit(Action<EditMaterialListView> body)
+        /// <summary>Types feet and inches into a feet-inches-sixteenths box.</summary>
+        static void Length(Control form, string box, string feet, string inches = "")
         {
-            onEdit = body;
-            jobs.Items.FindByType<JobsNavigationBarPresenter>().Single().EditMaterialList(null, EventArgs.Empty);
+            Control len = Find<Control>(form, box);
+            len.Controls["txtFeet"].Text = feet;
+            len.Controls["txtInches"].Text = inches;
+            len.Controls["txtDecimalInches"].Text = "";
         }
 
-        PSJData NewJob()
+        void Dialog(Form view, string button, string dialog, Action<Form> body)
+        {
+            on[dialog] = body;
+            Click(view, button);
+            Assert.False(on.ContainsKey(dialog), dialog + " was not shown");
+        }
+
+        /// <summary>Adds the pieces in the Add Pieces dialog, as typed into its grid, and OKs it.</summary>
+        void AddPieces(Form view, string length, string label, string quantity)
+        {
+            Dialog(view, "tBtnAddML_Click", "AddPiecesView", f =>
+            {
+                DataTable pieces = (DataTable)Find<UltraGrid>(f, "GrdAddPieces").DataSource;
+                pieces.Rows.Add(label, "TJI Joist", "1011", quantity, length);
+                Find<UltraGrid>(f, "GrdAddPieces").DataBind();
+                Click(f, "BtnOK_Click");
+            });
+        }
+
+        static void Select(Form view, params string[] labels)
+        {
+            UltraGrid grid = Find<UltraGrid>(view, "grdProducts");
+            grid.Selected.Rows.Clear();
+            foreach (UltraGridRow row in grid.Rows)
+                row.Selected = labels.Contains(row.Cells["PlotLabel"].Value.ToString());
+        }
+
+        static string[] Rows(Form view, bool label = false)
+        {
+            return Find<UltraGrid>(view, "grdProducts").Rows.Select(r => (label ? r.Cells["PlotLabel"].Text + "|" : "") + r.Cells["ProductQuantity"].Text + "|" + r.Cells["LengthDescription"].Text.Trim())
+                .Select(s => label ? s : s.Split('|')[1] + "|" + s.Split('|')[0]).OrderBy(s => s).ToArray();
+        }
+
+        static string[] Operations(Form view)
+        {
+            return Find<UltraGrid>(view, "grdOperations").Rows.Select(r => r.Cells["Operation"].Text + "|" + r.Cells["Location"].Text).ToArray();
+        }
+
+        static string Export(Form view, string extension)
+        {
+            string file = Path.Combine(Path.GetTempPath(), "design-test-" + Guid.NewGuid().ToString("N") + extension);
+            Presenter(view).GetType().GetMethod("ExportJobToFile", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(Presenter(view), new object[] { file });
+            string text = File.ReadAllText(file);
+            File.Delete(file);
+            return text;
+        }
+
+        /// <summary>Opens Edit Material List on the selected job from the Jobs tree and hands it to body.</summary>
+        void Edit(Action<Form> body)
+        {
+            on["EditMaterialListView"] = body;
+            jobs.Items.FindByType<JobsNavigationBarPresenter>().Single().EditMaterialList(null, EventArgs.Empty);
+            Assert.False(on.ContainsKey("EditMaterialListView"), "Edit Material List was not shown");
+        }
+
+        void NewJob()
         {
             jobs.PSJTree.SelectedNode = jobs.PSJTree.Nodes[0];
             foreach (string command in new[] { "Project", "Site", "Job" })
-                Exec(command);
-            return jobs.SelectedPSJData;
+            {
+                jobs.RootWorkItem.Commands[command].Execute();
+                Application.DoEvents();
+            }
         }
 
-        void Exec(string command)
-        {
-            jobs.RootWorkItem.Commands[command].Execute();
-            Application.DoEvents();
-        }
-
-        /// <summary>Runs the shell's start-up, logs in as the Administrator, answers Yes to message boxes, hands the Edit Material List dialog to onEdit and runs body in the main window.</summary>
+        /// <summary>Runs the shell's start-up, logs in as the Administrator, hands forms to the on actions, answers message boxes and runs body in the main window.</summary>
         void RunShell(Action body)
         {
             var app = (FormShellApplication<WorkItem, ShellForm>)Activator.CreateInstance(typeof(ShellForm).Assembly.GetType("MimeRia.Infrastructure.Shell.ShellApplication"), true);
@@ -138,37 +348,49 @@ namespace Design.Tests
                 timer.Tick += (s, e) =>
                 {
                     foreach (Form form in Application.OpenForms.Cast<Form>().ToArray())
-                        if (form is frmLogin && form.Visible && !loggedIn)
+                    {
+                        Action<Form> act;
+                        if (!form.Visible) continue;
+                        
+                        if (form is frmLogin && !loggedIn)
                         {
                             loggedIn = true;
                             form.Controls["txtUserName"].Text = form.Controls["txtPassword"].Text = "Administrator";
                             form.AcceptButton.PerformClick();
                         }
-                        else if (form is EditMaterialListView && form.Visible && onEdit != null)
+                        else if (on.TryGetValue(form.GetType().Name, out act))
                         {
-                            Action<EditMaterialListView> edit = onEdit;
-                            onEdit = null;
-                            try { edit((EditMaterialListView)form); }
-                            catch (Exception ex) { error = ex; form.Close(); }
+                            on.Remove(form.GetType().Name);
+                            Form shown = form;
+                            form.BeginInvoke(new Action(() =>
+                            {
+                                try { act(shown); }
+                                catch (Exception ex) { error = error ?? (ex is TargetInvocationException ? ex.InnerException : ex); File.AppendAllText("/tmp/h12/trace.txt", error.ToString()); }
+                                if (error != null && shown.Visible) { answer = DialogResult.OK; shown.Close(); }
+                            }));
                         }
-                        else if (form.Modal && !(form is frmLogin) && !(form is EditMaterialListView) && form.Visible)
-                            form.DialogResult = DialogResult.Yes;
-                        else if (form is ShellForm && form.Visible && !shown)
+                        else if (form.Modal && form.GetType().Name == "MessageBoxForm")
+                        {
+                            boxes.Add(form.Text);
+                            form.DialogResult = answer;
+                        }
+                        else if (form is ShellForm && !shown)
                         {
                             shown = true;
                             form.BeginInvoke(new Action(() =>
                             {
                                 try
                                 {
-                                    bribeLioWorkItem work = app.RootWorkItem.Services.Get<bribeLioWorkItem>();
-                                    jobs = work.WorkItems.Get<JobsWorkItem>("JobsWorkItem");
-                                    designService = FindDesign(work).DesignService;
+                                    design = FindDesign(app.RootWorkItem.Services.Get<bribeLioWorkItem>());
+                                    jobs = design.WorkItems.Get<JobsWorkItem>("JobsWorkItem");
+                                    designService = design.DesignService;
                                     body();
                                 }
                                 catch (Exception ex) { error = error ?? ex; }
                                 form.Close();
                             }));
                         }
+                    }
                 };
                 timer.Start();
                 try { app.Run(); }
@@ -178,7 +400,7 @@ namespace Design.Tests
             thread.IsBackground = true;
             thread.SetApartmentState(ApartmentState.STA);
             thread.Start();
-            bool ended = thread.Join(120000);
+            bool ended = thread.Join(40000);
             if (error != null)
                 ExceptionDispatchInfo.Capture(error).Throw();
             Assert.True(ended && shown, "The shell did not start and end.");

@@ -179,6 +179,22 @@ namespace Inventory.Tests
         }
 
         [Fact]
+        public void StockGridSortsLengthsAsConfigured()
+        {
+            var view = inventory.SmartParts.Get<Inventoryspace>("Inventoryspace");
+            using (var form = new Form())
+            {
+                form.Controls.Add(view);
+                form.Show();
+                AddLength("10'", 1, "Infeed");
+                AddLength("2' 6\"", 1, "Infeed");
+                AddLength("12'", 1, "Infeed");
+                var stock = (Infragistics.Win.UltraWinGrid.UltraGrid)view.Controls.Find("InventoryDetailGrid", true)[0];
+                Assert.Equal(new[] { "2' 6\"", "10' 0\"", "12' 0\"" }, System.Linq.Enumerable.Select(stock.Rows, r => r.Cells["Length"].Text));
+            }
+        }
+
+        [Fact]
         public void GridShowsOnlyTheChosenLocationsAndItemsWithStock()
         {
             Assert.Equal(new List<string> { "Drops", "Infeed", "Raw" }, inventory.Locations);

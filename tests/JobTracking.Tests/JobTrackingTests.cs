@@ -16,7 +16,6 @@ using MimeRia.Infrastructure.Interface.Constants;
 using MimeRia.Infrastructure.Interface.Services;
 using MimeRia.Infrastructure.Library.Services;
 using MimeRia.Infrastructure.Library.UI.SharedSmartParts;
-using MimeRia.Infrastructure.PersistenceManager.JobManager;
 using MimeRia.Modules.JobTracking;
 using MimeRia.Modules.SharedServices.Services.Interface.Services;
 using Xunit;
@@ -98,33 +97,11 @@ namespace JobTracking.Tests
             for (int i = 0; i < 5; i++) Application.DoEvents();
         }
 
-        /// <summary>An open job in a workflow, saved as the Jobs module saves it, under a new project and site.</summary>
         Job SaveJob(string siteName, string name, string jobType)
         {
-            var manager = new JobPersistenceManager();
-            var project = new Project { ProjectName = siteName, ParentID = 1, ParentVersion = VersionOf(1) };
-            UpdateResult made = manager.Insert(project);
-            Assert.True(made.Result, made.Message);
-            var site = new Site { SiteName = siteName, ParentID = project.UID, ParentVersion = VersionOf(project.UID) };
-            Assert.True(manager.Insert(site).Result);
-            var job = new Job { JobName = name, ParentID = site.UID, ParentVersion = VersionOf(site.UID), ShipDate = DateTime.Today.AddDays(14),
-                JobGroup = new WorkflowJobGroup { JobGroupName = "Floor" }, WorkflowJobType = new WorkflowJobType { JobTypeName = jobType } };
-            job = workflow.ScheduleJob(job, workflow.GetWorkflowProcesses(job.JobGroup, job.WorkflowJobType));
-            manager.Read(site);
-            UpdateResult saved = manager.Insert(job);
-            Assert.True(saved.Result, saved.Message);
-            var dm = new Orm.DataManager(Orm.Config.Dsn);
-            dm.QueryCriteria.And(Orm.JoinPath.MaterialList.Columns.MaterialListID, job.JobID);
-            dm.GetMaterialList().Status = "Open";
-            dm.CommitAll();
-            return job;
-        }
-
-        static int VersionOf(int uid)
-        {
-            var dm = new Orm.DataManager(Orm.Config.Dsn);
-            dm.QueryCriteria.And(Orm.JoinPath.ProjectGrouping.Columns.Uid, uid);
-            return (int)dm.GetProjectGrouping().Version;
+            DateTime ship = DateTime.Today.AddDays(14);
+            while (!workflow.IsWorkingDay(ship)) ship = ship.AddDays(1);
+            return ScheduledJobs.Make(root, siteName, name, ship, jobType);
         }
 
         T Find<T>(Control parent, string name) where T : Control
@@ -207,26 +184,23 @@ namespace JobTracking.Tests
             Assert.Equal("Floor A", north.JobName);
             Assert.Equal(4, north.JobProcessCollection.Count);
             Assert.Single(ShownSites[1].JobCollection);
+            // Under the job the grid shows its processes alone, not its products or the processes' links.
+            var grid = Find<SiteCollectionScheduleGridView>((Control)work.SmartParts.Get("JobProcessTrackingView"), "siteCollectionScheduleGridView1").SiteScheduleGrid;
+            UltraGridRow jobRow = grid.Rows[0].ChildBands[0].Rows[0];
+            Assert.Equal(4, jobRow.ChildBands.Cast<UltraGridChildBand>().Where(b => !b.Band.Hidden).Single().Rows.Count);
 
             Node(Find<UltraTree>(nav, "SiteJobTree"), "North").CheckedState = CheckState.Unchecked;
             Pump();
             Assert.Equal(new[] { "South" }, ShownSites.Cast<Site>().Select(s => s.SiteName));
         }
 
-        /// <summary>The user marks every process of East's job Completed in the schedule grid and saves, which fires RefreshTracking.</summary>
-        void CompleteAndRefresh()
+        /// <summary>The user picks the status for East's job's one process in the schedule grid, which saves it and fires RefreshTracking.</summary>
+        void PickStatus(string status)
         {
-            CheckSite("East");
-            Site east = ShownSites.Cast<Site>().Single(s => s.SiteName == "East");
-            foreach (JobProcess jp in east.JobCollection.Cast<Job>().Single().JobProcessCollection)
-            {
-                jp.ProcessStatus = new ProcessStatus { ProcessStatusID = 4, ProcessStatusName = "Completed" };
-                jp.EntityAction = EntityAction.Update;
-            }
-            SiteCollection saved = new SiteCollection();
-            saved.Add(east);
-            Assert.True(workflow.SaveJobProcessCollection(saved).Result);
-            root.EventTopics[EventTopicNames.RefreshTracking].Fire(this, EventArgs.Empty, null, Microsoft.Practices.CompositeUI.EventBroker.PublicationScope.Global);
+            JobProcess process = ShownSites.Cast<Site>().Single(s => s.SiteName == "East").JobCollection.Cast<Job>().Single().JobProcessCollection.Single();
+            var grid = Find<SiteCollectionScheduleGridView>((Control)work.SmartParts.Get("JobProcessTrackingView"), "siteCollectionScheduleGridView1").SiteScheduleGrid;
+            DataGridViewRow row = ((DataGridView)grid).Rows.Cast<DataGridViewRow>().Single(r => (r.Tag as UltraGridRow)?.ListObject == process);
+            row.Cells.Cast<DataGridViewCell>().Single(c => c.Value is Infragistics.Win.ValueListItem).Value = status;
             Pump();
         }
 
@@ -242,12 +216,18 @@ namespace JobTracking.Tests
         {
             var setting = root.Services.Get<RenvoRaConfigService>().GetConfigValue(Configs.AutomaticallyCloseJobs.Name);
             setting.NewValue = "Never";
-            CompleteAndRefresh();
+            Find<Infragistics.Win.UltraWinTabControl.UltraTabControl>(nav, "TrackingTabControl").SelectedTab = Find<Infragistics.Win.UltraWinTabControl.UltraTabControl>(nav, "TrackingTabControl").Tabs[1];
+            CheckSite("East");
+            PickStatus("Completed");
             Assert.Equal(Status.Open, StatusOf(eastJob));
             Assert.Single(ShownSites.Cast<Site>().Single(s => s.SiteName == "East").JobCollection);
 
+            Assert.Equal("Completed", workflow.GetJobProcesses(eastJob).Single().ProcessStatus.ProcessStatusName);
+
             setting.NewValue = "Enabled";
-            CompleteAndRefresh();
+            PickStatus("In Progress");
+            Assert.Equal(Status.Open, StatusOf(eastJob));
+            PickStatus("Completed");
             Assert.Equal(Status.Closed, StatusOf(eastJob));
             Assert.Empty(ShownSites.Cast<Site>().Single(s => s.SiteName == "East").JobCollection);
             Assert.Equal(Status.Open, StatusOf(northJob));

@@ -119,11 +119,59 @@ namespace Jobs.Tests
         }
 
         [Fact]
-        public void LinearFootageShowsTheSelectedJobsTotal()
+        public void DuplicateSavesARescheduledCopyOfTheJobBesideIt()
         {
             RunShell(() =>
             {
-                NewJob("Project");
+                PSJData job = NewJob("Project");
+                Exec("DuplicateJob");
+                PSJData copy = jobs.SelectedPSJData;
+                Assert.NotEqual(job.UID, copy.UID);
+                Assert.Equal(new[] { job.UID, copy.UID }, Find(service.GetPSJData("All"), job.Parent.GetTreeNodeKey()).Children.Select(c => c.UID).OrderBy(u => u));
+                Assert.NotEmpty(service.GetJob(copy).JobProcessCollection);
+            });
+        }
+
+        [Fact]
+        public void AddToBatchHandsTheJobToTheCutOptimizer()
+        {
+            Job imported = ImportTests.Import("archicad.txt", null);
+            RunShell(() =>
+            {
+                PSJData job = Refreshed(imported);
+                object handed = null;
+                jobs.EventBrokerService.Subscribe("topic://bribeLioEventBroker/AddJobToBatchFromJobsModule", new Action<object, object>((t, a) => handed = a));
+                Exec("AddtoBatch");
+                Assert.Equal(job.PrimaryKey, ((MimeRia.Modules.Jobs.Interface.JobIdEventArgs)handed).Id);
+            });
+        }
+
+        [Fact]
+        public void ChangedProcessesAreSavedBeforeTheJobIsEditedAgainAndACompleteWorkflowClosesItWhenConfigured()
+        {
+            RunShell(() =>
+            {
+                PSJData job = NewJob("Project");
+                work.Services.Get<MimeRia.Infrastructure.Interface.Services.RenvoRaConfigService>().GetConfigValue(MimeRia.Infrastructure.Interface.Constants.Configs.AutomaticallyCloseJobs.Name).NewValue = "OnWorkflowCompletion";
+                foreach (JobProcess process in ((Job)jobs.PSJEntity).JobProcessCollection)
+                {
+                    process.ProcessStatus = new MimeRia.Infrastructure.Interface.BusinessEntities.ProcessStatus { ProcessStatusName = "Completed" };
+                    process.EntityAction = EntityAction.Update;
+                }
+                Exec("EditNode");
+                Job saved = service.GetJob(job);
+                Assert.All(saved.JobProcessCollection, p => Assert.Equal("Completed", p.ProcessStatus.ProcessStatusName));
+                Assert.Equal(MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status.Closed, saved.Status);
+            });
+        }
+
+        [Fact]
+        public void LinearFootageShowsTheSelectedJobsTotal()
+        {
+            Job imported = ImportTests.Import("archicad.txt", null);
+            RunShell(() =>
+            {
+                Refreshed(imported);
                 Exec("LinearFtg");
                 Assert.Contains("Total Linear Footage", shownFootage ?? "");
             });
@@ -137,6 +185,21 @@ namespace Jobs.Tests
                 Exec(command);
             Assert.Equal(PSJNodeType.Job, jobs.SelectedPSJData.NodeType);
             return jobs.SelectedPSJData;
+        }
+
+        /// <summary>Refreshes the tree, as the Refresh command does, and selects the job's node, which now holds its products.</summary>
+        PSJData Refreshed(Job job)
+        {
+            Exec("Refresh");
+            TreeNode node = Descendants(jobs.PSJTree.Nodes.Cast<TreeNode>()).First(n => ((PSJData)n.Tag).UID == job.UID);
+            Select(node);
+            Assert.NotEmpty(jobs.SelectedPSJData.Children);
+            return jobs.SelectedPSJData;
+        }
+
+        static IEnumerable<TreeNode> Descendants(IEnumerable<TreeNode> nodes)
+        {
+            return nodes.SelectMany(n => new[] { n }.Concat(Descendants(n.Nodes.Cast<TreeNode>())));
         }
 
         static IEnumerable<PSJData> Ancestors(PSJData node)
@@ -163,7 +226,7 @@ namespace Jobs.Tests
 
         static ShellForm shell;
         static bribeLioWorkItem work;
-        static readonly List<string> boxes = new List<string>();
+        internal static readonly List<string> boxes = new List<string>();
         static string shownFootage;
         static System.Security.Principal.IPrincipal principal;
 
@@ -171,7 +234,7 @@ namespace Jobs.Tests
         /// Runs body in the main window of one shell for all the tests (the shell's start-up, logged in as the Administrator);
         /// its timer answers Yes to message boxes, noting their titles, and notes and closes the linear-footage dialog.
         /// </summary>
-        void RunShell(Action body)
+        internal void RunShell(Action body)
         {
             lock (boxes)
                 if (shell == null)

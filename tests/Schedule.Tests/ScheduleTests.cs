@@ -17,7 +17,6 @@ using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using MimeRia.Infrastructure.Interface.Services;
 using MimeRia.Infrastructure.Library.Services;
-using MimeRia.Infrastructure.PersistenceManager.JobManager;
 using MimeRia.Modules.JobScheduling;
 using MimeRia.Modules.SharedServices.Services.Interface.Services;
 using MimeRia.Schedule;
@@ -62,7 +61,10 @@ namespace Schedule.Tests
             root.Services.AddNew<bribeLioRegisterService, IiLevelRegisterService>();
             root.Services.AddNew<bribeLioShellService, IiLevelShellService>();
             root.Services.AddNew<bribeLioCutConfigService, RenvoRaConfigService>();
+            root.Services.AddNew<bribeLioProgressFormService, IiLevelProgressBarService>();
+            root.Services.AddNew<EventBrokerService, IEventBrokerService>();
             root.Items.AddNew<MimeRia.Modules.SharedServices.Services.Module>().Load();
+            root.Items.AddNew<MimeRia.Modules.Jobs.Services.Module>().Load();
             workflow = root.Services.Get<IWorkflowService>();
             MakeScheduledJobs();
 
@@ -114,31 +116,7 @@ namespace Schedule.Tests
 
         Job SaveJob(string siteName, string name, DateTime shipDate, string jobType)
         {
-            var manager = new JobPersistenceManager();
-            var project = new Project { ProjectName = siteName, ParentID = 1, ParentVersion = VersionOf(1) };
-            Assert.True(manager.Insert(project).Result);
-            var site = new Site { SiteName = siteName, ParentID = project.UID, ParentVersion = VersionOf(project.UID) };
-            Assert.True(manager.Insert(site).Result);
-            var job = new Job { JobName = name, ParentID = site.UID, ParentVersion = VersionOf(site.UID), ShipDate = shipDate,
-                JobGroup = new WorkflowJobGroup { JobGroupName = "Floor" }, WorkflowJobType = new WorkflowJobType { JobTypeName = jobType } };
-            job = workflow.ScheduleJob(job, workflow.GetWorkflowProcesses(job.JobGroup, job.WorkflowJobType));
-            // The job tree reads the site it adds the job to.
-            manager.Read(site);
-            UpdateResult saved = manager.Insert(job);
-            Assert.True(saved.Result, saved.Message);
-            // The job is opened, as importing its material list does.
-            var dm = new Orm.DataManager(Orm.Config.Dsn);
-            dm.QueryCriteria.And(Orm.JoinPath.MaterialList.Columns.MaterialListID, job.JobID);
-            dm.GetMaterialList().Status = "Open";
-            dm.CommitAll();
-            return job;
-        }
-
-        static int VersionOf(int uid)
-        {
-            var dm = new Orm.DataManager(Orm.Config.Dsn);
-            dm.QueryCriteria.And(Orm.JoinPath.ProjectGrouping.Columns.Uid, uid);
-            return (int)dm.GetProjectGrouping().Version;
+            return ScheduledJobs.Make(root, siteName, name, shipDate, jobType);
         }
 
         List<Appointment> AppointmentsOf(Job job)

@@ -37,7 +37,7 @@ namespace MimeRia.Infrastructure.Library.Helper
             foreach (string name in Enum.GetNames(enumType))
             {
                 DescriptionAttribute description = (DescriptionAttribute)Attribute.GetCustomAttribute(enumType.GetField(name), typeof(DescriptionAttribute));
-                if (description != null) descriptions.Add(description.Value);
+                if (description != null && !descriptions.Contains(description.Value)) descriptions.Add(description.Value);
             }
             return descriptions;
         }

@@ -89,7 +89,7 @@ namespace MimeRia.Infrastructure.Library.Helper
         }
     }
 
-    /// <summary>Splits text at any of the given separators; Tokens holds the parts of the last call.</summary>
+    /// <summary>Splits text at any of the given separators; Tokens holds the parts of the last call, empty ones included, and Count the non-empty ones.</summary>
     public partial class StringTokenizer
     {
         public static StringTokenizer GetInstance()
@@ -98,7 +98,7 @@ namespace MimeRia.Infrastructure.Library.Helper
         }
 
         public string[] Tokens { get; private set; }
-        public int Count { get { return Tokens.Length; } }
+        public int Count { get { return Array.FindAll(Tokens, t => t.Length > 0).Length; } }
 
         public void Tokenize(string text, char[] separators)
         {

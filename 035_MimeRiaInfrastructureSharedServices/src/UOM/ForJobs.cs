@@ -5,9 +5,14 @@ namespace MimeRia.Infrastructure.bribeLioSharedServices.UOM
 {
     public partial class StringDimenConvert
     {
-        /// <summary>A PMD/MLX length "feet inches sixteenths" (e.g. 12 4 8, from 12-4-8) as inches: 148.5.</summary>
+        /// <summary>
+        /// A PMD/MLX length "feet inches sixteenths" (e.g. 12 4 8, from 12-4-8) as inches: 148.5; text with
+        /// foot or inch marks (7' 3 1/2") is read as ParseFootInchSixteenthsToInches reads it.
+        /// </summary>
         public string ParseFootInchSixTeenthsToInches_FromPMD(string length, string defaultUOM)
         {
+            if (length.IndexOfAny(new[] { '\'', '"' }) >= 0)
+                return ParseFootInchSixteenthsToInches(length, defaultUOM);
             string[] parts = length.Split((char[])null, StringSplitOptions.RemoveEmptyEntries);
             double inches = 0, scale = 12;
             foreach (string part in parts)

@@ -18,11 +18,13 @@ namespace MimeRia.Infrastructure.bribeLioSharedServices.UOM
         /// <summary>
         /// Parses text such as 5' 3 7/16", 16", 8', 4 6 or 7/16 into inches. The foot (') and
         /// inch (") marks place the numbers; without them the first number is feet and the rest
-        /// inches, unless defaultUOM is inch, when all of it is inches.
+        /// inches, unless defaultUOM is inch, when all of it is inches. A leading minus (-0' 3") negates the whole.
         /// </summary>
         public string ParseFootInchSixteenthsToInches(string length, string defaultUOM)
         {
             string s = length.Trim();
+            if (s.StartsWith("-"))
+                return (-double.Parse(ParseFootInchSixteenthsToInches(s.Substring(1), defaultUOM))).ToString();
             double feet = 0;
             int footMark = s.IndexOf('\'');
             if (footMark >= 0)

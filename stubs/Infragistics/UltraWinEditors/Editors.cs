@@ -43,6 +43,7 @@ namespace Infragistics.Win.UltraWinEditors
     {
         internal readonly TextBox Box = new TextBox { BorderStyle = BorderStyle.FixedSingle };
         public TextEditorControlBase() : this(true) { }
+        protected override Size DefaultSize => new Size(100, 21);
         // A combo editor hosts its own list box instead of the text box.
         protected TextEditorControlBase(bool hostBox) { if (hostBox) Host(Box); Box.TextChanged += (s, e) => ValueChanged?.Invoke(this, e); }
         public event EventHandler ValueChanged;

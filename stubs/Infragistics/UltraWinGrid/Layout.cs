@@ -344,7 +344,9 @@ namespace Infragistics.Win.UltraWinGrid
         public string DisplayFormat { get; set; }
         public Appearance Appearance { get; set; } = new Appearance();
         public Appearance GroupBySummaryValueAppearance { get; set; }
-        public SummaryDisplayAreas SummaryDisplayArea { get; set; }
+        public SummaryDisplayAreas SummaryDisplayArea { get; set; } = SummaryDisplayAreas.Default;
+        // A summary set to show only in group-by rows or none is left out of the grid's footer.
+        internal bool InFooter => SummaryDisplayArea == SummaryDisplayAreas.Default || (SummaryDisplayArea & (SummaryDisplayAreas.Top | SummaryDisplayAreas.Bottom | SummaryDisplayAreas.TopFixed | SummaryDisplayAreas.BottomFixed)) != 0;
 
         // The summary over the rows that are not filtered out.
         internal object Compute(RowsCollection rows)

@@ -35,7 +35,8 @@ namespace Infragistics.Win.UltraWinGrid
         internal bool Template;
         public bool IsAddRow => IsTemplateAddRow || Added;
         internal bool Added;
-        public bool DataChanged { get; internal set; }
+        bool dataChanged;
+        public bool DataChanged { get => dataChanged || View != null && Grid.EditorChanged(View); internal set => dataChanged = value; }
         public bool Selected
         {
             get => View != null ? View.Selected : selected;

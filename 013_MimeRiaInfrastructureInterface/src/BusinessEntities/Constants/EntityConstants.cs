@@ -1,3 +1,5 @@
+using MimeRia.Infrastructure.bribeLioSharedServices;
+
 namespace MimeRia.Infrastructure.Interface.BusinessEntities.Constants
 {
     /// <summary>
@@ -22,9 +24,12 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities.Constants
         Ascending, ASCENDING = Ascending, Asc = Ascending
     }
 
+    /// <summary>
+    /// How FindBy picks entities by a property; Like and Ascending are the callers' spellings of Unique, the one it implements.
+    /// </summary>
     public enum FilterCriteria
     {
-        Unique, Begins, Like, Ascending
+        Unique, Like = Unique, Ascending = Unique, Begins
     }
 
     /// <summary>
@@ -32,8 +37,10 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities.Constants
     /// </summary>
     public enum OutfeedOptimization
     {
-        None, No = None, Disabled = None, PyramidByUnitsize, PanelsByBundle, ExternalSortByUnitSize,
-        ExternalSortByBundle, DeferredPyramid, CarlsonBitzProcess, AlphaOptimization, OutFeed,
+        [Description("None")] None, [Description("None")] No = None, [Description("None")] Disabled = None,
+        [Description("Pyramid By Unitsize")] PyramidByUnitsize, [Description("Panels By Bundle")] PanelsByBundle,
+        [Description("External Sort By Unitsize")] ExternalSortByUnitSize, [Description("External Sort By Bundle")] ExternalSortByBundle,
+        [Description("Deferred Pyramid")] DeferredPyramid, CarlsonBitzProcess, AlphaOptimization, OutFeed,
         OutFeedAlpha, MaximumAvailable
     }
 }

@@ -1,0 +1,33 @@
+<?xml version="1.0" encoding="utf-8"?>
+<!-- Converts a ShopMate import (root ShopMateImport: Project, Level, and Member elements with Label, ProductID,
+     Description, Quantity, Length in millimetres and optional Cuttable) into the import schema's material list. -->
+<xsl:stylesheet version="1.0" xmlns:xsl="http://www.w3.org/1999/XSL/Transform" xmlns:sm="http://www.TrusJoist.com/ShopMate" exclude-result-prefixes="sm">
+  <xsl:template match="/sm:ShopMateImport">
+    <xs:materialListImport xmlns:xs="http://www/JalraRix.com/TJ-OptiFab/import">
+      <materialList>
+        <materialListHeader>
+          <projectInformation><xsl:value-of select="sm:Project" /></projectInformation>
+          <planLevel><xsl:value-of select="sm:Level" /></planLevel>
+        </materialListHeader>
+        <xsl:for-each select="sm:Member">
+          <materialListDetail>
+            <plotLabel><xsl:value-of select="sm:Label" /></plotLabel>
+            <productDetail>
+              <productIDsource>ShopMate</productIDsource>
+              <productID><xsl:value-of select="sm:ProductID" /></productID>
+              <productDescription><xsl:value-of select="sm:Description" /></productDescription>
+              <isCuttable><xsl:value-of select="not(sm:Cuttable = 'false')" /></isCuttable>
+              <isBlocking>false</isBlocking>
+            </productDetail>
+            <productQuantity><xsl:value-of select="sm:Quantity" /></productQuantity>
+            <lengthDetail>
+              <unitOfMeasurement>millimeter</unitOfMeasurement>
+              <lengthDescription><xsl:value-of select="sm:Length" /></lengthDescription>
+              <decimalLength><xsl:value-of select="sm:Length" /></decimalLength>
+            </lengthDetail>
+          </materialListDetail>
+        </xsl:for-each>
+      </materialList>
+    </xs:materialListImport>
+  </xsl:template>
+</xsl:stylesheet>
