@@ -50,7 +50,7 @@ namespace Reports.Tests
     }
 
     [Collection("db")]
-    public partial class ReportsTests
+    public class ReportsTests
     {
         static int next;
         readonly bribeLioWorkItem level;
@@ -263,7 +263,8 @@ namespace Reports.Tests
             var names = listener.Selected.ReportList.Cast<ArrayList>().Select(r => (string)r[0]).ToList();
             Assert.Contains("OutFeedReportExternalSortByBundle", names);
             DataTable[] summary = View(P("ProductionRunID", run), "BatchSummary");
-            Assert.Equal(new[] { "Job " + next }, Column(summary[0], "MaterialListName"));
+            // The job's two pieces; the drop that the optimiser adds to the job as a piece is no job piece.
+            Assert.Equal(new[] { "Job " + next + ":2" }, summary[0].Rows.Cast<DataRow>().Select(r => r["MaterialListName"] + ":" + r["Quantity"]));
             Assert.Equal(2, summary.Length);
             Assert.Equal(new[] { "S1", "S2" }, Column(View(P("ProductionRunID", run), "OutFeedReportExternalSortByBundle")[0], "PlotLabel").Where(l => l.StartsWith("S")).OrderBy(l => l));
             Assert.Equal(new[] { "4876.8" }, Column(View(P("ProductionRunID", run), "PickList")[0], "StockLength").Select(l => decimal.Parse(l).ToString("0.#")));

@@ -75,7 +75,7 @@ namespace Infragistics.Win.UltraWinListView
         UltraListViewStyle view = UltraListViewStyle.List;
         public UltraListView()
         {
-            base.View = System.Windows.Forms.View.List; HideSelection = false; MultiSelect = false;
+            base.View = System.Windows.Forms.View.List; HideSelection = false; MultiSelect = true;
             Items = new UltraListViewItemsCollection(base.Items);
             SelectedItems = new UltraListViewSelectedItemsCollection(this);
             ViewSettingsList = new ViewSettingsList(this); ItemSettings = new UltraListViewItemSettings(this);
