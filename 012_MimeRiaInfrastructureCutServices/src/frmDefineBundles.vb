@@ -142,9 +142,14 @@ Public Class frmDefineBundles
     ''' </summary>
     Private Sub tvJobProductBundle_DrawImages(ByVal sender As Object, ByVal e As System.Windows.Forms.InvalidateEventArgs) Handles tvJobProductBundle.Invalidated
 
+        ' Mono's Refresh invalidates the tree again and so raises this event once more.
+        If refreshing Then Return
+        refreshing = True
         Me.Refresh()
+        refreshing = False
 
     End Sub
+    Private refreshing As Boolean
 
     Private Sub frmDefineBundles_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 

@@ -188,7 +188,7 @@ namespace Jobs.Tests
         }
 
         /// <summary>Refreshes the tree, as the Refresh command does, and selects the job's node, which now holds its products.</summary>
-        PSJData Refreshed(Job job)
+        internal PSJData Refreshed(Job job)
         {
             Exec("Refresh");
             TreeNode node = Descendants(jobs.PSJTree.Nodes.Cast<TreeNode>()).First(n => ((PSJData)n.Tag).UID == job.UID);
