@@ -1,6 +1,7 @@
 <?xml version="1.0" encoding="utf-8"?>
 <!-- Converts a ShopMate import (root ShopMateImport: Project, Level, and Member elements with Label, ProductID,
-     Description, Quantity, Length in millimetres and optional Cuttable) into the import schema's material list. -->
+     Description, Quantity, Length in millimetres and optional Cuttable) into the import schema's material list;
+     each member's place in the file is its design id. -->
 <xsl:stylesheet version="1.0" xmlns:xsl="http://www.w3.org/1999/XSL/Transform" xmlns:sm="http://www.TrusJoist.com/ShopMate" exclude-result-prefixes="sm">
   <xsl:template match="/sm:ShopMateImport">
     <xs:materialListImport xmlns:xs="http://www/JalraRix.com/TJ-OptiFab/import">
@@ -11,6 +12,7 @@
         </materialListHeader>
         <xsl:for-each select="sm:Member">
           <materialListDetail>
+            <archicadID><xsl:value-of select="position()" /></archicadID>
             <plotLabel><xsl:value-of select="sm:Label" /></plotLabel>
             <productDetail>
               <productIDsource>ShopMate</productIDsource>
