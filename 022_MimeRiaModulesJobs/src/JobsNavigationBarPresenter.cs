@@ -1801,7 +1801,7 @@ namespace MimeRia.Modules.Jobs
                         PSJData currentData;
                         // Products are added in ascending order of product name, and only cuttable
                         // ones become nodes.
-                        foreach (Product product in ((ProductCollection)job.ProductCollection.FindBy("ProductName", MimeRia.Infrastructure.Interface.BusinessEntities.Constants.FilterCriteria.Ascending)))
+                        foreach (Product product in ((ProductCollection)job.ProductCollection.FindBy("ProductName", MimeRia.Infrastructure.Interface.BusinessEntities.Constants.FilterCriteria.Unique)))
                         {
                             if (product.IsCuttable)
                             {

@@ -551,7 +551,7 @@ namespace MimeRia.Modules.Jobs.Services
 				product.UID = joblin.UID;
 				int quant = 0;
 				decimal linear = 0;
-				ProductCollection ProductList = (ProductCollection)joblin.ProductCollection.FindBy("ProductName",FilterCriteria.Like);
+				ProductCollection ProductList = (ProductCollection)joblin.ProductCollection.FindBy("ProductName",FilterCriteria.Unique);
 				foreach (Product prod1 in ProductList)
 				{
 					if (prod1.IsCuttable)

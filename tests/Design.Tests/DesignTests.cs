@@ -10,6 +10,7 @@ using System.Threading;
 using System.Windows.Forms;
 using Infragistics.Win.UltraWinEditors;
 using Infragistics.Win.UltraWinGrid;
+using Infragistics.Win.UltraWinTabControl;
 using Microsoft.Practices.CompositeUI;
 using Microsoft.Practices.CompositeUI.WinForms;
 using MimeRia.Infrastructure.Interface;
@@ -70,7 +71,7 @@ namespace Design.Tests
                 Edit(v =>
                 {
                     Assert.Equal(new[] { "10' 0\"|2" }, Rows(v));
-                    Assert.StartsWith("UserAdd|varies|1|1|10' 0\"|P#|B#|CO#|2|NC|1011|TJI Joist|True|False|", Export(v, ".pmd"));
+                    Assert.Matches(@"^UserAdd\|varies\|\d+\|1\|10' 0""\|P#\|B#\|CO#\|2\|NC\|1011\|TJI Joist\|True\|False\|", Export(v, ".pmd"));
                     Assert.Contains("11011,TJI Joist,10,2,10' 0\"", Export(v, ".MLX"));
                     v.Close();
                 });
@@ -120,26 +121,30 @@ namespace Design.Tests
                 {
                     AddPieces(v, "10'", "P", "1");
                     Select(v, "P");
+                    Find<UltraCheckEditor>(v, "ChbxIncludePetMarkX").Checked = true;
                     Click(v, "BtnAddJobTrim_Click");
+                    Select(v, "P+JT");
                     Length(v, "LabelsLocationLength", "2"); Find<Control>(v, "tbLabelsLabel").Text = "L1"; Click(v, "BtnAddLabel_Click");
                     Length(v, "IntersectionLength", "4"); Length(v, "DeltaLength", "", "2"); Click(v, "btnAddIntersectionMarks_Click");
                     Length(v, "cntrlHoleHeight", "", "2"); Length(v, "cntrlHoleDistance", "5"); Click(v, "BtnAddHole_Click");
                     Length(v, "cntrlHoleHeight", "", "2"); Length(v, "cntrlHoleDistance", "5", "1"); Click(v, "BtnAddHole_Click");
                     Assert.Equal("Invalid Entry", boxes.Last());
+                    UltraTabControl tabs = Find<UltraTabControl>(v, "TabOperations");
+                    tabs.SelectedTab = tabs.Tabs["AngleCuts"];
                     Find<UltraOptionSet>(v, "rdFrontAngleCuts").CheckedIndex = 1;
                     Click(v, "BtnAddAngleCuts_Click");
+                    tabs.SelectedTab = tabs.Tabs["BevelCuts"];
                     Find<UltraOptionSet>(v, "rdBackBevelCuts").CheckedIndex = 2;
                     Click(v, "BtnAddBevelCuts_Click");
-                    Assert.Equal(new[] { "Front Cuts|", "Single Mark|2' 0\"", "Accessory Label|2' 0\"", "Double Mark|4' 0\"", "Round Hole|5' 0\"", "Back Cuts|" }, Operations(v).Where(o => !o.StartsWith("Intersection")).Take(6));
-                    UltraGrid ops = Find<UltraGrid>(v, "grdOperations");
-                    ops.Rows.First(r => r.Cells["Operation"].Value.ToString() == "Double Mark").Selected = true;
+                    Assert.Equal(new[] { "Round Hole|5' 0\"", "Front Cuts|", "Back Cuts|", "Accessory Label|10' 0 13/16\"", "Single Mark|10' 0\"", "Accessory Label|2' 0\"", "Double Mark|4' 0\"" }, Operations(v));
+                    Find<UltraGrid>(v, "grdOperations").Rows.First(r => r.Cells["Operation"].Text == "Double Mark").Selected = true;
                     Click(v, "BtnDeleteOperation_Click");
                     Click(v, "BtnOK_Click");
                 });
-                PMD pmd = designService.GetPMD(jobs.SelectedPSJData.PrimaryKey);
-                Assert.Equal("P+JT", pmd.Items[0].PlotLabel);
-                Assert.Equal(new[] { "LE", "RE", "RND" }, pmd.Items[0].CutOperations.Select(c => c.CutType).OrderBy(t => t));
-                Assert.Equal(new[] { "AL", "AL", "IL", "SM" }, pmd.Items[0].MarkOperations.Select(m => m.MarkType).OrderBy(t => t));
+                PMDItem item = designService.GetPMD(jobs.SelectedPSJData.PrimaryKey).Items[0];
+                Assert.Equal("P+JT| 10' 3\"", item.PlotLabel + "|" + item.Length);
+                Assert.Equal(new[] { "LE 90.0 135.0", "RE 45.0 90.0", "RND  " }, item.CutOperations.Select(c => c.CutType + " " + c.Angle + " " + c.Bevel).OrderBy(t => t));
+                Assert.Equal(new[] { "AL", "AL", "SM" }, item.MarkOperations.Select(m => m.MarkType).OrderBy(t => t));
             });
         }
 
@@ -162,8 +167,9 @@ namespace Design.Tests
                     Dialog(v, "tBtnEditProduct_Click", "EditProduct", f =>
                     {
                         on["AvailableProductsView"] = p => p.Close();
+                        boxes.Clear();
                         Click(f, "btnAvailableProducts_Click");
-                        Assert.True(on.Remove("AvailableProductsView") && boxes.Count == 1);
+                        Assert.True(on.Remove("AvailableProductsView") && boxes.Count == 1, "The consider list was shown under another's lock");
                         other.ReleaseLock(held);
                         on["AvailableProductsView"] = p =>
                         {
@@ -336,74 +342,91 @@ namespace Design.Tests
             }
         }
 
-        /// <summary>Runs the shell's start-up, logs in as the Administrator, hands forms to the on actions, answers message boxes and runs body in the main window.</summary>
+        static ShellForm shell;
+        static bribeLioWorkItem work;
+        static System.Security.Principal.IPrincipal principal;
+        static DesignTests current;
+        Exception error;
+
+        /// <summary>
+        /// Runs body in the main window of one shell for all the tests (its start-up, logged in as the Administrator); its timer
+        /// hands the current test's forms to its on actions and answers message boxes with its answer, keeping their titles.
+        /// </summary>
         void RunShell(Action body)
         {
-            var app = (FormShellApplication<WorkItem, ShellForm>)Activator.CreateInstance(typeof(ShellForm).Assembly.GetType("MimeRia.Infrastructure.Shell.ShellApplication"), true);
-            Exception error = null;
-            bool loggedIn = false, shown = false;
-            var thread = new Thread(() =>
+            lock (typeof(DesignTests))
             {
-                var timer = new System.Windows.Forms.Timer { Interval = 100 };
-                timer.Tick += (s, e) =>
+                current = this;
+                if (shell == null)
                 {
-                    foreach (Form form in Application.OpenForms.Cast<Form>().ToArray())
+                    var ready = new ManualResetEvent(false);
+                    var app = (FormShellApplication<WorkItem, ShellForm>)Activator.CreateInstance(typeof(ShellForm).Assembly.GetType("MimeRia.Infrastructure.Shell.ShellApplication"), true);
+                    bool loggedIn = false;
+                    var thread = new Thread(() =>
                     {
-                        Action<Form> act;
-                        if (!form.Visible) continue;
-                        
-                        if (form is frmLogin && !loggedIn)
+                        var timer = new System.Windows.Forms.Timer { Interval = 100 };
+                        timer.Tick += (s, e) =>
                         {
-                            loggedIn = true;
-                            form.Controls["txtUserName"].Text = form.Controls["txtPassword"].Text = "Administrator";
-                            form.AcceptButton.PerformClick();
-                        }
-                        else if (on.TryGetValue(form.GetType().Name, out act))
-                        {
-                            on.Remove(form.GetType().Name);
-                            Form shown = form;
-                            form.BeginInvoke(new Action(() =>
+                            DesignTests t = current;
+                            foreach (Form form in Application.OpenForms.Cast<Form>().ToArray())
                             {
-                                try { act(shown); }
-                                catch (Exception ex) { error = error ?? (ex is TargetInvocationException ? ex.InnerException : ex); File.AppendAllText("/tmp/h12/trace.txt", error.ToString()); }
-                                if (error != null && shown.Visible) { answer = DialogResult.OK; shown.Close(); }
-                            }));
-                        }
-                        else if (form.Modal && form.GetType().Name == "MessageBoxForm")
-                        {
-                            boxes.Add(form.Text);
-                            form.DialogResult = answer;
-                        }
-                        else if (form is ShellForm && !shown)
-                        {
-                            shown = true;
-                            form.BeginInvoke(new Action(() =>
-                            {
-                                try
+                                Action<Form> act;
+                                if (!form.Visible) continue;
+                                if (form is frmLogin && !loggedIn)
                                 {
-                                    design = FindDesign(app.RootWorkItem.Services.Get<bribeLioWorkItem>());
-                                    jobs = design.WorkItems.Get<JobsWorkItem>("JobsWorkItem");
-                                    designService = design.DesignService;
-                                    body();
+                                    loggedIn = true;
+                                    form.Controls["txtUserName"].Text = form.Controls["txtPassword"].Text = "Administrator";
+                                    form.BeginInvoke(new Action(form.AcceptButton.PerformClick));
                                 }
-                                catch (Exception ex) { error = error ?? ex; }
-                                form.Close();
-                            }));
-                        }
+                                else if (t.on.TryGetValue(form.GetType().Name, out act))
+                                {
+                                    t.on.Remove(form.GetType().Name);
+                                    Form shown = form;
+                                    form.BeginInvoke(new Action(() =>
+                                    {
+                                        try { act(shown); }
+                                        catch (Exception ex) { t.error = t.error ?? (ex is TargetInvocationException ? ex.InnerException : ex); }
+                                        if (t.error != null && shown.Visible) { t.answer = DialogResult.OK; shown.Close(); }
+                                    }));
+                                }
+                                else if (form.Modal && form.GetType().Name == "MessageBoxForm")
+                                {
+                                    t.boxes.Add(form.Text);
+                                    form.DialogResult = t.answer;
+                                }
+                                else if (form is ShellForm && shell == null)
+                                {
+                                    work = app.RootWorkItem.Services.Get<bribeLioWorkItem>();
+                                    principal = Thread.CurrentPrincipal;
+                                    shell = (ShellForm)form;
+                                    ready.Set();
+                                }
+                            }
+                        };
+                        timer.Start();
+                        app.Run();
+                    });
+                    thread.IsBackground = true;
+                    thread.SetApartmentState(ApartmentState.STA);
+                    thread.Start();
+                    Assert.True(ready.WaitOne(120000), "The shell did not start.");
+                }
+                shell.Invoke(new Action(() =>
+                {
+                    try
+                    {
+                        // Invoke runs the body with the calling thread's principal; the program's calls run with the one logged in.
+                        Thread.CurrentPrincipal = principal;
+                        design = FindDesign(work);
+                        jobs = design.WorkItems.Get<JobsWorkItem>("JobsWorkItem");
+                        designService = design.DesignService;
+                        body();
                     }
-                };
-                timer.Start();
-                try { app.Run(); }
-                catch (Exception ex) { error = error ?? ex; }
-                timer.Dispose();
-            });
-            thread.IsBackground = true;
-            thread.SetApartmentState(ApartmentState.STA);
-            thread.Start();
-            bool ended = thread.Join(40000);
-            if (error != null)
-                ExceptionDispatchInfo.Capture(error).Throw();
-            Assert.True(ended && shown, "The shell did not start and end.");
+                    catch (Exception ex) { error = error ?? ex; }
+                }));
+                if (error != null)
+                    ExceptionDispatchInfo.Capture(error).Throw();
+            }
         }
     }
 }

@@ -24,12 +24,9 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities.Constants
         Ascending, ASCENDING = Ascending, Asc = Ascending
     }
 
-    /// <summary>
-    /// How FindBy picks entities by a property; Like and Ascending are the callers' spellings of Unique, the one it implements.
-    /// </summary>
     public enum FilterCriteria
     {
-        Unique, Like = Unique, Ascending = Unique, Begins
+        Unique, Begins, Like, Ascending
     }
 
     /// <summary>
