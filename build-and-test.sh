@@ -23,5 +23,11 @@ status=${PIPESTATUS[0]}
 passed=$(grep -oE 'Passed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')
 failed=$(grep -oE 'Failed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')
 echo "tests: $passed passed, $failed failed"
+# Mono's xunit runner may report an AppDomainUnloadedException while unloading a test assembly whose
+# tests all passed; a run counts as passed when every test assembly that ran reported "Passed!".
+if [ "$status" -ne 0 ] && [ "$failed" -eq 0 ] && grep -q 'FATAL ERROR\] System.AppDomainUnloadedException' "$log" \
+   && [ "$(grep -o 'Test run for ' "$log" | wc -l)" -eq "$(grep -o 'Passed!  - Failed: *0,' "$log" | wc -l)" ]; then
+  status=0
+fi
 rm -f "$log"
 exit $status
