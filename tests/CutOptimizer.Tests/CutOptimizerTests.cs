@@ -105,7 +105,7 @@ namespace CutOptimizer.Tests
             IJobDataService jobs = work.Services.Get<IJobDataService>();
             IWorkflowService workflow = work.Services.Get<IWorkflowService>();
             string n = "Job" + Interlocked.Increment(ref next);
-            PSJData job = New(jobs, New(jobs, New(jobs, jobs.GetPSJData("All"), PSJNodeType.Project, "Project " + n, null), PSJNodeType.Site, "Site " + n, null), PSJNodeType.Job, n, e =>
+            PSJData job = ScheduledJobs.Add(jobs, ScheduledJobs.Add(jobs, ScheduledJobs.Add(jobs, jobs.GetPSJData("All"), PSJNodeType.Project, "Project " + n), PSJNodeType.Site, "Site " + n), PSJNodeType.Job, n, e =>
             {
                 var j = (Job)e;
                 j.PlanLevel = "First Floor"; j.PlanName = "UserAdd";
@@ -134,18 +134,6 @@ namespace CutOptimizer.Tests
             }
             made[job.PrimaryKey] = job;
             return job.PrimaryKey;
-        }
-
-        static PSJData New(IJobDataService jobs, PSJData parent, PSJNodeType type, string name, Action<PSJBase> fill)
-        {
-            var data = new PSJData { NodeType = type, Parent = parent, Description = name };
-            PSJBase e = data.NewEntity();
-            e.CopyFromPsjData(data);
-            fill?.Invoke(e);
-            e = jobs.NewPSJ(e, out UpdateResult result);
-            Assert.True(result.Result, result.Message);
-            data.PrimaryKey = e.ChildID; data.UID = e.UID; data.Version = e.Version; parent.Version = e.ParentVersion;
-            return data;
         }
 
         /// <summary>New batch, the job ticked in the available jobs and added whole, as the view's commands do.</summary>

@@ -39,31 +39,8 @@ namespace JobTracking.Tests
         public JobTrackingTests()
         {
             Orm.Util.SetUserId("1", "tracking-test");
-            var adapters = new CommandAdapterMapService();
-            adapters.Register(typeof(ToolStripItem), typeof(ToolStripItemCommandAdapter));
-            adapters.Register(typeof(MenuItem), typeof(MimeRia.Infrastructure.Library.CABExtensions.MenuItemCommandAdapter));
-            root.Services.Add<ICommandAdapterMapService>(adapters);
-            var sites = new UIElementAdapterFactoryCatalog();
-            sites.RegisterFactory(new ToolStripUIAdapterFactory());
-            root.Services.Add<IUIElementAdapterFactoryCatalog>(sites);
-            var toolbar = new ToolStrip();
-            var left = new UltraExplorerBarWorkspace { Dock = DockStyle.Left, Width = 280, Style = Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarStyle.OutlookNavigationPane };
-            shell.Controls.Add(left);
-            shell.Controls.Add(toolbar);
-            tabs.MdiParent = shell;
-            root.UIExtensionSites.RegisterSite("MainToolbar", toolbar);
-            root.Workspaces.Add(left, "LeftWorkspace");
-            root.Workspaces.Add(tabs, "RightWorkspace");
-            root.Services.AddNew<bribeLioConfigService, IiLevelConfigService>();
-            root.Services.AddNew<bribeLioMessageBoxService, IiLevelMessageBoxService>();
-            root.Services.AddNew<bribeLioWorkItem, bribeLioWorkItem>();
-            root.Services.AddNew<bribeLioRegisterService, IiLevelRegisterService>();
-            root.Services.AddNew<bribeLioShellService, IiLevelShellService>();
-            root.Services.AddNew<bribeLioCutConfigService, RenvoRaConfigService>();
-            root.Services.AddNew<bribeLioProgressFormService, IiLevelProgressBarService>();
-            root.Services.AddNew<EventBrokerService, IEventBrokerService>();
-            root.Items.AddNew<MimeRia.Modules.SharedServices.Services.Module>().Load();
-            root.Items.AddNew<MimeRia.Modules.Jobs.Services.Module>().Load();
+            var left = ScheduledJobs.ShellRoot(root, shell, tabs);
+            root.Services.Get<ICommandAdapterMapService>().Register(typeof(MenuItem), typeof(MimeRia.Infrastructure.Library.CABExtensions.MenuItemCommandAdapter));
             workflow = root.Services.Get<IWorkflowService>();
             if (northJob == null)
             {

@@ -100,19 +100,6 @@ namespace Reports.Tests
             listener = reports.Items.AddNew<Listener>();
         }
 
-        /// <summary>A node added under its parent through the Jobs service, as the tree's New commands add one.</summary>
-        PSJData Add(PSJData parent, PSJNodeType type, string name, Action<PSJBase> fill = null)
-        {
-            var data = new PSJData { NodeType = type, Parent = parent, Description = name };
-            PSJBase entity = data.NewEntity();
-            entity.CopyFromPsjData(data);
-            fill?.Invoke(entity);
-            entity = jobs.NewPSJ(entity, out UpdateResult result);
-            Assert.True(result.Result, result.Message);
-            data.PrimaryKey = entity.ChildID; data.UID = entity.UID; data.Version = entity.Version; parent.Version = entity.ParentVersion;
-            return data;
-        }
-
         /// <summary>
         /// A job made as the Jobs module makes one: new project, site and job (scheduled on the default job group and type), its material
         /// list imported (two LVL pieces, 40" with an end cut and a label, and 80"), then opened with the given outfeed optimisation.
@@ -121,8 +108,8 @@ namespace Reports.Tests
         {
             int n = Interlocked.Increment(ref next);
             var workflow = level.Services.Get<IWorkflowService>();
-            PSJData site = Add(Add(jobs.GetPSJData("All"), PSJNodeType.Project, "Project " + n), PSJNodeType.Site, "Site " + n);
-            PSJData job = Add(site, PSJNodeType.Job, "Job " + n, e =>
+            PSJData site = ScheduledJobs.Add(jobs, ScheduledJobs.Add(jobs, jobs.GetPSJData("All"), PSJNodeType.Project, "Project " + n), PSJNodeType.Site, "Site " + n);
+            PSJData job = ScheduledJobs.Add(jobs, site, PSJNodeType.Job, "Job " + n, e =>
             {
                 var j = (Job)e;
                 j.PlanLevel = "varies"; j.PlanName = "UserAdd";

@@ -41,30 +41,7 @@ namespace Schedule.Tests
         public ScheduleTests()
         {
             Orm.Util.SetUserId("1", "schedule-test");
-            var adapters = new CommandAdapterMapService();
-            adapters.Register(typeof(ToolStripItem), typeof(ToolStripItemCommandAdapter));
-            root.Services.Add<ICommandAdapterMapService>(adapters);
-            var sites = new UIElementAdapterFactoryCatalog();
-            sites.RegisterFactory(new ToolStripUIAdapterFactory());
-            root.Services.Add<IUIElementAdapterFactoryCatalog>(sites);
-            var toolbar = new ToolStrip();
-            var left = new UltraExplorerBarWorkspace { Dock = DockStyle.Left, Width = 280, Style = Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarStyle.OutlookNavigationPane };
-            shell.Controls.Add(left);
-            shell.Controls.Add(toolbar);
-            tabs.MdiParent = shell;
-            root.UIExtensionSites.RegisterSite("MainToolbar", toolbar);
-            root.Workspaces.Add(left, "LeftWorkspace");
-            root.Workspaces.Add(tabs, "RightWorkspace");
-            root.Services.AddNew<bribeLioConfigService, IiLevelConfigService>();
-            root.Services.AddNew<bribeLioMessageBoxService, IiLevelMessageBoxService>();
-            root.Services.AddNew<bribeLioWorkItem, bribeLioWorkItem>();
-            root.Services.AddNew<bribeLioRegisterService, IiLevelRegisterService>();
-            root.Services.AddNew<bribeLioShellService, IiLevelShellService>();
-            root.Services.AddNew<bribeLioCutConfigService, RenvoRaConfigService>();
-            root.Services.AddNew<bribeLioProgressFormService, IiLevelProgressBarService>();
-            root.Services.AddNew<EventBrokerService, IEventBrokerService>();
-            root.Items.AddNew<MimeRia.Modules.SharedServices.Services.Module>().Load();
-            root.Items.AddNew<MimeRia.Modules.Jobs.Services.Module>().Load();
+            ScheduledJobs.ShellRoot(root, shell, tabs);
             workflow = root.Services.Get<IWorkflowService>();
             MakeScheduledJobs();
 
