@@ -7,6 +7,7 @@ using System.Security.Principal;
 using System.Threading;
 using System.Windows.Forms;
 using Microsoft.Practices.CompositeUI;
+using Infragistics.Practices.CompositeUI.WinForms;
 using Microsoft.Practices.CompositeUI.WinForms;
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.JalriTo;
@@ -83,6 +84,30 @@ namespace Shell.Tests
             DataManager dm = new DataManager(Config.Dsn);
             dm.QueryCriteria.And(JoinPath.Lock.Columns.SessionID, session);
             Assert.Empty(dm.GetLockCollection());
+        }
+
+        [Fact]
+        public void SwitchingExplorerBarGroupsFromAFocusedViewShowsEachGroupsView()
+        {
+            var shown = new List<string>();
+            RunShell(app =>
+            {
+                var groups = app.Shell.Controls.OfType<UltraExplorerBarWorkspace>().Single();
+                for (int round = 0; round < 2; round++)
+                    foreach (var group in groups.Groups.ToArray())
+                    {
+                        groups.SelectedGroup = group;
+                        Application.DoEvents();
+                        var view = (Control)app.Shell.RightWorkspace.ActiveSmartPart;
+                        Assert.True(view.Visible, group.Text);
+                        shown.Add(group.Text);
+                        Control focus = view.GetNextControl(view, true);
+                        while (focus != null && !focus.Focus())
+                            focus = view.GetNextControl(focus, true);
+                    }
+                app.Shell.Close();
+            });
+            Assert.Equal(10, shown.Count);
         }
 
         static string[] SubItems(ToolStripItemCollection menu, string text)

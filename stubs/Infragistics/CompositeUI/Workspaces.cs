@@ -72,7 +72,9 @@ namespace Infragistics.Practices.CompositeUI.WinForms
             OnApplySmartPartInfo(smartPart, info);
         }
         public void OnApplySmartPartInfo(Control smartPart, UltraMdiTabSmartPartInfo info) => pages[smartPart].Text = info.Title ?? "";
-        public void OnHide(Control smartPart) { var page = pages[smartPart]; if (raised == page) raised = null; if (tabs.TabPages.Contains(page)) tabs.TabPages.Remove(page); }
+        public void OnHide(Control smartPart) { var page = pages[smartPart]; if (raised == page) raised = null; if (tabs.TabPages.Contains(page)) Remove(page); }
+        // Mono's tab control fails when the page that holds the focus leaves it: the focus moves to the tab control first.
+        void Remove(TabPage page) { if (page.ContainsFocus) tabs.Focus(); tabs.TabPages.Remove(page); }
         public void OnActivate(Control smartPart)
         {
             var page = pages[smartPart];
@@ -84,7 +86,7 @@ namespace Infragistics.Practices.CompositeUI.WinForms
         public void OnClose(Control smartPart)
         {
             var page = pages[smartPart];
-            if (raised == page) raised = null; tabs.TabPages.Remove(page); page.Controls.Remove(smartPart); page.Dispose();
+            if (raised == page) raised = null; Remove(page); page.Controls.Remove(smartPart); page.Dispose();
             pages.Remove(smartPart); mdiTabs.Remove(smartPart);
         }
         public void RaiseSmartPartActivated(WorkspaceEventArgs e) => SmartPartActivated?.Invoke(this, e);
