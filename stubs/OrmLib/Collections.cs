@@ -28,8 +28,16 @@ namespace OrmLib
 	public abstract class BusinessBase
 	{
 		protected DataRow dataRow;
+		// The collection that the item was first put in, by the data manager or a relation; Delete takes it out of it.
+		internal CollectionTemplate Owner;
 
-		public virtual void Delete() { dataRow.Delete(); }
+		// Marks the row deleted for the next CommitAll and takes the item out of its collection.
+		public virtual void Delete()
+		{
+			dataRow.Delete();
+			int index = Owner == null ? -1 : Owner.IndexOf(this);
+			if (index >= 0) Owner.RemoveAt(index);
+		}
 
 		// The plain value of a Sql type (SqlInt32, SqlString…), or null for its Null.
 		internal static object Plain(object value)
@@ -49,6 +57,11 @@ namespace OrmLib
 		public DataManagerBase DataManager { get; set; }
 
 		public int IndexOf(object item) => List.IndexOf(item);
+
+		protected override void OnInsertComplete(int index, object value)
+		{
+			if (value is BusinessBase item && item.Owner == null) item.Owner = this;
+		}
 
 		protected bool Match(CompareType comparer, object value, object searchValue)
 		{
