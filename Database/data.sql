@@ -17,7 +17,7 @@ INSERT INTO [UnitOfMeasure] VALUES('millimeter','Millimeter'),('inch','Inch'),('
 INSERT INTO [Precision] VALUES('1/16','Sixteenth of an inch');
 INSERT INTO [CutType]([CutType],[SortOrder]) VALUES('RECT',1),('RND',2),('OVAL',3),('RE',4),('LE',5);
 INSERT INTO [MarkType]([MarkType],[SortOrder]) VALUES('SM',1),('DM',2),('IL',3),('AL',4),('HL',5);
-INSERT INTO [Location]([Location]) VALUES('Default'),('Infeed'),('Drops');
+INSERT INTO [Location]([Location]) VALUES('Default'),('Infeed'),('Drops'),('Raw');
 INSERT INTO [ProcessStatus]([ProcessStatusName]) VALUES('Not Started'),('Waiting'),('In Progress'),('Completed');
 INSERT INTO [WorkflowJobGroup]([WorkflowJobGroupName]) VALUES('Floor'),('Wall'),('Roof'),('Whole House'),('Misc');
 INSERT INTO [JobLocation]([JobLocationName]) VALUES('Basement'),('First Floor'),('Second Floor'),('Third Floor'),('Fourth Floor'),('Loose Lumber'),('Other'),('Steel'),('Stairs'),('Trusses'),('Misc');
