@@ -133,6 +133,17 @@ namespace Schedule.Tests
         }
 
         [Fact]
+        public void PickingADayInAnotherMonthShowsThatMonthsBlocksOnThatDate()
+        {
+            DateTime day = new DateTime(ship.Year, ship.Month, 8).AddMonths(1);
+            while (day.DayOfWeek != System.DayOfWeek.Wednesday) day = day.AddDays(1);
+            Job next = SaveJob("East", "Cut Next", day, "Cut Only");
+            ClickDay(day);
+            Assert.Equal(day, nav.Presenter.ActiveDate);
+            Assert.Equal(new[] { day.AddDays(-1), day }, AppointmentsOf(next).Select(a => a.StartDateTime.Date));
+        }
+
+        [Fact]
         public void EachCalendarViewShowsTheSharedCalendarAndTheMoreIndicatorOpensTheDay()
         {
             foreach (string view in new[] { "WeekView", "WorkWeekView", "DayView", "MonthView" })

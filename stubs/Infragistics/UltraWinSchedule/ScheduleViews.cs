@@ -194,22 +194,21 @@ namespace Infragistics.Win.UltraWinSchedule
         public Appearance Appearance { get; set; }
         public UIElementBorderStyle BorderStyle { get; set; }
         public event BeforeMonthScrollEventHandler BeforeMonthScroll;
-        public VisibleMonths VisibleMonths
+        readonly VisibleMonths visible = new VisibleMonths();
+        // One live collection, as the program holds it: refilled in place whenever the shown months change.
+        public VisibleMonths VisibleMonths { get { Fill(); return visible; } }
+        void Fill()
         {
-            get
-            {
-                var v = new VisibleMonths(); var r = GetDisplayRange(true);
-                for (var m = new DateTime(r.Start.Year, r.Start.Month, 1); m <= r.End; m = m.AddMonths(1)) v.Add(new VisibleMonth(new Month(m.Month, m.Year)));
-                if (v.Count == 0) v.Add(new VisibleMonth(new Month(SelectionStart.Month, SelectionStart.Year)));
-                return v;
-            }
+            visible.Clear(); var r = GetDisplayRange(true);
+            for (var m = new DateTime(r.Start.Year, r.Start.Month, 1); m <= r.End; m = m.AddMonths(1)) visible.Add(new VisibleMonth(new Month(m.Month, m.Year)));
+            if (visible.Count == 0) visible.Add(new VisibleMonth(new Month(SelectionStart.Month, SelectionStart.Year)));
         }
         DateTime FirstMonth() { var s = GetDisplayRange(true).Start; return new DateTime(s.Year, s.Month, 1); }
         protected override void OnDateChanged(DateRangeEventArgs e)
         {
             base.OnDateChanged(e);
             var f = FirstMonth();
-            if (f != firstShown) { firstShown = f; BeforeMonthScroll?.Invoke(this, new BeforeMonthScrollEventArgs(new Month(f.Month, f.Year))); }
+            if (f != firstShown) { firstShown = f; BeforeMonthScroll?.Invoke(this, new BeforeMonthScrollEventArgs(new Month(f.Month, f.Year))); Fill(); }
         }
         protected override void OnDateSelected(DateRangeEventArgs e)
         {
