@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
+using System.Drawing;
 using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
@@ -64,11 +65,21 @@ namespace Schedule.Tests
             for (int i = 0; i < 5; i++) Application.DoEvents();
         }
 
-        /// <summary>The user picks a day in the navigation calendar.</summary>
+        /// <summary>The user picks a day in the navigation calendar, first scrolling to its month with the arrows.</summary>
         void ClickDay(DateTime day)
         {
-            nav.scheduleMultiMonthView.SetDate(day);
-            typeof(MonthCalendar).GetMethod("OnDateSelected", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(nav.scheduleMultiMonthView, new object[] { new DateRangeEventArgs(day, day) });
+            UltraMonthViewMulti calendar = nav.scheduleMultiMonthView;
+            calendar.Refresh();
+            for (Month shown; (shown = calendar.VisibleMonths[0].Month).MonthNumber != day.Month || shown.Year.YearNumber != day.Year; calendar.Refresh())
+                Press(calendar, new Point(day > new DateTime(shown.Year.YearNumber, shown.MonthNumber, 1) ? calendar.Width - 3 : 3, 3));
+            var cells = (List<KeyValuePair<Rectangle, DateTime>>)typeof(UltraMonthViewMulti).GetField("cells", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(calendar);
+            Rectangle cell = cells.Single(c => c.Value == day).Key;
+            Press(calendar, new Point(cell.X + cell.Width / 2, cell.Y + cell.Height / 2));
+        }
+
+        static void Press(Control control, Point at)
+        {
+            typeof(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(control, new object[] { new MouseEventArgs(MouseButtons.Left, 1, at.X, at.Y, 0) });
             Pump();
         }
 

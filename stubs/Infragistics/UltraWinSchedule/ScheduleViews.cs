@@ -184,37 +184,69 @@ namespace Infragistics.Win.UltraWinSchedule
         public DefaultableBoolean ShowClickToAddIndicator { get; set; }
     }
 
-    // The small navigation calendar over a MonthCalendar; clicking a day makes it the calendar info's active day.
-    public class UltraMonthViewMulti : MonthCalendar, ISupportInitialize
+    // The small navigation calendar: one month of day cells under a title with scroll arrows, drawn to fit its size.
+    // An arrow scrolls a month; clicking a day makes it the calendar info's active day (a day of the month before or
+    // after scrolls there first) and raises Click. BeforeMonthScroll comes before VisibleMonths, one live collection, shows the new month.
+    public class UltraMonthViewMulti : Control, ISupportInitialize
     {
-        UltraCalendarInfo info; DateTime firstShown; bool raising;
-        public UltraMonthViewMulti() { MaxSelectionCount = 1; firstShown = FirstMonth(); }
-        public UltraCalendarInfo CalendarInfo { get => info ?? (info = new UltraCalendarInfo()); set => info = value; }
+        static readonly StringFormat Center = new StringFormat { Alignment = StringAlignment.Center, LineAlignment = StringAlignment.Center };
+        UltraCalendarInfo info; bool raising; Rectangle prev, next;
+        readonly List<KeyValuePair<Rectangle, DateTime>> cells = new List<KeyValuePair<Rectangle, DateTime>>();
+        public UltraMonthViewMulti() { DoubleBuffered = true; ResizeRedraw = true; BackColor = Color.White; VisibleMonths.Add(new VisibleMonth(new Month(DateTime.Today.Month, DateTime.Today.Year))); }
+        public UltraCalendarInfo CalendarInfo
+        {
+            get { if (info == null) CalendarInfo = new UltraCalendarInfo(); return info; }
+            set { if (info != null) info.Changed -= Redraw; info = value; if (info != null) info.Changed += Redraw; Invalidate(); }
+        }
+        void Redraw(object s, EventArgs e) => Invalidate();
         public UltraCalendarLook CalendarLook { get; set; }
         public Appearance Appearance { get; set; }
         public UIElementBorderStyle BorderStyle { get; set; }
         public event BeforeMonthScrollEventHandler BeforeMonthScroll;
-        readonly VisibleMonths visible = new VisibleMonths();
-        // One live collection, as the program holds it: refilled in place whenever the shown months change.
-        public VisibleMonths VisibleMonths { get { Fill(); return visible; } }
-        void Fill()
+        public VisibleMonths VisibleMonths { get; } = new VisibleMonths();
+        DateTime First { get { var m = VisibleMonths[0].Month; return new DateTime(m.Year.YearNumber, m.MonthNumber, 1); } }
+
+        void ScrollTo(DateTime first)
         {
-            visible.Clear(); var r = GetDisplayRange(true);
-            for (var m = new DateTime(r.Start.Year, r.Start.Month, 1); m <= r.End; m = m.AddMonths(1)) visible.Add(new VisibleMonth(new Month(m.Month, m.Year)));
-            if (visible.Count == 0) visible.Add(new VisibleMonth(new Month(SelectionStart.Month, SelectionStart.Year)));
+            var m = new Month(first.Month, first.Year);
+            BeforeMonthScroll?.Invoke(this, new BeforeMonthScrollEventArgs(m));
+            VisibleMonths[0] = new VisibleMonth(m); Invalidate();
         }
-        DateTime FirstMonth() { var s = GetDisplayRange(true).Start; return new DateTime(s.Year, s.Month, 1); }
-        protected override void OnDateChanged(DateRangeEventArgs e)
+        protected override void OnPaint(PaintEventArgs e)
         {
-            base.OnDateChanged(e);
-            var f = FirstMonth();
-            if (f != firstShown) { firstShown = f; BeforeMonthScroll?.Invoke(this, new BeforeMonthScrollEventArgs(new Month(f.Month, f.Year))); Fill(); }
+            base.OnPaint(e);
+            Graphics g = e.Graphics; int w = ClientSize.Width, head = Font.Height + 4;
+            float cw = w / 7f, ch = (ClientSize.Height - 2 * head) / 6f;
+            prev = new Rectangle(0, 0, head, head); next = new Rectangle(w - head, 0, head, head);
+            g.FillRectangle(SystemBrushes.ActiveCaption, 0, 0, w, head);
+            g.DrawString("\u25C4", Font, SystemBrushes.ActiveCaptionText, prev, Center);
+            g.DrawString("\u25BA", Font, SystemBrushes.ActiveCaptionText, next, Center);
+            g.DrawString(First.ToString("MMMM yyyy"), Font, SystemBrushes.ActiveCaptionText, new Rectangle(0, 0, w, head), Center);
+            DateTime start = CalendarInfo.GetDateForFirstDayOfWeek(First), active = CalendarInfo.ActiveDay.Date;
+            cells.Clear();
+            for (int i = 0; i < 42; i++)
+            {
+                DateTime d = start.AddDays(i);
+                if (i < 7) g.DrawString(d.ToString("ddd").Substring(0, 2), Font, Brushes.Gray, new RectangleF(i * cw, head, cw, head), Center);
+                var cell = Rectangle.Round(new RectangleF(i % 7 * cw, 2 * head + i / 7 * ch, cw, ch));
+                if (d == active) g.FillRectangle(SystemBrushes.Highlight, cell);
+                if (d == DateTime.Today) g.DrawRectangle(Pens.Red, cell.X, cell.Y, cell.Width - 1, cell.Height - 1);
+                g.DrawString(d.Day.ToString(), Font, d == active ? SystemBrushes.HighlightText : d.Month == First.Month ? Brushes.Black : Brushes.Gray, cell, Center);
+                cells.Add(new KeyValuePair<Rectangle, DateTime>(cell, d));
+            }
+            if (BorderStyle == UIElementBorderStyle.Solid) g.DrawRectangle(Pens.Gray, 0, 0, w - 1, ClientSize.Height - 1);
         }
-        protected override void OnDateSelected(DateRangeEventArgs e)
+        protected override void OnMouseDown(MouseEventArgs e)
         {
-            base.OnDateSelected(e);
-            CalendarInfo.ActiveDay = CalendarInfo.GetDay(e.Start);
-            raising = true; try { base.OnClick(EventArgs.Empty); } finally { raising = false; }
+            base.OnMouseDown(e);
+            if (prev.Contains(e.Location)) { ScrollTo(First.AddMonths(-1)); return; }
+            if (next.Contains(e.Location)) { ScrollTo(First.AddMonths(1)); return; }
+            foreach (var c in cells.Where(c => c.Key.Contains(e.Location)))
+            {
+                if (c.Value.Month != First.Month) ScrollTo(new DateTime(c.Value.Year, c.Value.Month, 1));
+                CalendarInfo.ActiveDay = CalendarInfo.GetDay(c.Value);
+                raising = true; try { base.OnClick(EventArgs.Empty); } finally { raising = false; }
+            }
         }
         protected override void OnClick(EventArgs e) { if (raising) base.OnClick(e); }
         public void BeginInit() { }
