@@ -114,7 +114,7 @@ namespace JobTracking.Tests
         {
             Assert.IsType<ProcessTrackingView>(tabs.ActiveSmartPart);
             DataRow[] rows = Rows("North : Floor A");
-            Assert.Equal(new[] { "Design", "Cutting", "Assembly", "Delivery" }, rows.Select(r => (string)r["ProcessName"]));
+            Assert.Equal(new[] { "Design", "Batch/Optimize", "Cutting", "Assembly", "Delivery" }, rows.Select(r => (string)r["ProcessName"]));
             Assert.All(rows, r => Assert.NotNull(r["LinFtg"] as string));
             Assert.All(rows, r => Assert.IsAssignableFrom<System.Drawing.Image>(r["NotStarted"]));
             Assert.Equal(new[] { "Cutting" }, Rows("South : Cut B").Select(r => (string)r["ProcessName"]));
@@ -128,12 +128,12 @@ namespace JobTracking.Tests
         public void ProcessFilterHidesUncheckedProcessesAndIsSavedWhenTheViewCloses()
         {
             var tree = Find<UltraTree>(nav, "ProcessesTree");
-            Node(tree, "Cutting").CheckedState = CheckState.Unchecked;
+            Node(tree, "Batch/Optimize").CheckedState = CheckState.Unchecked;
             Pump();
-            Assert.Equal(CheckState.Indeterminate, Node(tree, "Production").CheckedState);
+            Assert.Equal(CheckState.Indeterminate, Node(tree, "Cutting").CheckedState);
             DataView shown = ProcessView.ProcessTable.DefaultView;
-            Assert.DoesNotContain(shown.Cast<DataRowView>(), r => (string)r["ProcessName"] == "Cutting");
-            Assert.Contains(shown.Cast<DataRowView>(), r => (string)r["ProcessName"] == "Assembly");
+            Assert.DoesNotContain(shown.Cast<DataRowView>(), r => (string)r["ProcessName"] == "Batch/Optimize");
+            Assert.Contains(shown.Cast<DataRowView>(), r => (string)r["ProcessName"] == "Cutting");
 
             Node(tree, "Design").CheckedState = CheckState.Unchecked;
             Pump();
@@ -141,10 +141,10 @@ namespace JobTracking.Tests
 
             shell.Dispose();
             var processes = workflow.GetJobTrackingProcessGroupCollection().SelectMany(g => g.ProcessCollection).ToList();
-            Assert.False(processes.Single(p => p.ProcessName == "Cutting").IsChecked);
-            Assert.True(processes.Single(p => p.ProcessName == "Assembly").IsChecked);
+            Assert.False(processes.Single(p => p.ProcessName == "Batch/Optimize").IsChecked);
+            Assert.True(processes.Single(p => p.ProcessName == "Cutting").IsChecked);
             // The schedule's own filter is another.
-            Assert.True(workflow.GetProcessGroupCollection().SelectMany(g => g.ProcessCollection).Single(p => p.ProcessName == "Cutting").IsChecked);
+            Assert.True(workflow.GetProcessGroupCollection().SelectMany(g => g.ProcessCollection).Single(p => p.ProcessName == "Batch/Optimize").IsChecked);
         }
 
         [Fact]
@@ -159,12 +159,12 @@ namespace JobTracking.Tests
             Assert.Equal(new[] { "North", "South" }, ShownSites.Cast<Site>().Select(s => s.SiteName));
             Job north = ShownSites[0].JobCollection.Cast<Job>().Single();
             Assert.Equal("Floor A", north.JobName);
-            Assert.Equal(4, north.JobProcessCollection.Count);
+            Assert.Equal(5, north.JobProcessCollection.Count);
             Assert.Single(ShownSites[1].JobCollection);
             // Under the job the grid shows its processes alone, not its products or the processes' links.
             var grid = Find<SiteCollectionScheduleGridView>((Control)work.SmartParts.Get("JobProcessTrackingView"), "siteCollectionScheduleGridView1").SiteScheduleGrid;
             UltraGridRow jobRow = grid.Rows[0].ChildBands[0].Rows[0];
-            Assert.Equal(4, jobRow.ChildBands.Cast<UltraGridChildBand>().Where(b => !b.Band.Hidden).Single().Rows.Count);
+            Assert.Equal(5, jobRow.ChildBands.Cast<UltraGridChildBand>().Where(b => !b.Band.Hidden).Single().Rows.Count);
 
             Node(Find<UltraTree>(nav, "SiteJobTree"), "North").CheckedState = CheckState.Unchecked;
             Pump();

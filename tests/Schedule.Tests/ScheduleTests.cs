@@ -121,12 +121,12 @@ namespace Schedule.Tests
         public void JobsViewShowsEachJobProcessOnEveryWorkingDayItSpans()
         {
             Assert.Equal("View: Jobs", ((Control)nav.Controls.Find("DropDownFilter", true).Single()).Text);
-            Assert.Equal(new[] { "Design", "Production", "Shipping" }, ((UltraTree)nav.Controls.Find("ProcessTree", true).Single()).Nodes.Cast<UltraTreeNode>().Select(n => n.Text));
+            Assert.Equal(new[] { "Design", "Cutting", "Production", "Shipping" }, ((UltraTree)nav.Controls.Find("ProcessTree", true).Single()).Nodes.Cast<UltraTreeNode>().Select(n => n.Text));
 
-            // Four one-day processes back from the Monday shipment: Design Tuesday to Wednesday, and Delivery
+            // Five one-day processes back from the Monday shipment: Design Monday to Tuesday, and Delivery
             // from the Friday before to Monday, not the weekend.
             List<Appointment> floor = AppointmentsOf(floorJob);
-            Assert.Equal(new[] { ship.AddDays(-6), ship.AddDays(-5) }, floor.Where(a => a.Owner.Name == "Design").Select(a => a.StartDateTime.Date));
+            Assert.Equal(new[] { ship.AddDays(-7), ship.AddDays(-6) }, floor.Where(a => a.Owner.Name == "Design").Select(a => a.StartDateTime.Date));
             Assert.Equal(new[] { ship.AddDays(-3), ship }, floor.Where(a => a.Owner.Name == "Delivery").Select(a => a.StartDateTime.Date));
             Assert.All(floor, a => Assert.Equal("North:Floor A", a.Subject));
             Assert.All(floor, a => Assert.NotNull(a.Appearance.ImageBackground));
@@ -189,14 +189,14 @@ namespace Schedule.Tests
 
             Run("ScheduleTreeSelectAll");
             Assert.True(nav.ScheduleCalendarInfo.Owners["1"].Visible);
-            Node(tree, "Cutting").CheckedState = CheckState.Unchecked;
+            Node(tree, "Batch/Optimize").CheckedState = CheckState.Unchecked;
             Pump();
-            Assert.Equal(CheckState.Indeterminate, Node(tree, "Production").CheckedState);
+            Assert.Equal(CheckState.Indeterminate, Node(tree, "Cutting").CheckedState);
 
             shell.Dispose();
-            Process cutting = workflow.GetProcessGroupCollection().SelectMany(g => g.ProcessCollection).Single(p => p.ProcessName == "Cutting");
-            Assert.False(cutting.IsChecked);
-            Assert.True(workflow.GetProcessGroupCollection().SelectMany(g => g.ProcessCollection).Single(p => p.ProcessName == "Design").IsChecked);
+            var processes = workflow.GetProcessGroupCollection().SelectMany(g => g.ProcessCollection).ToList();
+            Assert.False(processes.Single(p => p.ProcessName == "Batch/Optimize").IsChecked);
+            Assert.True(processes.Single(p => p.ProcessName == "Design").IsChecked);
         }
 
         /// <summary>The user picks "View: Jobs" (0) or "View: Batches" (1) from the filter's drop-down.</summary>
@@ -232,10 +232,15 @@ namespace Schedule.Tests
             Appointment batch = nav.ScheduleCalendarInfo.Appointments.Single();
             Assert.Equal(new[] { "Batch 7", "Floor A" }, batch.Subject.Split(new[] { Environment.NewLine }, StringSplitOptions.RemoveEmptyEntries));
             Assert.Equal(ship, batch.StartDateTime.Date);
+            // Under the Cutting process, the one checked process of the Cutting group, which alone stays enabled.
+            Assert.Equal("Cutting", batch.Owner.Name);
+            UltraTreeNode cutting = ((UltraTree)nav.Controls.Find("ProcessTree", true).Single()).Nodes.Cast<UltraTreeNode>().Single(n => n.Enabled);
+            Assert.Equal("Cutting", cutting.Text);
+            Assert.Equal(new[] { "Batch/Optimize Unchecked", "Cutting Checked" }, cutting.Nodes.Cast<UltraTreeNode>().Select(n => n.Text + " " + n.CheckedState));
 
             ChooseView(0);
             Assert.Equal("View: Jobs", filter.Text);
-            Assert.Equal(8, AppointmentsOf(floorJob).Count);
+            Assert.Equal(10, AppointmentsOf(floorJob).Count);
         }
     }
 }

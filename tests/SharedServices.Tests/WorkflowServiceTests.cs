@@ -50,8 +50,8 @@ namespace SharedServices.Tests
             var workflows = new WorkflowCollection { new Workflow { WorkflowJobGroup = Wall, WorkflowJobType = PanelPack, EntityAction = EntityAction.Add } };
             Assert.True(service.SaveWorkflowCollection(workflows).Result);
             Workflow workflow = service.GetWorkflow(Wall, PanelPack);
-            workflow.WorkflowProcessCollection.Add(Step(2, "Cutting", 2, "Production", 2));
-            workflow.WorkflowProcessCollection.Add(Step(4, "Delivery", 3, "Shipping", 1));
+            workflow.WorkflowProcessCollection.Add(Step(4, "Cutting", 2, "Cutting", 2));
+            workflow.WorkflowProcessCollection.Add(Step(5, "Delivery", 4, "Shipping", 1));
             Assert.True(service.ValidateWorkflowProcessCollection(workflow.WorkflowProcessCollection).Result);
             Assert.True(service.SaveWorkflowProcessCollection(workflow).Result);
             service.ReleaseWorkflowCollectionLock();
@@ -98,7 +98,7 @@ namespace SharedServices.Tests
             SaveWorkflow();
             WorkflowProcessCollection steps = service.GetWorkflow(Wall, PanelPack).WorkflowProcessCollection;
             Assert.Equal(new[] { "Cutting:2", "Delivery:1" }, steps.Select(s => s.Process.ProcessName + ":" + s.ProcessDuration));
-            Assert.Equal("Production", steps[0].ProcessGroup.ProcessGroupName);
+            Assert.Equal("Cutting", steps[0].ProcessGroup.ProcessGroupName);
         }
 
         [Fact]
