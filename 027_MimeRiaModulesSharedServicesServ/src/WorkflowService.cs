@@ -1,11 +1,13 @@
 using System;
 using System.Collections.Generic;
+using System.IO;
 using Microsoft.Practices.CompositeUI;
 using MimeRia.Infrastructure.bribeLioSharedServices;
 using MimeRia.Infrastructure.bribeLioSharedServices.SYREVAN;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using MimeRia.Infrastructure.Interface.Constants;
 using MimeRia.Infrastructure.Interface.Services;
+using MimeRia.Infrastructure.Library.Helper;
 using MimeRia.Infrastructure.PersistenceManager.WorkflowManager;
 using MimeRia.Modules.SharedServices.Services.Interface;
 using MimeRia.Modules.SharedServices.Services.Interface.Constants;
@@ -21,9 +23,6 @@ namespace MimeRia.Modules.SharedServices.Services
     public class WorkflowService : IWorkflowService
     {
         private readonly WorkflowPersistenceManager manager = new WorkflowPersistenceManager();
-        // Process filters of the schedule and the tracking trees, by ProcessID, kept for the session.
-        private readonly Dictionary<int, bool> scheduleFilter = new Dictionary<int, bool>();
-        private readonly Dictionary<int, bool> trackingFilter = new Dictionary<int, bool>();
         private static readonly SYREVANPrototype[] dayConfigs = { Configs.DOWSunday, Configs.DOWMonday, Configs.DOWTuesday,
             Configs.DOWWednesday, Configs.DOWThursday, Configs.DOWFriday, Configs.DOWSaturday };
 
@@ -273,11 +272,11 @@ namespace MimeRia.Modules.SharedServices.Services
         public ProcessGroupCollection GetTrackingProcessGroups() { return manager.GetTrackingProcessGroups(); }
         public PSJDataCollection GetTrackingNodes() { return manager.GetTrackingNodes(); }
 
-        /// <summary>The process groups with the schedule's saved filter; a process not in it is checked.</summary>
-        public ProcessGroupCollection GetProcessGroupCollection() { return ApplyFilter(manager.GetProcessGroupCollection(), scheduleFilter); }
-        public ProcessGroupCollection GetJobTrackingProcessGroupCollection() { return ApplyFilter(manager.GetProcessGroupCollection(), trackingFilter); }
-        public UpdateResult SaveProcessFilter(ProcessGroupCollection processGroupCollection) { return SaveFilter(processGroupCollection, scheduleFilter); }
-        public UpdateResult SaveTrackingProcessFilter(ProcessGroupCollection ProcessGroupCollection) { return SaveFilter(ProcessGroupCollection, trackingFilter); }
+        /// <summary>The process groups with the schedule's filter, kept with the user's settings; a process not in it is checked.</summary>
+        public ProcessGroupCollection GetProcessGroupCollection() { return ApplyFilter(manager.GetProcessGroupCollection(), bribeLioUtility.GetUserSettings().ScheduleUncheckedProcesses); }
+        public ProcessGroupCollection GetJobTrackingProcessGroupCollection() { return ApplyFilter(manager.GetProcessGroupCollection(), bribeLioUtility.GetUserSettings().TrackingUncheckedProcesses); }
+        public UpdateResult SaveProcessFilter(ProcessGroupCollection processGroupCollection) { return SaveFilter(processGroupCollection, s => s.ScheduleUncheckedProcesses); }
+        public UpdateResult SaveTrackingProcessFilter(ProcessGroupCollection ProcessGroupCollection) { return SaveFilter(ProcessGroupCollection, s => s.TrackingUncheckedProcesses); }
 
         #endregion
 
@@ -319,15 +318,14 @@ namespace MimeRia.Modules.SharedServices.Services
             return CutConfigService.GetConfigValue(setting.Name).NewValue;
         }
 
-        private static ProcessGroupCollection ApplyFilter(ProcessGroupCollection groups, Dictionary<int, bool> filter)
+        private static ProcessGroupCollection ApplyFilter(ProcessGroupCollection groups, List<int> uncheckedProcesses)
         {
             foreach (ProcessGroup group in groups)
             {
                 bool all = true;
                 foreach (Process p in group.ProcessCollection)
                 {
-                    bool isChecked;
-                    p.IsChecked = !filter.TryGetValue(p.ProcessID, out isChecked) || isChecked;
+                    p.IsChecked = !uncheckedProcesses.Contains(p.ProcessID);
                     all &= p.IsChecked;
                 }
                 group.IsChecked = all;
@@ -335,12 +333,24 @@ namespace MimeRia.Modules.SharedServices.Services
             return groups;
         }
 
-        private static UpdateResult SaveFilter(ProcessGroupCollection groups, Dictionary<int, bool> filter)
+        /// <summary>Keeps the groups' unchecked processes in the user's settings; a settings file that can't be written fails the save.</summary>
+        private static UpdateResult SaveFilter(ProcessGroupCollection groups, Func<UserSettings, List<int>> filter)
         {
-            foreach (ProcessGroup group in groups)
-                foreach (Process p in group.ProcessCollection)
-                    filter[p.ProcessID] = p.IsChecked;
-            return Result(true, string.Empty);
+            try
+            {
+                UserSettings settings = bribeLioUtility.GetUserSettings();
+                List<int> uncheckedProcesses = filter(settings);
+                foreach (ProcessGroup group in groups)
+                    foreach (Process p in group.ProcessCollection)
+                    {
+                        uncheckedProcesses.Remove(p.ProcessID);
+                        if (!p.IsChecked) uncheckedProcesses.Add(p.ProcessID);
+                    }
+                bribeLioUtility.SaveUserSettings(settings);
+                return Result(true, string.Empty);
+            }
+            catch (IOException e) { return Result(false, e.Message); }
+            catch (UnauthorizedAccessException e) { return Result(false, e.Message); }
         }
 
         private static UpdateResult Result(MimeRia.Infrastructure.JalriTo.OptifabLock objLock)

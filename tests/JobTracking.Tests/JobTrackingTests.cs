@@ -1,5 +1,6 @@
 using System;
 using System.Data;
+using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 using Infragistics.Practices.CompositeUI.WinForms;
@@ -38,6 +39,10 @@ namespace JobTracking.Tests
 
         public JobTrackingTests()
         {
+            // The process filters are kept with the user's settings under LocalApplicationData: a fresh folder for each test.
+            string home = Path.Combine(Path.GetTempPath(), "mimeria-tracking-tests");
+            if (Directory.Exists(home)) Directory.Delete(home, true);
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", home);
             Orm.Util.SetUserId("1", "tracking-test");
             var left = ScheduledJobs.ShellRoot(root, shell, tabs);
             root.Services.Get<ICommandAdapterMapService>().Register(typeof(MenuItem), typeof(MimeRia.Infrastructure.Library.CABExtensions.MenuItemCommandAdapter));
@@ -125,7 +130,7 @@ namespace JobTracking.Tests
         }
 
         [Fact]
-        public void ProcessFilterHidesUncheckedProcessesAndIsSavedWhenTheViewCloses()
+        public void ProcessFilterHidesUncheckedProcessesAndIsKeptForTheNextLogin()
         {
             var tree = Find<UltraTree>(nav, "ProcessesTree");
             Node(tree, "Batch/Optimize").CheckedState = CheckState.Unchecked;
@@ -140,11 +145,13 @@ namespace JobTracking.Tests
             Assert.DoesNotContain(shown.Cast<DataRowView>(), r => (string)r["ProcessGroupName"] == "Design");
 
             shell.Dispose();
-            var processes = workflow.GetJobTrackingProcessGroupCollection().SelectMany(g => g.ProcessCollection).ToList();
+            // The workflow service of the next login.
+            var next = new MimeRia.Modules.SharedServices.Services.WorkflowService();
+            var processes = next.GetJobTrackingProcessGroupCollection().SelectMany(g => g.ProcessCollection).ToList();
             Assert.False(processes.Single(p => p.ProcessName == "Batch/Optimize").IsChecked);
             Assert.True(processes.Single(p => p.ProcessName == "Cutting").IsChecked);
             // The schedule's own filter is another.
-            Assert.True(workflow.GetProcessGroupCollection().SelectMany(g => g.ProcessCollection).Single(p => p.ProcessName == "Batch/Optimize").IsChecked);
+            Assert.True(next.GetProcessGroupCollection().SelectMany(g => g.ProcessCollection).Single(p => p.ProcessName == "Batch/Optimize").IsChecked);
         }
 
         [Fact]

@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 using System.Drawing;
+using System.IO;
 using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
@@ -19,6 +20,7 @@ using MimeRia.Infrastructure.Interface.BusinessEntities;
 using MimeRia.Infrastructure.Interface.Services;
 using MimeRia.Infrastructure.Library.Services;
 using MimeRia.Modules.JobScheduling;
+using MimeRia.Modules.SharedServices.Services;
 using MimeRia.Modules.SharedServices.Services.Interface.Services;
 using MimeRia.Schedule;
 using Xunit;
@@ -41,6 +43,10 @@ namespace Schedule.Tests
 
         public ScheduleTests()
         {
+            // The process filters are kept with the user's settings under LocalApplicationData: a fresh folder for each test.
+            string home = Path.Combine(Path.GetTempPath(), "mimeria-schedule-tests");
+            if (Directory.Exists(home)) Directory.Delete(home, true);
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", home);
             Orm.Util.SetUserId("1", "schedule-test");
             ScheduledJobs.ShellRoot(root, shell, tabs);
             workflow = root.Services.Get<IWorkflowService>();
@@ -178,7 +184,7 @@ namespace Schedule.Tests
         }
 
         [Fact]
-        public void ProcessFilterHidesAProcessAndIsKeptWhenTheScheduleCloses()
+        public void ProcessFilterHidesAProcessAndIsKeptForTheNextLogin()
         {
             var tree = (UltraTree)nav.Controls.Find("ProcessTree", true).Single();
             Node(tree, "Design").CheckedState = CheckState.Unchecked;
@@ -194,7 +200,8 @@ namespace Schedule.Tests
             Assert.Equal(CheckState.Indeterminate, Node(tree, "Cutting").CheckedState);
 
             shell.Dispose();
-            var processes = workflow.GetProcessGroupCollection().SelectMany(g => g.ProcessCollection).ToList();
+            // The workflow service of the next login.
+            var processes = new WorkflowService().GetProcessGroupCollection().SelectMany(g => g.ProcessCollection).ToList();
             Assert.False(processes.Single(p => p.ProcessName == "Batch/Optimize").IsChecked);
             Assert.True(processes.Single(p => p.ProcessName == "Design").IsChecked);
         }

@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using System.Configuration;
 using System.Data.SqlClient;
 using System.IO;
@@ -9,13 +10,16 @@ using MimeRia.Infrastructure.Interface;
 
 namespace MimeRia.Infrastructure.Library.Helper
 {
-    /// <summary>What the login form remembers between runs, kept per user.</summary>
+    /// <summary>What the login form and the process filters remember between runs, kept per user.</summary>
     public class UserSettings
     {
         public string LastLoginUserName { get; set; }
         public string LastLoginPassword { get; set; }
         public string DBServerName { get; set; }
         public bool IsRememberPasswordChecked { get; set; }
+        /// <summary>The ProcessIDs that the schedule's and the tracking's process filters leave unchecked.</summary>
+        public List<int> ScheduleUncheckedProcesses { get; set; } = new List<int>();
+        public List<int> TrackingUncheckedProcesses { get; set; } = new List<int>();
     }
 
     public static partial class bribeLioUtility
