@@ -40,6 +40,7 @@ namespace Schedule.Tests
         readonly JobSchedulingWorkItem work;
         readonly ScheduleNavigationView nav;
         readonly UltraMdiTabWorkspace tabs = new UltraMdiTabWorkspace();
+        readonly UltraExplorerBarWorkspace left;
 
         public ScheduleTests()
         {
@@ -48,7 +49,7 @@ namespace Schedule.Tests
             if (Directory.Exists(home)) Directory.Delete(home, true);
             Environment.SetEnvironmentVariable("XDG_DATA_HOME", home);
             Orm.Util.SetUserId("1", "schedule-test");
-            ScheduledJobs.ShellRoot(root, shell, tabs);
+            left = ScheduledJobs.ShellRoot(root, shell, tabs);
             workflow = root.Services.Get<IWorkflowService>();
             MakeScheduledJobs();
 
@@ -199,6 +200,9 @@ namespace Schedule.Tests
             Pump();
             Assert.Equal(CheckState.Indeterminate, Node(tree, "Cutting").CheckedState);
 
+            // The user opens another group of the explorer bar and exits from there.
+            left.Show(new UserControl(), new Microsoft.Practices.CompositeUI.SmartParts.SmartPartInfo("Tracking", ""));
+            Pump();
             shell.Dispose();
             // The workflow service of the next login.
             var processes = new WorkflowService().GetProcessGroupCollection().SelectMany(g => g.ProcessCollection).ToList();

@@ -93,6 +93,12 @@ namespace Infragistics.Win.UltraWinExplorerBar
             set { if (selected == value) return; selected = value; Rebuild(); if (value != null) SelectedGroupChanged?.Invoke(this, new GroupEventArgs(value)); }
         }
         public event SelectedGroupChangedEventHandler SelectedGroupChanged;
+        // The navigation pane holds only the selected group's container; the other groups' containers go with the bar too.
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing) foreach (var g in Groups.ToList()) if (g.Container != null && g.Container.Parent != this) g.Container.Dispose();
+            base.Dispose(disposing);
+        }
 
         readonly Dictionary<UltraExplorerBarItem, Button> buttons = new Dictionary<UltraExplorerBarItem, Button>();
         internal void SetActive(UltraExplorerBarItem item)
