@@ -1,10 +1,11 @@
 #!/usr/bin/env bash
-# Installs what is missing (Mono, Xvfb), builds the solution and runs every test project under Mono.
+# Installs what is missing (Mono, Xvfb, and xdg-open with xchm, which open Help Topics' .chm file),
+# builds the solution and runs every test project under Mono.
 set -uo pipefail
 cd "$(dirname "$0")"
-if ! command -v mono >/dev/null || ! command -v xvfb-run >/dev/null; then
+if ! command -v mono >/dev/null || ! command -v xvfb-run >/dev/null || ! command -v xdg-open >/dev/null || ! command -v xchm >/dev/null; then
   export DEBIAN_FRONTEND=noninteractive
-  apt-get update -qq && apt-get install -y -qq mono-complete xvfb xauth >/dev/null || exit 1
+  apt-get update -qq && apt-get install -y -qq mono-complete xvfb xauth xdg-utils xchm >/dev/null || exit 1
 fi
 export MONO_IOMAP=all
 dotnet build MimeRia.sln -nologo -v q || exit 1

@@ -74,7 +74,12 @@ namespace MimeRia.Infrastructure.Shell
         {
             // The relative name resolves against the current working directory. A missing file
             // throws, and nothing here catches it.
-            System.Diagnostics.Process.Start("StellarHelp.chm");
+            // Mono on Linux hands a document to no opener (it throws "Access denied"), so there the
+            // help file goes to xdg-open, which opens it with the .chm viewer.
+            if (Environment.OSVersion.Platform == PlatformID.Unix)
+                System.Diagnostics.Process.Start("xdg-open", "StellarHelp.chm");
+            else
+                System.Diagnostics.Process.Start("StellarHelp.chm");
         }
       
         
