@@ -1,3 +1,4 @@
+using System;
 using System.Drawing;
 using System.Reflection;
 using System.Windows.Forms;
@@ -14,7 +15,9 @@ namespace MimeRia.Infrastructure.Shell
             picture.SizeMode = PictureBoxSizeMode.StretchImage;
             picture.SetBounds(12, 12, 64, 64);
             Label text = new Label();
-            text.Text = Application.ProductName + "\nVersion " + Assembly.GetExecutingAssembly().GetName().Version;
+            // The shell's own product and version, whichever program started it.
+            Assembly shell = Assembly.GetExecutingAssembly();
+            text.Text = ((AssemblyProductAttribute)Attribute.GetCustomAttribute(shell, typeof(AssemblyProductAttribute))).Product + "\nVersion " + shell.GetName().Version;
             text.SetBounds(90, 12, 250, 64);
             Button ok = new Button();
             ok.Text = "OK";

@@ -110,6 +110,13 @@ namespace Shell.Tests
             Assert.Equal(10, shown.Count);
         }
 
+        [Fact]
+        public void HelpAboutShowsTheProductNameAndItsVersion()
+        {
+            using (var about = new AboutTJOptifab())
+                Assert.Matches(@"^Stellar\nVersion (?!0\.0\.0\.0$)\d+(\.\d+){3}$", about.Controls.OfType<Label>().Single().Text);
+        }
+
         static string[] SubItems(ToolStripItemCollection menu, string text)
         {
             return ((ToolStripMenuItem)menu.Cast<ToolStripItem>().Single(i => i.Text == text)).DropDownItems.Cast<ToolStripItem>().Select(i => i.Text).ToArray();
