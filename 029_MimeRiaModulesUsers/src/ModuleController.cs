@@ -6,7 +6,7 @@ using MimeRia.Modules.Users.Views;
 
 namespace MimeRia.Modules.Users
 {
-    /// <summary>Registers the Users services and the user manager work item; the shell's User Manager menu command opens its dialog.</summary>
+    /// <summary>Registers the Users services, builds the module's User Manager menu item and adds the user manager work item; that item's command opens its dialog.</summary>
     public class ModuleController : WorkItemController
     {
         private UserManagerWorkItem userManagerWorkItem;
@@ -14,6 +14,7 @@ namespace MimeRia.Modules.Users
         public override void Run()
         {
             WorkItem.RegisterService.RegisterAllServices("Users");
+            WorkItem.ShellService.BuildAllMenus("Users");
             userManagerWorkItem = WorkItem.WorkItems.AddNew<UserManagerWorkItem>("UserManagerWorkItem");
         }
 

@@ -15,6 +15,7 @@ using MimeRia.Infrastructure.Library.Services;
 using MimeRia.Infrastructure.Module.Services;
 using MimeRia.Infrastructure.Module.UI;
 using MimeRia.Infrastructure.Shell;
+using MimeRia.Modules.Users;
 using Xunit;
 
 namespace Shell.Tests
@@ -117,23 +118,53 @@ namespace Shell.Tests
                 Assert.Matches(@"^Stellar\nVersion (?!0\.0\.0\.0$)\d+(\.\d+){3}$", about.Controls.OfType<Label>().Single().Text);
         }
 
-        static string[] SubItems(ToolStripItemCollection menu, string text)
+        [Fact]
+        public void UserManagerIsOfferedOnlyToUsersWithTheUsersRightAndOpensTheUserManager()
         {
-            return ((ToolStripMenuItem)menu.Cast<ToolStripItem>().Single(i => i.Text == text)).DropDownItems.Cast<ToolStripItem>().Select(i => i.Text).ToArray();
+            RunShell(app =>
+            {
+                // A user whose one group grants Inventory only, saved as the Users module's dialogs save him.
+                var users = app.RootWorkItem.Services.Get<bribeLioWorkItem>().WorkItems.Get<UserManagerWorkItem>("UserManagerWorkItem");
+                var stock = users.UserService.GetPermissionGroup("Stock");
+                stock.Roles.Single(r => r.RoleName == "Inventory").CanRead = true;
+                users.UserService.SavePermissionGroup(stock);
+                var stocker = users.UserService.GetUser("");
+                stocker.UserName = stocker.PassWord = "stocker";
+                stocker.PermissionGroups.Add(users.UserService.GetPermissionGroup("Stock"));
+                users.mergePermissions(stock, stocker);
+                users.UserService.SaveUser(stocker);
+                // Clicked from the window's own loop, where the timer closes the dialog that it opens.
+                ToolStripItem item = Menu(Menu(app.Shell.MainMenuStrip.Items, "Tools").DropDownItems, "Administrative Tools").DropDownItems.Cast<ToolStripItem>().Single(i => i.Text == "User Manager...");
+                app.Shell.BeginInvoke(new Action(() => { item.PerformClick(); app.Shell.Close(); }));
+            });
+            Assert.Equal(new[] { "Manage Users" }, messages);
+            string[] offered = null;
+            RunShell(app => { offered = SubItems(Menu(app.Shell.MainMenuStrip.Items, "Tools").DropDownItems, "Administrative Tools"); app.Shell.Close(); }, "stocker");
+            Assert.Equal(new[] { "Lock Manager..." }, offered);
         }
 
-        /// <summary>Runs the shell's start-up (ShellApplication.Run), logs in as the Administrator and hands the shown main window on.</summary>
-        void RunShell(Action<FormShellApplication<WorkItem, ShellForm>> whenShown)
+        static ToolStripMenuItem Menu(ToolStripItemCollection menu, string text)
+        {
+            return (ToolStripMenuItem)menu.Cast<ToolStripItem>().Single(i => i.Text == text);
+        }
+
+        static string[] SubItems(ToolStripItemCollection menu, string text)
+        {
+            return Menu(menu, text).DropDownItems.Cast<ToolStripItem>().Select(i => i.Text).ToArray();
+        }
+
+        /// <summary>Runs the shell's start-up (ShellApplication.Run), logs in as the user (password = user name) and hands the shown main window on.</summary>
+        void RunShell(Action<FormShellApplication<WorkItem, ShellForm>> whenShown, string user = "Administrator")
         {
             var app = (FormShellApplication<WorkItem, ShellForm>)Activator.CreateInstance(typeof(ShellForm).Assembly.GetType("MimeRia.Infrastructure.Shell.ShellApplication"), true);
-            OnUiThread(new[] { "Administrator" }, app.Run, () => whenShown(app));
+            OnUiThread(new[] { user }, app.Run, () => whenShown(app), user);
         }
 
         /// <summary>
-        /// Runs body on a UI thread whose timer plays the user: it types the next password into the login form and presses
+        /// Runs body on a UI thread whose timer plays the user: it types his name and the next password into the login form and presses
         /// Login, notes and closes message boxes, and calls whenShown once the main window is up.
         /// </summary>
-        void OnUiThread(string[] passwords, Action body, Action whenShown = null)
+        void OnUiThread(string[] passwords, Action body, Action whenShown = null, string user = "Administrator")
         {
             var typed = new Queue<string>(passwords);
             Exception error = null;
@@ -145,7 +176,7 @@ namespace Shell.Tests
                     foreach (Form form in Application.OpenForms.Cast<Form>().ToArray())
                         if (form is frmLogin && form.Visible && typed.Count > 0)
                         {
-                            form.Controls["txtUserName"].Text = "Administrator";
+                            form.Controls["txtUserName"].Text = user;
                             form.Controls["txtPassword"].Text = typed.Dequeue();
                             form.AcceptButton.PerformClick();
                         }

@@ -7,6 +7,10 @@ using System.Reflection;
 using System.Threading;
 using System.Windows.Forms;
 using Microsoft.Practices.CompositeUI;
+using Microsoft.Practices.CompositeUI.Commands;
+using Microsoft.Practices.CompositeUI.Menus;
+using Microsoft.Practices.CompositeUI.UIElements;
+using Microsoft.Practices.CompositeUI.WinForms;
 using MimeRia.Infrastructure.Interface;
 using MimeRia.Infrastructure.Interface.BusinessEntities;
 using MimeRia.Infrastructure.Interface.Constants;
@@ -50,13 +54,21 @@ namespace Users.Tests
             Thread.CurrentPrincipal = new bribeLioPrincipal(new bribeLioIdentity("1|1") { UserID = 1 });
             if (root == null)
             {
-                // The root work item with the shell's services, then the module loaded as the module loader does.
+                // The root work item with the shell's services and menus, then the module loaded as the module loader does.
                 root = new WorkItem();
+                var adapters = new CommandAdapterMapService();
+                adapters.Register(typeof(ToolStripItem), typeof(ToolStripItemCommandAdapter));
+                root.Services.Add<ICommandAdapterMapService>(adapters);
+                var sites = new UIElementAdapterFactoryCatalog();
+                sites.RegisterFactory(new ToolStripUIAdapterFactory());
+                root.Services.Add<IUIElementAdapterFactoryCatalog>(sites);
+                root.UIExtensionSites.RegisterSite("MainMenu", new MenuStrip());
                 root.Services.AddNew<bribeLioConfigService, IiLevelConfigService>();
                 root.Services.Add<IiLevelMessageBoxService>(boxes = new Boxes());
                 root.Services.AddNew<bribeLioValidationService, IiLevelValidationService>();
                 root.Services.AddNew<bribeLioWorkItem, bribeLioWorkItem>();
                 root.Services.AddNew<bribeLioRegisterService, IiLevelRegisterService>();
+                root.Services.AddNew<bribeLioShellService, IiLevelShellService>().BuildAllMenus("Shell");
                 ((ModuleInit)root.Items.AddNew(typeof(MimeRia.Modules.Users.Module), null)).Load();
                 CloseDialogs(f => { });
                 root.Commands[CommandNames.UserManager].Execute();
