@@ -24,8 +24,9 @@ Public Class ScenarioKeyEventArgs
 End Class
 
 ''' <summary>
-''' Builds the manual cut pattern window for one scenario and shows it. Saving a new scenario in
-''' the window calls the registered delegate with the scenario's results and product ID.
+''' Builds the manual cut pattern window for one scenario and shows it. The window edits a copy of
+''' the scenario's results, so the scenario itself stays as it was; saving a new scenario in the
+''' window calls the registered delegate with the copy and the product ID.
 ''' </summary>
 Public Class DisplayScenarioFactory
     Private _saveScenario As [Delegate]
@@ -38,7 +39,7 @@ Public Class DisplayScenarioFactory
     Public Sub Build(ByVal productID As String, ByVal productName As String, ByVal cuttingScenario As String)
         Dim results As ProductInventoryAndRecipeResults = DirectCast(OptimizerOutputManager.GetInstance.GetObject( _
             OptimizerOutputManager.OptimizerOutputKey.GetInstance(productID, cuttingScenario)), ProductInventoryAndRecipeResults)
-        Dim model As MasterCutPatternModel = MasterCutPatternModel.GetInstance.Build(results)
+        Dim model As MasterCutPatternModel = MasterCutPatternModel.GetInstance.Build(results.Clone())
         model.ProductID = productID
         model.ProductName = productName
         _view = New FrmRecipeResultsScenario

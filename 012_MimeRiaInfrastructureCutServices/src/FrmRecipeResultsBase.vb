@@ -60,6 +60,23 @@ Public Class FrmRecipeResultsBase
         End If
     End Sub
 
+    Private _loaded As Boolean
+
+    ''' <summary>
+    ''' A form's auto-scaling resizes it before its Load event (under Mono the default font measures
+    ''' wider than the designer's AutoScaleBaseSize), while the forms set their controls' renderers up
+    ''' in Load: a Resize after the handle is made and before Load is raised once Load has run.
+    ''' </summary>
+    Protected Overrides Sub OnResize(ByVal e As EventArgs)
+        If _loaded OrElse Not IsHandleCreated Then MyBase.OnResize(e)
+    End Sub
+
+    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        MyBase.OnLoad(e)
+        _loaded = True
+        OnResize(e)
+    End Sub
+
     ''' <summary>
     ''' Lays the statistics along the bottom and the cut patterns over the rest.
     ''' </summary>

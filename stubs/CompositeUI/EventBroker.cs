@@ -63,9 +63,26 @@ namespace Microsoft.Practices.CompositeUI.EventBroker
         internal Action AddSubscription(object subscriber, MethodInfo method, WorkItem workItem, ThreadOption threadOption)
         {
             var s = new Subscription { Target = subscriber, Method = method, WorkItem = workItem, Thread = threadOption,
-                Context = SynchronizationContext.Current, ThreadId = Thread.CurrentThread.ManagedThreadId };
+                Context = SynchronizationContext.Current, ThreadId = Thread.CurrentThread.ManagedThreadId,
+                UiThread = threadOption == ThreadOption.UserInterface && SynchronizationContext.Current is System.Windows.Forms.WindowsFormsSynchronizationContext ? UiThreadControl : null };
             lock (subscriptions) subscriptions.Add(s);
             return () => { lock (subscriptions) subscriptions.Remove(s); };
+        }
+
+        /// <summary>
+        /// A control made on each user-interface thread that subscribes; calls from other threads reach that thread
+        /// through it, as .NET's WindowsFormsSynchronizationContext does (Mono's sends every call to the thread that
+        /// made the first one, the shell's splash screen thread, which has ended by then).
+        /// </summary>
+        [ThreadStatic] static System.Windows.Forms.Control uiThread;
+
+        static System.Windows.Forms.Control UiThreadControl
+        {
+            get
+            {
+                if (uiThread == null) { uiThread = new System.Windows.Forms.Control(); uiThread.CreateControl(); }
+                return uiThread;
+            }
         }
 
         /// <summary>Hooks the publisher's event so that raising it fires this topic; returns what unhooks it.</summary>
@@ -93,6 +110,7 @@ namespace Microsoft.Practices.CompositeUI.EventBroker
             public ThreadOption Thread;
             public SynchronizationContext Context;
             public int ThreadId;
+            public System.Windows.Forms.Control UiThread;
 
             public void Call(object sender, object e)
             {
@@ -101,7 +119,8 @@ namespace Microsoft.Practices.CompositeUI.EventBroker
                 else if (Thread == ThreadOption.UserInterface && Context != null && System.Threading.Thread.CurrentThread.ManagedThreadId != ThreadId)
                 {
                     Exception error = null;
-                    Context.Send(_ => { try { call(); } catch (Exception ex) { error = ex; } }, null);
+                    SendOrPostCallback run = _ => { try { call(); } catch (Exception ex) { error = ex; } };
+                    if (UiThread != null) UiThread.Invoke(run, new object[] { null }); else Context.Send(run, null);
                     if (error != null) System.Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(error).Throw();
                 }
                 else call();

@@ -76,4 +76,49 @@ Imports NUnit.Framework
             Directory.Delete(folder, True)
         End Try
     End Sub
+
+    ''' <summary>Manual cut pattern: Open Scenario shows the batch's scenario #1 (the 40" and 120" pieces on one board, the 80" on the other); the 40" piece dragged onto the other board and Create New Scenario make scenario #2 with that pattern, and #1 stays as it was.</summary>
+    <Test(), Timeout(60000)> Public Sub ManualCutPatternCommitsTheChangedPattern()
+        ProdRunFactory.GetInstance().GetProdRun(ProdRunTypes.ScheduleProdRun.Name).DryRun(CutServicesFacade.WorkStation, "")
+        Dim facade As CutServicesFacade = CutServicesFacade.GetInstance
+        Dim created As ScenarioKeyEventArgs = Nothing
+        Dim thrown As Exception = Nothing
+        Dim onCreated As EventHandler = Sub(s, e) created = CType(e, ScenarioKeyEventArgs)
+        Dim onThrown As Threading.ThreadExceptionEventHandler = Sub(s, e) thrown = e.Exception
+        AddHandler facade.ScenarioCreatedViaMCP, onCreated
+        AddHandler Application.ThreadException, onThrown
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim view As Form = Application.OpenForms.OfType(Of FrmRecipeResultsScenario)().FirstOrDefault(Function(f) f.Visible)
+                                   Dim patterns As UserCtrlRecipeResultsCutPatterns = view?.Controls.OfType(Of UserCtrlRecipeResultsCutPatterns)().Single()
+                                   ' The boards are laid out when the patterns are first drawn.
+                                   Dim boards As RenvoRaPiecePattern = CType(patterns?.IRenderer, RecipeResultsManipulationRenderer)?.BoardList
+                                   If boards Is Nothing Then Return
+                                   timer.Stop()
+                                   Dim pieces = Enumerable.Range(0, boards.LevelCount).SelectMany(Function(b) Enumerable.Range(0, boards.Level(b).PieceCount).Select(Function(p) CType(boards.Level(b).Piece(p), PieceRectangleModel)))
+                                   Dim moved As PieceRectangleModel = pieces.Single(Function(p) p.Length = 1016)
+                                   Dim target As PieceRectangleModel = pieces.Last(Function(p) p.Rectangle.Y <> moved.Rectangle.Y)
+                                   Dim mouse = Sub(name As String, button As MouseButtons, at As Rectangle) GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(patterns, {New MouseEventArgs(button, 1, at.X + at.Width \ 2, at.Y + at.Height \ 2, 0)})
+                                   mouse("OnMouseMove", MouseButtons.None, moved.Rectangle)
+                                   mouse("OnMouseDown", MouseButtons.Left, moved.Rectangle)
+                                   mouse("OnMouseMove", MouseButtons.Left, target.Rectangle)
+                                   mouse("OnMouseUp", MouseButtons.Left, target.Rectangle)
+                                   CType(view.Controls.Find("btnCreateNewScenario", True)(0), Button).PerformClick()
+                               End Sub
+        timer.Start()
+        Try
+            facade.LaunchManualCutPatternWindow(OptimizerOutputManager.OptimizerOutputKey.GetInstance("1001", "#1"), "2x4 SPF #2")
+        Finally
+            timer.Stop()
+            RemoveHandler facade.ScenarioCreatedViaMCP, onCreated
+            RemoveHandler Application.ThreadException, onThrown
+        End Try
+        Assert.IsNull(thrown)
+        Assert.AreEqual("#2", created.Key.CuttingScenario)
+        ' Each board's pieces (not its drop), in millimetres.
+        Dim patternOf = Function(scenario As String) String.Join(" | ", DirectCast(OptimizerOutputManager.GetInstance.GetObject(OptimizerOutputManager.OptimizerOutputKey.GetInstance("1001", scenario)), ProductInventoryAndRecipeResults) _
+            .RecipeResultsCollection.Cast(Of RecipeResults)().Select(Function(r) String.Join(",", r.GetLengths().Where(Function(l) l Mod 1016 = 0).OrderBy(Function(l) l))).OrderBy(Function(b) b))
+        Assert.AreEqual("1016,3048 | 2032", patternOf("#1"))
+        Assert.AreEqual("1016,2032 | 3048", patternOf("#2"))
+    End Sub
 End Class
