@@ -40,8 +40,13 @@ namespace Jobs.Tests
         [InlineData("plan.mlx", "1011", "M1", 2)]
         public void XmlShopMateAndMlxFilesImportIntoTheJobsMaterialList(string sample, string productID, string label, int quantity)
         {
-            Product piece = Assert.Single(Import(sample, null).ProductCollection);
+            Job job = Import(sample, null);
+            Product piece = Assert.Single(job.ProductCollection);
             Assert.Equal(new object[] { productID, label, quantity }, new object[] { piece.ProductID, piece.PlotLabel, piece.ProductQuantity });
+            // The optimiser's work order reads each piece's design id as a number; a piece that the file gives none
+            // (the XML sample) has its place in the list, as ShopMate members and MLX items have.
+            var detail = Assert.Single(new MaterialImportConvertor().GetDataset(job.JobID).materialListDetail.Rows.Cast<MaterialListImport.materialListDetailRow>());
+            Assert.Equal(1m, decimal.Parse(detail.archicadID));
         }
 
         /// <summary>
