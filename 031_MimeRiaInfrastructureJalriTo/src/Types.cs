@@ -1,7 +1,7 @@
 namespace MimeRia.Infrastructure.JalriTo
 {
 	/// <summary>The State values of a job (MaterialList) and its details.</summary>
-	public enum JobStatus { UNDEFINED, Init, Open, Batch, Cut, Complete, PartialBatched, Batched }
+	public enum JobStatus { UNDEFINED, Init, NotAccepted, Design, Melting, InProgress, Open, Batch, Cut, Complete, PartialBatched, Batched, Released, OPTIMIZED, COMPLETED }
 
 	/// <summary>The kind of node that XmlToDatabase imports under.</summary>
 	public enum NodeType { Site, Job }

@@ -99,8 +99,8 @@ namespace CutOptimizer.Tests
         static int next = 0;
         readonly Dictionary<int, PSJData> made = new Dictionary<int, PSJData>();
 
-        /// <summary>A Cut Only job of three LVL pieces (40", 80", 120") under a new project and site, made, imported and opened through 023's job service as the Jobs module does; 20 boards of 16' in stock.</summary>
-        int NewJob()
+        /// <summary>A Cut Only job of three LVL pieces (40", 80", 120") under a new project and site, made, imported (unless not asked) and opened through 023's job service as the Jobs module does; 20 boards of 16' in stock.</summary>
+        int NewJob(bool imported = true)
         {
             IJobDataService jobs = work.Services.Get<IJobDataService>();
             IWorkflowService workflow = work.Services.Get<IWorkflowService>();
@@ -121,7 +121,7 @@ namespace CutOptimizer.Tests
                 + string.Concat(new[] { 1, 2, 3 }.Select(i => "<materialListDetail><plotLabel>P" + i + "</plotLabel><panelID>P1</panelID><bundleID>1</bundleID><productQuantity>1</productQuantity><archicadID>" + i
                 + "</archicadID><productDetail><productID>1074</productID><productDescription>Microllam LVL</productDescription><isCuttable>true</isCuttable><isBlocking>false</isBlocking></productDetail>"
                 + "<lengthDetail><unitOfMeasurement>millimeter</unitOfMeasurement><lengthDescription>" + 40 * i + "&quot;</lengthDescription><decimalLength>" + 1016 * i + "</decimalLength></lengthDetail></materialListDetail>")) + "</materialList>");
-            Assert.True(jobs.Import(new List<ProcessEntity>(), jobs.GetJob(job), doc, out JobImportResult imported).Result);
+            Assert.True(!imported || jobs.Import(new List<ProcessEntity>(), jobs.GetJob(job), doc, out JobImportResult result).Result);
             Job opened = jobs.GetJob(job);
             opened.Status = Status.Open;
             Assert.True(jobs.Save(opened, job).Result);
@@ -156,6 +156,15 @@ namespace CutOptimizer.Tests
             Assert.Contains(detail.Batch.ProductsInBatch.Cast<Product>(), p => p.ProductID == "1074");
         }
     
+        [Fact]
+        public void AddToBatchFromTheJobsModuleTakesANewJobThatWasNotImported()
+        {
+            int job = NewJob(false);
+            detail.bribeLioWorkItem.EventBrokerService.Fire("topic://bribeLioEventBroker/AddJobToBatchFromJobsModule", new MimeRia.Modules.Jobs.Interface.JobIdEventArgs(job));
+            Assert.Empty(box.Shown);
+            Assert.Contains(detail.AvailableJobs.Cast<Job>(), j => j.JobID == job && j.State == BE.Constants.JobState.Design);
+        }
+
         [Fact]
         public void OptimiseTheBatchGivesOneScenarioPerProduct()
         {
