@@ -190,7 +190,7 @@ namespace MimeRia.Modules.CutOptimizer
                 // entry.
                 if (this.cutConfigService.GetConfigValue(MimeRia.Infrastructure.Interface.Constants.Configs.AutomaticallyCloseJobs.Name) != null)
                 {
-                    if (this.cutConfigService.GetConfigValue(MimeRia.Infrastructure.Interface.Constants.Configs.AutomaticallyCloseJobs.Name).NewValue == Modules.CutConfig.Constants.AutomaticallyCloseJobsList.CloseJobs.ToString())
+                    if (this.cutConfigService.GetConfigValue(MimeRia.Infrastructure.Interface.Constants.Configs.AutomaticallyCloseJobs.Name).NewValue == Modules.CutConfig.Constants.AutomaticallyCloseJobsList.AfterBatchOptimized.ToString())
                     {
                         // Job-closing errors are handled inside CloseJobsInBatch, so they do not
                         // stop the BatchCommitted events below.

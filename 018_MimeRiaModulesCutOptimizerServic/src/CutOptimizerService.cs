@@ -475,8 +475,8 @@ namespace MimeRia.Modules.CutOptimizer.Services
 
                         // Jobs are closed automatically only when the process save succeeded and
                         // the AutomaticallyCloseJobs setting equals the
-                        // WhenCutWorkFlowStepCompletes option.
-                        if (result.Result && CutConfigService.GetConfigValue(Constants.Configs.AutomaticallyCloseJobs.Name).NewValue.Equals(Modules.CutConfig.Constants.AutomaticallyCloseJobsList.WhenCutWorkFlowStepCompletes.ToString()))
+                        // AfterWorkflowCompleted option.
+                        if (result.Result && CutConfigService.GetConfigValue(Constants.Configs.AutomaticallyCloseJobs.Name).NewValue.Equals(Modules.CutConfig.Constants.AutomaticallyCloseJobsList.AfterWorkflowCompleted.ToString()))
                         {
                             jobDataService.UpdateJobStatusBasedOnWorkflowCompletionStatus(batch.JobsInBatch);
                         }

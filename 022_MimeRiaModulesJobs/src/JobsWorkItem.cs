@@ -517,8 +517,8 @@ namespace MimeRia.Modules.Jobs
                 if (updateResult.Result)
                 {
                     // Jobs are auto-closed only when the AutomaticallyCloseJobs setting is
-                    // OnWorkflowCompletion.
-                    if (this.CutConfigService.GetConfigValue(Infrastructure.Interface.Constants.Configs.AutomaticallyCloseJobs.Name).NewValue.Equals(Modules.CutConfig.Constants.AutomaticallyCloseJobsList.OnWorkflowCompletion.ToString()))
+                    // AfterWorkflowCompleted.
+                    if (this.CutConfigService.GetConfigValue(Infrastructure.Interface.Constants.Configs.AutomaticallyCloseJobs.Name).NewValue.Equals(Modules.CutConfig.Constants.AutomaticallyCloseJobsList.AfterWorkflowCompleted.ToString()))
                     {
                         JobService.UpdateJobStatusBasedOnWorkflowCompletionStatus(collection);
                     }

@@ -474,7 +474,7 @@ namespace MimeRia.Modules.JobTracking
             // replaces the selected sites and their job collections.
             JobCollection jobCollection = this.BuildJobCollection(this.selectedSiteCollection);
             //Update Jobs
-            if (this._presenter.CutConfigService.GetConfigValue(Configs.AutomaticallyCloseJobs.Name).NewValue.Equals(MimeRia.Modules.CutConfig.Constants.AutomaticallyCloseJobsList.Enabled.ToString()))
+            if (this._presenter.CutConfigService.GetConfigValue(Configs.AutomaticallyCloseJobs.Name).NewValue.Equals(MimeRia.Modules.CutConfig.Constants.AutomaticallyCloseJobsList.AfterWorkflowCompleted.ToString()))
             {
                this._presenter.JobDataService.UpdateJobStatusBasedOnWorkflowCompletionStatus(jobCollection);
             }

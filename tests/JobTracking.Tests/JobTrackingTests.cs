@@ -196,7 +196,7 @@ namespace JobTracking.Tests
         }
 
         [Fact]
-        public void RefreshClosesJobsWithCompleteWorkflowOnlyWhenAutomaticClosingIsEnabled()
+        public void RefreshClosesJobsWithCompleteWorkflowOnlyUnderTheShippedAutoCloseSetting()
         {
             var setting = root.Services.Get<RenvoRaConfigService>().GetConfigValue(Configs.AutomaticallyCloseJobs.Name);
             setting.NewValue = "Never";
@@ -208,7 +208,8 @@ namespace JobTracking.Tests
 
             Assert.Equal("Completed", workflow.GetJobProcesses(eastJob).Single().ProcessStatus.ProcessStatusName);
 
-            setting.NewValue = "Enabled";
+            // The shipped value, AfterWorkflowCompleted.
+            setting.NewValue = setting.NewDefaultValue;
             PickStatus("In Progress");
             Assert.Equal(Status.Open, StatusOf(eastJob));
             PickStatus("Completed");

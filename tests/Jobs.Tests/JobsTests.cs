@@ -152,7 +152,7 @@ namespace Jobs.Tests
             RunShell(() =>
             {
                 PSJData job = NewJob("Project");
-                work.Services.Get<MimeRia.Infrastructure.Interface.Services.RenvoRaConfigService>().GetConfigValue(MimeRia.Infrastructure.Interface.Constants.Configs.AutomaticallyCloseJobs.Name).NewValue = "OnWorkflowCompletion";
+                work.Services.Get<MimeRia.Infrastructure.Interface.Services.RenvoRaConfigService>().GetConfigValue(MimeRia.Infrastructure.Interface.Constants.Configs.AutomaticallyCloseJobs.Name).NewValue = "AfterWorkflowCompleted";
                 foreach (JobProcess process in ((Job)jobs.PSJEntity).JobProcessCollection)
                 {
                     process.ProcessStatus = new MimeRia.Infrastructure.Interface.BusinessEntities.ProcessStatus { ProcessStatusName = "Completed" };

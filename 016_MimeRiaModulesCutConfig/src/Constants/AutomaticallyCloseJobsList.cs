@@ -14,15 +14,7 @@ namespace MimeRia.Modules.CutConfig.Constants
         [DescriptionAttribute("After Batch Optimized")]
         AfterBatchOptimized,
         [DescriptionAttribute("After Workflow Completed")]
-        AfterWorkflowCompleted,
-        [DescriptionAttribute("Close Jobs When Batch Committed")]
-        CloseJobs,
-        [DescriptionAttribute("When Cut Workflow Step Completes")]
-        WhenCutWorkFlowStepCompletes,
-        [DescriptionAttribute("On Workflow Completion")]
-        OnWorkflowCompletion,
-        [DescriptionAttribute("Enabled")]
-        Enabled
+        AfterWorkflowCompleted
 
         #endregion
     }
