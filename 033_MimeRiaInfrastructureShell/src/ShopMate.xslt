@@ -1,7 +1,7 @@
 <?xml version="1.0" encoding="utf-8"?>
 <!-- Converts a ShopMate import (root ShopMateImport: Project, Level, and Member elements with Label, ProductID,
      Description, Quantity, Length in millimetres and optional Cuttable) into the import schema's material list;
-     each member's place in the file is its design id. -->
+     each member's place in the file is its design id, and its length text is feet, inches and sixteenths (5' 3 7/16"). -->
 <xsl:stylesheet version="1.0" xmlns:xsl="http://www.w3.org/1999/XSL/Transform" xmlns:sm="http://www.TrusJoist.com/ShopMate" exclude-result-prefixes="sm">
   <xsl:template match="/sm:ShopMateImport">
     <xs:materialListImport xmlns:xs="http://www/JalraRix.com/TJ-OptiFab/import">
@@ -24,7 +24,8 @@
             <productQuantity><xsl:value-of select="sm:Quantity" /></productQuantity>
             <lengthDetail>
               <unitOfMeasurement>millimeter</unitOfMeasurement>
-              <lengthDescription><xsl:value-of select="sm:Length" /></lengthDescription>
+              <xsl:variable name="sixteenths" select="round(sm:Length div 25.4 * 16)" />
+              <lengthDescription><xsl:value-of select="concat(floor($sixteenths div 192), &quot;' &quot;, floor($sixteenths mod 192 div 16), substring(concat(' ', $sixteenths mod 16, '/16'), 1, 99 * ($sixteenths mod 16 &gt; 0)), '&quot;')" /></lengthDescription>
               <decimalLength><xsl:value-of select="sm:Length" /></decimalLength>
             </lengthDetail>
           </materialListDetail>

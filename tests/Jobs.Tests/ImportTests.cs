@@ -35,14 +35,17 @@ namespace Jobs.Tests
         }
 
         [Theory]
-        [InlineData("optiframe.xml", "1074", "B1", 3)]
-        [InlineData("shopmate.xml", "1715", "R1", 4)]
-        [InlineData("plan.mlx", "1011", "M1", 2)]
-        public void XmlShopMateAndMlxFilesImportIntoTheJobsMaterialList(string sample, string productID, string label, int quantity)
+        [InlineData("optiframe.xml", "1074", "B1", 3, "12' 0\"")]
+        [InlineData("shopmate.xml", "1715", "R1", 4, "16' 0\"")]
+        [InlineData("plan.mlx", "1011", "M1", 2, "10' 0\"")]
+        public void XmlShopMateAndMlxFilesImportIntoTheJobsMaterialList(string sample, string productID, string label, int quantity, string length)
         {
             Job job = Import(sample, null);
             Product piece = Assert.Single(job.ProductCollection);
-            Assert.Equal(new object[] { productID, label, quantity }, new object[] { piece.ProductID, piece.PlotLabel, piece.ProductQuantity });
+            // The length text as stored for the material list and the reports.
+            var dm = new DataManager(Config.Dsn);
+            dm.QueryCriteria.And(JoinPath.MaterialListDetail.Columns.MaterialListID, job.JobID);
+            Assert.Equal(new object[] { productID, label, quantity, length }, new object[] { piece.ProductID, piece.PlotLabel, piece.ProductQuantity, dm.GetMaterialListDetail().LengthDescription });
             // The optimiser's work order reads each piece's design id as a number; a piece that the file gives none
             // (the XML sample) has its place in the list, as ShopMate members and MLX items have.
             var detail = Assert.Single(new MaterialImportConvertor().GetDataset(job.JobID).materialListDetail.Rows.Cast<MaterialListImport.materialListDetailRow>());
