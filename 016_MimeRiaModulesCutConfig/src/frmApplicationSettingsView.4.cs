@@ -724,6 +724,10 @@ namespace MimeRia.Modules.CutConfig
             this.DropDownListManipulation();
             this.BundlePanelGridPopulation();
             this.LoadActualValues();
+            // The sub-dialogs take the imported values too, as Restore Defaults loads them, so that OK does not save their old ones.
+            foreach (string subView in new string[] { "AlpineSettingsSawView", "HundeggerSettingsSawView", "OptimizerSettingsView", "AlpineSettingsMarkingView",
+                "HundeggerSettingsMarkingView", "AlpineSettingsLabelView", "HundeggerSettingsLabelView", "LabelDetailView", "FontView" })
+                CutConfigHelper.LoadConfigValues(_presenter.CutConfigWorkItem.SmartParts.Get<Control>(subView), "NewValue");
             this.ReLoadProductDimension();
             this.ReLoadProductBlockingPanelOption();
             this.Refresh();

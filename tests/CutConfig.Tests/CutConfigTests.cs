@@ -211,13 +211,15 @@ namespace CutConfig.Tests
         }
 
         [Fact]
-        public void ExportedSettingsImportBackAndAnotherVersionIsRefused()
+        public void ExportedSettingsImportBackWithTheSubDialogsAndAnotherVersionIsRefused()
         {
             string file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") + ".config");
-            Settings(f => { ((Control)Field(f, "txtGuaranteedMinimumLength")).Text = "41"; Call(f, "btnOK_Click"); });
+            Action<frmApplicationSettingsView, int> kerf = (f, value) => Modal<frmAlpineSettingsSawsView>("AlpineSettingsSawView", () => Call(f, "btnAlpineSettings_Click"),
+                s => { ((Infragistics.Win.UltraWinEditors.UltraNumericEditor)Field(s, "spnSawKerfWidthAlpine")).Value = value; Call(s, "btnOK_Click"); });
+            Settings(f => { ((Control)Field(f, "txtGuaranteedMinimumLength")).Text = "41"; kerf(f, 3); Call(f, "btnOK_Click"); });
             Settings(f => { Answer((FileDialog)Field(f, "saveFileDialog1"), file); Call(f, "btnExport_Click"); });
             Assert.True(File.Exists(file));
-            Settings(f => { ((Control)Field(f, "txtGuaranteedMinimumLength")).Text = "12"; Call(f, "btnOK_Click"); });
+            Settings(f => { ((Control)Field(f, "txtGuaranteedMinimumLength")).Text = "12"; kerf(f, 5); Call(f, "btnOK_Click"); });
             Settings(f =>
             {
                 Answer((FileDialog)Field(f, "openFileDialog1"), file);
@@ -226,6 +228,7 @@ namespace CutConfig.Tests
                 Call(f, "btnOK_Click");
             });
             Assert.Equal("41", Stored("GuaranteedMinimumLengthInches"));
+            Assert.Equal("3", Stored("AlpineSawKerf"));
 
             var xml = new System.Xml.XmlDocument();
             xml.Load(file);
