@@ -1,9 +1,11 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using System.Reflection;
 using System.Threading;
 using System.Windows.Forms;
 using DataLayer.Tests;
+using Infragistics.Win.UltraWinGrid;
 using Infragistics.Practices.CompositeUI.WinForms;
 using Microsoft.Practices.CompositeUI;
 using MimeRia.Infrastructure.Interface;
@@ -14,6 +16,7 @@ using MimeRia.Infrastructure.JalriTo;
 using MimeRia.Infrastructure.Library.Services;
 using MimeRia.Modules.CutOptimizer;
 using MimeRia.Modules.CutOptimizer.Interface.Services;
+using MimeRia.Modules.Jobs.Interface;
 using MimeRia.Modules.Jobs.Interface.Constants;
 using MimeRia.Modules.Jobs.Interface.Services;
 using MimeRia.Modules.SharedServices.Services.Interface.Services;
@@ -156,6 +159,34 @@ namespace CutOptimizer.Tests
             Assert.Contains(detail.Batch.ProductsInBatch.Cast<Product>(), p => p.ProductID == "1074");
         }
     
+        UltraGrid Grid(string name) => (UltraGrid)((Control)detail.View).Controls.Find(name, true)[0];
+
+        [Fact]
+        public void AddToBatchFromTheJobsModuleShowsTheJobAndItsProductsInTheBatchGrids()
+        {
+            int job = NewJob();
+            detail.bribeLioWorkItem.EventBrokerService.Fire(MimeRia.Modules.Jobs.Interface.Constants.EventTopicNames.AddJobToBatchFromJobsModule, new JobIdEventArgs(job));
+            Assert.Equal(job, Assert.Single(Grid("jobsInBatchUltraGrid").Rows).Cells["JobID"].Value);
+            // The products grid shows the columns that the view leaves visible, not those of the product's child lists.
+            UltraGrid products = Grid("productsInBatchUltraGrid");
+            Assert.Equal("1074", Assert.Single(products.Rows).Cells["ProductID"].Value);
+            Assert.Equal(new[] { "Product", "Qty.", "Lin. Ftg.", "Est Bdl Ct" }, ((DataGridView)products).Columns.Cast<DataGridViewColumn>().Select(c => c.HeaderText));
+        }
+
+        [Fact]
+        public void TickingOneJobListsItsProductsTicked()
+        {
+            int job = NewJob();
+            work.Commands["NewBatch"].Execute();
+            // A click on the job's box.
+            var jobs = (DataGridView)Grid("availableJobsUltraGrid");
+            jobs.CurrentCell = jobs.Rows.Cast<DataGridViewRow>().Single(r => (int)((UltraGridRow)r.Tag).Cells["JobID"].Value == job).Cells["IsSelected"];
+            typeof(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(jobs, new object[] { new DataGridViewCellEventArgs(jobs.CurrentCell.ColumnIndex, jobs.CurrentCell.RowIndex) });
+            Assert.Equal(new[] { job }, detail.SelectedJobIds.Cast<int>());
+            UltraGridRow product = Assert.Single(Grid("availableProductsUltraGrid").Rows);
+            Assert.Equal(new object[] { "1074", true }, new[] { product.Cells["ProductID"].Value, product.Cells["IsSelected"].Value });
+        }
+
         [Fact]
         public void AddToBatchFromTheJobsModuleTakesANewJobThatWasNotImported()
         {

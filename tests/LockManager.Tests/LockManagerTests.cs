@@ -22,19 +22,21 @@ namespace LockManager.Tests
     [Collection("db")]
     public class LockManagerTests
     {
-        static OptifabLock TakeLock(string session)
+        static OptifabLock TakeLock(string session, int item = 2101)
         {
             Util.SetUserId("1", session);
-            return LockFactory.GetLockMgr(LockFactory.OptiFabLockMgr, Config.Dsn).GetLock(LockResource.MaterialList, 2101);
+            return LockFactory.GetLockMgr(LockFactory.OptiFabLockMgr, Config.Dsn).GetLock(LockResource.MaterialList, item);
         }
 
-        [Fact]
-        public void ALockOfAnotherSessionIsListedAndOnceDeletedIsFreeToTake()
-        {
-            Assert.True(TakeLock("9102").Success);
+        readonly WorkItem root = new WorkItem();
+        readonly bribeLioWorkItem work;
+        readonly LockManagerView view;
+        readonly LockManagerViewPresenter presenter;
+        readonly UltraGrid grid;
 
+        public LockManagerTests()
+        {
             // The root work item with the shell's services and menus, then the module loaded as the module loader does.
-            var root = new WorkItem();
             var adapters = new CommandAdapterMapService();
             adapters.Register(typeof(ToolStripItem), typeof(ToolStripItemCommandAdapter));
             root.Services.Add<ICommandAdapterMapService>(adapters);
@@ -49,12 +51,50 @@ namespace LockManager.Tests
             root.Services.AddNew<bribeLioShellService, IiLevelShellService>().BuildAllMenus("Shell");
             ((ModuleInit)root.Items.AddNew(typeof(Module), null)).Load();
 
-            Assert.Equal("Lock Manager...", ((ToolStripMenuItem)root.UIExtensionSites["Administrative tools"].Cast<object>().Last()).Text);
-            bribeLioWorkItem work = root.Services.Get<bribeLioWorkItem>();
-            var view = (LockManagerView)work.SmartParts["LockManagerView"];
-            LockManagerViewPresenter presenter = work.Items.FindByType<LockManagerViewPresenter>().Single();
-            var grid = (UltraGrid)view.Controls["grdLocks"];
+            work = root.Services.Get<bribeLioWorkItem>();
+            view = (LockManagerView)work.SmartParts["LockManagerView"];
+            presenter = work.Items.FindByType<LockManagerViewPresenter>().Single();
+            grid = (UltraGrid)view.Controls["grdLocks"];
+        }
 
+        /// <summary>Opened by its menu command with two locks of other sessions: Delete with no lock picked deletes none, also after Refresh; a picked lock is deleted.</summary>
+        [Fact]
+        public void DeleteDeletesOnlyThePickedLock()
+        {
+            Assert.True(TakeLock("9104", 2104).Success);
+            Assert.True(TakeLock("9105", 2105).Success);
+            int[] listed = null;
+            int[] Listed() => ((DataTable)grid.DataSource).Select("ParameterKey IN (2104, 2105)").Select(r => Convert.ToInt32(r["ParameterKey"])).OrderBy(k => k).ToArray();
+            // The confirmation box is answered Yes.
+            var yes = new Timer { Interval = 50 };
+            yes.Tick += (s, e) => { foreach (Form box in Application.OpenForms.Cast<Form>().Where(f => f.Modal && f.Text == "Lock Manager").ToArray()) box.DialogResult = DialogResult.Yes; };
+            yes.Start();
+            var timer = new Timer { Interval = 50 };
+            timer.Tick += (s, e) =>
+            {
+                if (!view.Visible) return;
+                timer.Stop();
+                ((Button)view.Controls.Find("btnDelete", true)[0]).PerformClick();
+                ((Button)view.Controls.Find("btnRefresh", true)[0]).PerformClick();
+                ((Button)view.Controls.Find("btnDelete", true)[0]).PerformClick();
+                listed = Listed();
+                grid.Rows.Single(r => Convert.ToInt32(r.Cells["ParameterKey"].Value) == 2104).Selected = true;
+                ((Button)view.Controls.Find("btnDelete", true)[0]).PerformClick();
+                view.Close();
+            };
+            timer.Start();
+            work.Commands["LockManager"].Execute();
+            timer.Dispose();
+            yes.Dispose();
+            Assert.Equal(new[] { 2104, 2105 }, listed);
+            Assert.Equal(new[] { 2105 }, Listed());
+        }
+
+        [Fact]
+        public void ALockOfAnotherSessionIsListedAndOnceDeletedIsFreeToTake()
+        {
+            Assert.True(TakeLock("9102").Success);
+            Assert.Equal("Lock Manager...", ((ToolStripMenuItem)root.UIExtensionSites["Administrative tools"].Cast<object>().Last()).Text);
             presenter.RefreshData(view, EventArgs.Empty);
             DataRow listed = ((DataTable)grid.DataSource).Select("TableName = 'MaterialList' AND ParameterKey = 2101").Single();
             Assert.Equal(new object[] { "Administrator", 9102, Environment.MachineName, false },

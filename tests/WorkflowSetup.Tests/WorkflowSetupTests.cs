@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using System.Reflection;
 using System.Windows.Forms;
 using Infragistics.Win.UltraWinGrid;
 using Microsoft.Practices.CompositeUI;
@@ -187,6 +188,42 @@ namespace WorkflowSetup.Tests
             Assert.True(blocked);
             Assert.Single(boxes);
             Assert.False(presenter.DeletingLastWorkflow(service.GetWorkflowCollection()));
+        }
+
+        /// <summary>Picks the text in the list of a cell of the grid's last row but the add row (or of the add row), as a click in the list does.</summary>
+        static void Pick(UltraGrid grid, bool addRow, string column, string text)
+        {
+            Application.DoEvents();
+            var view = (DataGridView)grid;
+            view.CurrentCell = view.Rows[view.RowCount - (addRow ? 1 : 2)].Cells[column];
+            Assert.True(view.BeginEdit(false), column + " can't be edited");
+            var list = (ComboBox)view.EditingControl;
+            list.SelectedIndex = list.FindStringExact(text);
+            typeof(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(list, new object[] { EventArgs.Empty });
+        }
+
+        [Fact]
+        public void JobTypesAddsTwoWorkflowsInOneOpening()
+        {
+            Exception failed = null;
+            Modal(f =>
+            {
+                var grid = Find<UltraGrid>(f, "grdWorkflowKeys");
+                try
+                {
+                    foreach (string group in new[] { "Wall", "Whole House" })
+                    {
+                        Pick(grid, true, "WorkflowJobGroup", group);
+                        Pick(grid, false, "WorkflowJobType", "Estimated Job Pack");
+                    }
+                }
+                catch (Exception e) { failed = e; }
+                Find<Button>(f, failed == null ? "BtnOK" : "BtnCancel").PerformClick();
+            }, () => workItem.Commands["OpenJobTypesCommand"].Execute());
+            Assert.Null(failed);
+            Assert.Empty(boxes);
+            foreach (string group in new[] { "Wall", "Whole House" })
+                Assert.Contains(service.GetWorkflowCollection(), w => w.WorkflowJobGroup.JobGroupName == group && w.WorkflowJobType.JobTypeName == "Estimated Job Pack");
         }
 
         [Fact]

@@ -255,6 +255,7 @@ namespace Infragistics.Win.UltraWinGrid
         ColumnStyle style;
         SortIndicator sort;
         internal PropertyDescriptor Property;
+        internal bool Chaptered;
         internal System.Windows.Forms.DataGridViewColumn View;
 
         public UltraGridColumn(string key) { Key = key; Header.Column = this; }

@@ -52,7 +52,8 @@ namespace Infragistics.Win.UltraWinGrid
         public object GetCellValue(UltraGridColumn column)
         {
             if (column.Property != null && ListObject != null) return column.Property.GetValue(ListObject);
-            return Unbound.TryGetValue(column, out var v) ? v : column.DefaultCellValue;
+            // An unset cell of an unbound column of a value type reads as that type's default.
+            return Unbound.TryGetValue(column, out var v) ? v : column.DefaultCellValue ?? (column.Property == null && column.DataType != null && column.DataType.IsValueType ? Activator.CreateInstance(column.DataType) : null);
         }
 
         internal void SetCellValue(UltraGridColumn column, object value)

@@ -15,7 +15,9 @@ namespace Infragistics.Win
         {
             if (source is DataSet ds) return string.IsNullOrEmpty(member) ? ds.Tables.Count > 0 ? ds.Tables[0].DefaultView : null : Navigate(ds, member);
             if (source is IListSource ls) source = ls.GetList();
-            if (!string.IsNullOrEmpty(member)) source = TypeDescriptor.GetProperties(source)[member]?.GetValue(source);
+            // A member of a BindingSource is a property of its current item.
+            if (!string.IsNullOrEmpty(member) && source is BindingSource bs) source = bs.Current;
+            if (!string.IsNullOrEmpty(member)) source = source == null ? null : TypeDescriptor.GetProperties(source)[member]?.GetValue(source);
             return source as IList ?? (source is IEnumerable e ? e.Cast<object>().ToList() : source == null ? null : new ArrayList { source });
         }
 
