@@ -1,4 +1,6 @@
+using System;
 using System.Drawing;
+using System.Threading;
 using System.Windows.Forms;
 
 namespace MimeRia.Infrastructure.Shell
@@ -18,6 +20,17 @@ namespace MimeRia.Infrastructure.Shell
             this.StartPosition = FormStartPosition.CenterScreen;
             this.TopMost = true;
             this.Name = "Splash";
+        }
+
+        /// <summary>
+        /// Main aborts the splash's thread; Mono, unlike Windows, keeps an ended thread's windows on screen, so the
+        /// splash waits here while it is shown and is disposed when the abort comes.
+        /// </summary>
+        protected override void OnShown(EventArgs e)
+        {
+            base.OnShown(e);
+            try { while (Visible) { Application.DoEvents(); Thread.Sleep(20); } }
+            catch (ThreadAbortException) { Dispose(); }
         }
     }
 }

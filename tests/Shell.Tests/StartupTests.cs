@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
+using System.Reflection;
 using System.Runtime.ExceptionServices;
 using System.Security.Principal;
 using System.Threading;
@@ -109,6 +110,14 @@ namespace Shell.Tests
                 app.Shell.Close();
             });
             Assert.Equal(10, shown.Count);
+        }
+
+        [Fact]
+        public void TheSplashLeavesTheScreenWhenMainEndsItsThread()
+        {
+            typeof(ShellForm).Assembly.GetType("MimeRia.Infrastructure.Shell.ShellApplication")
+                .GetMethod("DisplaySplashScreen", BindingFlags.Static | BindingFlags.NonPublic).Invoke(null, null);
+            Assert.Empty(Application.OpenForms.OfType<Splash>());
         }
 
         [Fact]
