@@ -17,7 +17,7 @@ using MimeRia.Modules.SharedServices.Services.Interface.Services;
 using Xunit;
 using Status = MimeRia.Infrastructure.Interface.BusinessEntities.Constants.Status;
 
-/// <summary>Test helper (linked into the Schedule, Job Tracking, Cut Optimizer and Reports tests): jobs made as the Jobs module makes them.</summary>
+/// <summary>Test helper (linked into the Shell, Schedule, Job Tracking, Cut Optimizer and Reports tests): jobs made as the Jobs module makes them.</summary>
 static class ScheduledJobs
 {
     /// <summary>The shell's root for the Schedule and Job Tracking tests: toolbar, explorer-bar and tab workspaces, services, and the shared and Jobs services; gives the explorer bar.</summary>

@@ -152,6 +152,16 @@ namespace Shell.Tests
             Assert.Equal(new[] { "Lock Manager..." }, offered);
         }
 
+        [Fact]
+        public void TheMainWindowShowsAgainAtTheNextLoginOnceJobsExist()
+        {
+            RunShell(app => { ScheduledJobs.Make(app.RootWorkItem, "Site", "Job", DateTime.Today, "Cut Only"); app.Shell.Close(); });
+            // Each next login's job tree opens its root over the job while the loading screen is up (a race: three logins).
+            for (int login = 0; login < 3; login++)
+                RunShell(app => app.Shell.Close());
+            Assert.Empty(messages);
+        }
+
         static ToolStripMenuItem Menu(ToolStripItemCollection menu, string text)
         {
             return (ToolStripMenuItem)menu.Cast<ToolStripItem>().Single(i => i.Text == text);
