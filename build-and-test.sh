@@ -19,7 +19,9 @@ for t in LabelTests.CreateTextLabel LabelTests.CreateMarkLabel SawFontTests.Test
          SmartMoveLabelStrategyTest.PlaceOverlappingLabelsMoveLeft ProdOrderBuilderTest.TestGetInvProductCollectionCuttable; do
   filter="$filter${filter:+&}FullyQualifiedName!=MimeRia.Infrastructure.CutServices.$t"
 done
-xvfb-run -a -s '-screen 0 1280x1024x24' dotnet test MimeRia.sln --no-build -nologo --filter "$filter" 2>&1 | tee "$log"
+# The test assemblies run side by side on one X server; -noreset keeps it from resetting, and refusing
+# connections meanwhile, whenever its last client leaves.
+xvfb-run -a -s '-screen 0 1280x1024x24 -noreset' dotnet test MimeRia.sln --no-build -nologo --filter "$filter" 2>&1 | tee "$log"
 status=${PIPESTATUS[0]}
 passed=$(grep -oE 'Passed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')
 failed=$(grep -oE 'Failed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')
