@@ -90,6 +90,8 @@ End Class
 ''' <summary>
 ''' Draws the cut patterns and reports the mouse in control coordinates: MouseIsDown for the left
 ''' button, OtherMouseDown for the others, MouseIsMoving with whether the left button is held.
+''' The renderer lays the boards out when it first draws them, so the mouse is reported from then on
+''' (a window that opens under the mouse gets a move before its first paint).
 ''' </summary>
 Public Class UserCtrlRecipeResultsCutPatterns
     Inherits MVPUserCtrlGraphics
@@ -98,9 +100,16 @@ Public Class UserCtrlRecipeResultsCutPatterns
     Public Event MouseIsUp(ByVal point As Point)
     Public Event MouseIsMoving(ByVal point As Point, ByVal dragging As Boolean)
     Public Event OtherMouseDown()
+    Private _drawn As Boolean
+
+    Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+        MyBase.OnPaint(e)
+        _drawn = pIRenderer IsNot Nothing
+    End Sub
 
     Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
         MyBase.OnMouseDown(e)
+        If Not _drawn Then Return
         If e.Button = MouseButtons.Left Then
             RaiseEvent MouseIsDown(e.Location)
         Else
@@ -110,12 +119,12 @@ Public Class UserCtrlRecipeResultsCutPatterns
 
     Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
         MyBase.OnMouseUp(e)
-        If e.Button = MouseButtons.Left Then RaiseEvent MouseIsUp(e.Location)
+        If _drawn AndAlso e.Button = MouseButtons.Left Then RaiseEvent MouseIsUp(e.Location)
     End Sub
 
     Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)
         MyBase.OnMouseMove(e)
-        RaiseEvent MouseIsMoving(e.Location, e.Button = MouseButtons.Left)
+        If _drawn Then RaiseEvent MouseIsMoving(e.Location, e.Button = MouseButtons.Left)
     End Sub
 End Class
 

@@ -77,7 +77,7 @@ Imports NUnit.Framework
         End Try
     End Sub
 
-    ''' <summary>Manual cut pattern: Open Scenario shows the batch's scenario #1 (the 40" and 120" pieces on one board, the 80" on the other); the 40" piece dragged onto the other board and Create New Scenario make scenario #2 with that pattern, and #1 stays as it was.</summary>
+    ''' <summary>Manual cut pattern: Open Scenario shows the batch's scenario #1 under the mouse (the 40" and 120" pieces on one board, the 80" on the other); the 40" piece dragged onto the other board and Create New Scenario make scenario #2 with that pattern, and #1 stays as it was.</summary>
     <Test(), Timeout(60000)> Public Sub ManualCutPatternCommitsTheChangedPattern()
         ProdRunFactory.GetInstance().GetProdRun(ProdRunTypes.ScheduleProdRun.Name).DryRun(CutServicesFacade.WorkStation, "")
         Dim facade As CutServicesFacade = CutServicesFacade.GetInstance
@@ -93,12 +93,14 @@ Imports NUnit.Framework
                                    Dim patterns As UserCtrlRecipeResultsCutPatterns = view?.Controls.OfType(Of UserCtrlRecipeResultsCutPatterns)().Single()
                                    ' The boards are laid out when the patterns are first drawn.
                                    Dim boards As RenvoRaPiecePattern = CType(patterns?.IRenderer, RecipeResultsManipulationRenderer)?.BoardList
+                                   Dim mouse = Sub(name As String, button As MouseButtons, at As Rectangle) GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(patterns, {New MouseEventArgs(button, 1, at.X + at.Width \ 2, at.Y + at.Height \ 2, 0)})
+                                   ' The window opens under the mouse: it moves over the patterns before they are first drawn.
+                                   If boards Is Nothing AndAlso patterns IsNot Nothing Then mouse("OnMouseMove", MouseButtons.None, patterns.ClientRectangle)
                                    If boards Is Nothing Then Return
                                    timer.Stop()
                                    Dim pieces = Enumerable.Range(0, boards.LevelCount).SelectMany(Function(b) Enumerable.Range(0, boards.Level(b).PieceCount).Select(Function(p) CType(boards.Level(b).Piece(p), PieceRectangleModel)))
                                    Dim moved As PieceRectangleModel = pieces.Single(Function(p) p.Length = 1016)
                                    Dim target As PieceRectangleModel = pieces.Last(Function(p) p.Rectangle.Y <> moved.Rectangle.Y)
-                                   Dim mouse = Sub(name As String, button As MouseButtons, at As Rectangle) GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(patterns, {New MouseEventArgs(button, 1, at.X + at.Width \ 2, at.Y + at.Height \ 2, 0)})
                                    mouse("OnMouseMove", MouseButtons.None, moved.Rectangle)
                                    mouse("OnMouseDown", MouseButtons.Left, moved.Rectangle)
                                    mouse("OnMouseMove", MouseButtons.Left, target.Rectangle)
