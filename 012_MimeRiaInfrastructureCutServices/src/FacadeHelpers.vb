@@ -83,7 +83,8 @@ End Class
 
 ''' <summary>
 ''' Sums up a scenario for the scenarios screen: boards used, pieces cut, and the drop, waste,
-''' blocking panel and prepull lengths, each also as a percent of the boards' total length.
+''' blocking panel and prepull lengths, each also as a share of the boards' total length (a
+''' fraction, which the screen's percent columns show as a percent).
 ''' </summary>
 Public Class UtilityCalculateScenarioSummaryStatistics
     Private Sub New()
@@ -104,23 +105,33 @@ Public Class UtilityCalculateScenarioSummaryStatistics
         If results.RecipeResultsCollection IsNot Nothing Then
             For Each obj As Object In results.RecipeResultsCollection
                 Dim rr As RecipeResults = TryCast(obj, RecipeResults)
-                If rr Is Nothing OrElse Not rr.Optimized Then Continue For
-                For Each length As Double In rr.GetLengths()
-                    cutLength += length * rr.StackCnt
+                If rr Is Nothing OrElse Not rr.Optimized Then Exit For
+                ' The drop decorator makes the leftover of a board the piece with the highest product
+                ' index of an Elrotix pattern; the statistics count it as offcut, not as a cut piece.
+                Dim dropIx As Integer = -1
+                If rr.Elrotix AndAlso rr.ComboLen > 0 Then
+                    Dim prodIx() As Integer = rr.GetProdIx()
+                    For i As Integer = 0 To prodIx.Length - 1
+                        If dropIx < 0 OrElse prodIx(i) > prodIx(dropIx) Then dropIx = i
+                    Next
+                    If dropIx >= 0 Then summary.DropPieceCount += rr.StackCnt
+                End If
+                Dim lengths() As Double = rr.GetLengths()
+                For i As Integer = 0 To lengths.Length - 1
+                    If i <> dropIx Then cutLength += lengths(i) * rr.StackCnt
                 Next
-                If rr.DropLen > 0 Then summary.DropPieceCount += rr.StackCnt
                 If rr.WasteLen > 0 Then summary.WastePieceCount += rr.StackCnt
                 summary.BPPieceCount += rr.BlockingPanelNumber * rr.StackCnt
             Next
         End If
         Dim total As Double = stats.InvLength
         summary.InventoryPieceCount = stats.InvCount
-        summary.CutPieceCount = stats.WoProdCount
+        summary.CutPieceCount = stats.WoProdCount - summary.DropPieceCount
         summary.TotalProductlength = total
         summary.TotalCutLength = cutLength
         summary.TotalCutPercent = Percent(cutLength, total)
-        summary.TotalDropLength = stats.DropLength
-        summary.TotalDropPercent = Percent(stats.DropLength, total)
+        summary.TotalDropLength = stats.OffcutLength
+        summary.TotalDropPercent = Percent(stats.OffcutLength, total)
         summary.TotalWasteLength = stats.WasteLength
         summary.TotalWastePercent = Percent(stats.WasteLength, total)
         summary.TotalBPLength = stats.BpLength
@@ -133,7 +144,7 @@ Public Class UtilityCalculateScenarioSummaryStatistics
 
     Private Shared Function Percent(ByVal part As Double, ByVal total As Double) As Double
         If total <= 0 Then Return 0
-        Return part / total * 100
+        Return part / total
     End Function
 End Class
 

@@ -37,14 +37,19 @@ Imports NUnit.Framework
         OptimizerOutputManager.GetInstance.Clear()
     End Sub
 
-    ''' <summary>Optimise and scenario statistics: the batch's dry run makes a scenario for the product whose statistics hold the three pieces (240" in all) cut from two 192" boards.</summary>
+    ''' <summary>Optimise and scenario statistics: the batch's dry run makes a scenario for the product whose statistics hold the three pieces (240" in all) cut from two 192" boards, and apart from them the drop that each board leaves.</summary>
     <Test(), Timeout(60000)> Public Sub OptimiseGivesScenarioStatistics()
         ProdRunFactory.GetInstance().GetProdRun(ProdRunTypes.ScheduleProdRun.Name).DryRun(CutServicesFacade.WorkStation, "")
         Dim stats As Dictionary(Of OptimizerOutputManager.OptimizerOutputKey, ScenarioSummaryData) = CutServicesFacade.GetInstance.GetScenarioSummaryStatisticsForAllDefaultScenarios()
         Dim summary As ScenarioSummaryData = stats.Single(Function(kv) kv.Key.ProductID = "1001").Value
-        Assert.GreaterOrEqual(summary.CutPieceCount, 3)
+        Assert.AreEqual(3, summary.CutPieceCount)
+        Assert.AreEqual(240 * 25.4, summary.TotalCutLength, 0.01)
         Assert.AreEqual(2, summary.InventoryPieceCount)
         Assert.AreEqual(2 * 192 * 25.4, summary.TotalProductlength, 0.01)
+        ' A drop on each board: what its pieces, five 8 mm kerfs in all and a 3.5 mm initial off-cut leave.
+        Assert.AreEqual(2, summary.DropPieceCount)
+        Assert.AreEqual(2 * 192 * 25.4 - 240 * 25.4 - 5 * 8 - 2 * 3.5, summary.TotalDropLength, 0.01)
+        Assert.AreEqual(summary.TotalDropLength / summary.TotalProductlength, summary.TotalDropPercent, 0.0001)
     End Sub
 
     ''' <summary>New scenario from the scenarios screen: a second scenario of the product, optimised again from the infeed's boards, is numbered #2 and holds the batch's pieces.</summary>
