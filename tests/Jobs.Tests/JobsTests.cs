@@ -1,10 +1,13 @@
 using System;
 using System.Collections.Generic;
+using System.Drawing;
 using System.IO;
 using System.Linq;
+using System.Reflection;
 using System.Runtime.ExceptionServices;
 using System.Threading;
 using System.Windows.Forms;
+using Infragistics.Win.UltraWinSchedule;
 using Microsoft.Practices.CompositeUI;
 using Microsoft.Practices.CompositeUI.WinForms;
 using MimeRia.Infrastructure.Interface;
@@ -175,6 +178,41 @@ namespace Jobs.Tests
                 Exec("LinearFtg");
                 Assert.Contains("Total Linear Footage", shownFootage ?? "");
             });
+        }
+
+        /// <summary>The saved job's Shipment Date in edit mode: typed keys leave it; a day picked from its drop-down is asked about and Yes moves the processes to end on it.</summary>
+        [Fact]
+        public void TypedKeysLeaveTheShipmentDateAndADayPickedFromItsDropDownReschedulesTheJob()
+        {
+            RunShell(() =>
+            {
+                NewJob("Project");
+                jobs.PSJTree.Focus();
+                Exec("EditNode");
+                boxes.Clear();
+                var box = (DateTimePicker)jobs.SmartParts.Get<JobProperties>("JobProperties").ShipmentDateEditor.Controls[0];
+                DateTime ship = box.Value, day = ship.Date.AddDays(7);
+                foreach (Keys key in new[] { Keys.Right, Keys.Up }) Call(box, "OnKeyDown", new KeyEventArgs(key));
+                Assert.Equal(ship, box.Value);
+                Call(box, "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, box.Width - 3, 3, 0));
+                var month = (UltraMonthViewMulti)((ToolStripControlHost)((ToolStripDropDown)Field(box, "drop")).Items[0]).Control;
+                month.Refresh();
+                Rectangle cell = ((List<KeyValuePair<Rectangle, DateTime>>)Field(month, "cells")).Single(c => c.Value == day).Key;
+                Call(month, "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, cell.X + 2, cell.Y + 2, 0));
+                Application.DoEvents();
+                Assert.Single(boxes);
+                Assert.Equal(day, ((Job)jobs.PSJEntity).JobProcessCollection.Cast<JobProcess>().Max(p => p.EndDate).Date);
+            });
+        }
+
+        static void Call(Control control, string method, EventArgs e)
+        {
+            typeof(Control).GetMethod(method, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(control, new object[] { e });
+        }
+
+        static object Field(object o, string name)
+        {
+            return o.GetType().GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(o);
         }
 
         /// <summary>From the root: a new group (or project), project, site and job through the New commands; the job stays selected.</summary>

@@ -248,9 +248,10 @@ namespace Infragistics.Win.UltraWinEditors
         public void EndInit() { }
     }
 
+    // A date box over the calendar combo, whose drop-down shows days and whose KeyDown handlers come before its own keys.
     public class UltraDateTimeEditor : UltraControlBase
     {
-        readonly DateTimePicker box = new DateTimePicker { Format = DateTimePickerFormat.Short, ShowCheckBox = false, Value = DateTime.Today };
+        readonly UltraWinSchedule.UltraCalendarCombo box = new UltraWinSchedule.UltraCalendarCombo { Value = DateTime.Today };
         public UltraDateTimeEditor()
         {
             Host(box);
@@ -260,9 +261,10 @@ namespace Infragistics.Win.UltraWinEditors
         }
         public event EventHandler ValueChanged, AfterCloseUp;
         public event CancelEventHandler BeforeDropDown;
+        public new event KeyEventHandler KeyDown { add => box.KeyDown += value; remove => box.KeyDown -= value; }
         public Appearance Appearance { get; set; }
         public bool ReadOnly { get => !box.Enabled; set => box.Enabled = !value; }
-        public DateTime DateTime { get => box.Value; set => box.Value = value; }
+        public DateTime DateTime { get => (DateTime)box.Value; set => box.Value = value; }
         public DateTime MaxDate { get => box.MaxDate; set => box.MaxDate = value; }
         public DateTime MinDate { get => box.MinDate; set => box.MinDate = value; }
         public object Value { get => box.Value; set { if (value is DateTime d) box.Value = d; else if (value != null && !(value is DBNull)) box.Value = Convert.ToDateTime(value); } }

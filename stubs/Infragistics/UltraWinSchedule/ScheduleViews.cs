@@ -253,9 +253,10 @@ namespace Infragistics.Win.UltraWinSchedule
         public void EndInit() { }
     }
 
-    // The date drop-down over a DateTimePicker.
+    // The date drop-down over a DateTimePicker: its arrow or F4 drops a navigation calendar (Mono's shows no days) whose day in MinDate..MaxDate becomes Value; KeyDown handlers come before its own keys and stop them by Handled.
     public class UltraCalendarCombo : DateTimePicker, ISupportInitialize
     {
+        ToolStripDropDown drop;
         public UltraCalendarCombo() { Format = DateTimePickerFormat.Short; }
         public new object Value { get => base.Value; set { if (value is DateTime d) base.Value = d; } }
         public UltraCalendarInfo CalendarInfo { get; set; }
@@ -263,7 +264,37 @@ namespace Infragistics.Win.UltraWinSchedule
         public List<CalendarCombo.DateButton> DateButtons { get; } = new List<CalendarCombo.DateButton>();
         public int NonAutoSizeHeight { get; set; }
         public event EventHandler AfterCloseUp;
+        public new event KeyEventHandler KeyDown;
         protected override void OnCloseUp(EventArgs e) { base.OnCloseUp(e); AfterCloseUp?.Invoke(this, e); }
+        protected override void OnKeyDown(KeyEventArgs e)
+        {
+            KeyDown?.Invoke(this, e);
+            if (e.Handled) return;
+            if (e.KeyCode == Keys.F4) DropCalendar(); else base.OnKeyDown(e);
+        }
+        protected override void OnMouseDown(MouseEventArgs e)
+        {
+            if (e.Button == MouseButtons.Left && e.X >= ClientSize.Width - SystemInformation.VerticalScrollBarWidth - 2) DropCalendar(); else base.OnMouseDown(e);
+        }
+
+        void DropCalendar()
+        {
+            if (drop != null) return;
+            var month = new UltraMonthViewMulti { Size = new Size(Math.Max(Width, 180), 160), BorderStyle = UIElementBorderStyle.Solid };
+            month.CalendarInfo.ActiveDay = month.CalendarInfo.GetDay(base.Value);
+            month.VisibleMonths[0] = new VisibleMonth(new Month(base.Value.Month, base.Value.Year));
+            var shown = drop = new ToolStripDropDown { Padding = Padding.Empty };
+            month.Click += (s, e) =>
+            {
+                var d = month.CalendarInfo.ActiveDay.Date.Add(base.Value.TimeOfDay);
+                if (d >= MinDate && d <= MaxDate) { base.Value = d; shown.Close(); } else month.CalendarInfo.ActiveDay = month.CalendarInfo.GetDay(base.Value);
+            };
+            drop.Items.Add(new ToolStripControlHost(month) { AutoSize = false, Size = month.Size });
+            // CloseUp comes after the click that closed it, so that a question asked then doesn't run inside the calendar's mouse-down.
+            drop.Closed += (s, e) => { drop = null; BeginInvoke(new Action(() => { Focus(); OnCloseUp(EventArgs.Empty); })); };
+            OnDropDown(EventArgs.Empty);
+            drop.Show(this, 0, Height);
+        }
         public void BeginInit() { }
         public void EndInit() { }
     }
