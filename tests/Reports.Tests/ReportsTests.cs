@@ -272,6 +272,23 @@ namespace Reports.Tests
             Assert.Equal(new[] { "2" }, Column(shipping[1], "Quantity"));
         }
 
+        /// <summary>The Job tab's dates take typed keys; an arrow or a year typed that would take To before From leaves it as it was.</summary>
+        [Fact]
+        public void A_typed_job_date_before_the_from_date_is_refused()
+        {
+            const BindingFlags any = BindingFlags.NonPublic | BindingFlags.Instance;
+            var view = (JobReportsSelector)typeof(ReportsView).GetField("jobReportsSelector", any).GetValue(reports.SmartParts.Get<ReportsView>("ReportsView"));
+            typeof(JobReportsSelector).GetMethod("OnLoad", any).Invoke(view, new object[] { EventArgs.Empty });
+            var to = (DateTimePicker)((Control)typeof(JobReportsSelector).GetField("dtpToDate", any).GetValue(view)).Controls[0];
+            DateTime was = to.Value;
+            foreach (Keys key in new[] { Keys.Right, Keys.Right })
+                typeof(Control).GetMethod("OnKeyDown", any).Invoke(to, new object[] { new KeyEventArgs(key) });
+            foreach (char digit in "2025")
+                typeof(Control).GetMethod("OnKeyPress", any).Invoke(to, new object[] { new KeyPressEventArgs(digit) });
+            typeof(Control).GetMethod("OnKeyDown", any).Invoke(to, new object[] { new KeyEventArgs(Keys.Down) });
+            Assert.Equal(was, to.Value);
+        }
+
         [Fact]
         public void Inventory_reports_show_the_stock_of_the_locations()
         {

@@ -270,8 +270,10 @@ namespace Infragistics.Win.UltraWinSchedule
         {
             KeyDown?.Invoke(this, e);
             if (e.Handled) return;
-            if (e.KeyCode == Keys.F4) DropCalendar(); else base.OnKeyDown(e);
+            // A key that would take the date past MinDate or MaxDate leaves it as it was (Mono's picker throws).
+            if (e.KeyCode == Keys.F4) DropCalendar(); else try { base.OnKeyDown(e); } catch (ArgumentOutOfRangeException) { }
         }
+        protected override void OnKeyPress(KeyPressEventArgs e) { try { base.OnKeyPress(e); } catch (ArgumentOutOfRangeException) { } }
         protected override void OnMouseDown(MouseEventArgs e)
         {
             if (e.Button == MouseButtons.Left && e.X >= ClientSize.Width - SystemInformation.VerticalScrollBarWidth - 2) DropCalendar(); else base.OnMouseDown(e);
@@ -291,7 +293,13 @@ namespace Infragistics.Win.UltraWinSchedule
             };
             drop.Items.Add(new ToolStripControlHost(month) { AutoSize = false, Size = month.Size });
             // CloseUp comes after the click that closed it, so that a question asked then doesn't run inside the calendar's mouse-down.
-            drop.Closed += (s, e) => { drop = null; BeginInvoke(new Action(() => { Focus(); OnCloseUp(EventArgs.Empty); })); };
+            // Mono's drop-down keeps the keyboard after Close until the next click elsewhere; it lets go of it here.
+            drop.Closed += (s, e) =>
+            {
+                drop = null;
+                typeof(ToolStrip).GetProperty("KeyboardActive", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)?.SetValue(shown, false);
+                BeginInvoke(new Action(() => { Focus(); OnCloseUp(EventArgs.Empty); }));
+            };
             OnDropDown(EventArgs.Empty);
             drop.Show(this, 0, Height);
         }
