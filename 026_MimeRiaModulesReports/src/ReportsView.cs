@@ -17,7 +17,7 @@ namespace MimeRia.Modules.Reports
 	/// Form view for selecting, viewing and printing reports.
 	/// </summary>
 	[SmartPart]
-    public partial class ReportsView : Form, IReportsView
+    public partial class ReportsView : MimeRia.Infrastructure.Library.UI.bribeLioViewBase, IReportsView
     {
         /// <summary>
         /// The presenter associated with this view.

@@ -289,6 +289,23 @@ namespace Reports.Tests
             Assert.Equal(was, to.Value);
         }
 
+        /// <summary>
+        /// The fixed-size dialog holds its scaled controls: View, Print and Close lie within the client area that its size limits
+        /// let the window manager give it, and the Job tab's To date within each of its containers up to its tab page.
+        /// </summary>
+        [Fact]
+        public void The_fixed_size_dialog_holds_its_buttons_and_the_job_dates()
+        {
+            const BindingFlags any = BindingFlags.NonPublic | BindingFlags.Instance;
+            var dialog = reports.SmartParts.Get<ReportsView>("ReportsView");
+            var client = new System.Drawing.Rectangle(System.Drawing.Point.Empty, dialog.MaximumSize - (dialog.Size - dialog.ClientSize));
+            foreach (string button in new[] { "btnViewReports", "btnPrintReports", "btnClose" })
+                Assert.True(client.Contains(((Control)typeof(ReportsView).GetField(button, any).GetValue(dialog)).Bounds), button);
+            var selector = (Control)typeof(ReportsView).GetField("jobReportsSelector", any).GetValue(dialog);
+            for (var c = (Control)typeof(JobReportsSelector).GetField("dtpToDate", any).GetValue(selector); c != selector.Parent; c = c.Parent)
+                Assert.True(c.Parent.ClientRectangle.Contains(c.Bounds), c.Name);
+        }
+
         [Fact]
         public void Inventory_reports_show_the_stock_of_the_locations()
         {

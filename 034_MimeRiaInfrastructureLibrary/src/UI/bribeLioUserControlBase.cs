@@ -1,3 +1,4 @@
+using System.Drawing;
 using System.Windows.Forms;
 using Microsoft.Practices.CompositeUI;
 using MimeRia.Infrastructure.Interface;
@@ -9,5 +10,14 @@ namespace MimeRia.Infrastructure.Library.UI
     {
         [ServiceDependency]
         public bribeLioWorkItem bribeLioWorkItem { get; set; }
+
+        /// <summary>
+        /// A view placed by its parent's designer is scaled in size too when the parent scales, as .NET does: Mono moves it
+        /// and leaves it at the designer's size, cutting off its own scaled controls.
+        /// </summary>
+        protected override void ScaleControl(SizeF factor, BoundsSpecified specified)
+        {
+            base.ScaleControl(factor, specified == BoundsSpecified.Location ? BoundsSpecified.All : specified);
+        }
     }
 }
