@@ -1,11 +1,11 @@
 #!/usr/bin/env bash
-# Installs what is missing (Mono, Xvfb, and xdg-open with xchm, which open Help Topics' .chm file),
+# Installs what is missing (Mono, Xvfb, openbox, and xdg-open with xchm, which open Help Topics' .chm file),
 # builds the solution and runs every test project under Mono.
 set -uo pipefail
 cd "$(dirname "$0")"
-if ! command -v mono >/dev/null || ! command -v xvfb-run >/dev/null || ! command -v xdg-open >/dev/null || ! command -v xchm >/dev/null; then
+if ! command -v mono >/dev/null || ! command -v xvfb-run >/dev/null || ! command -v openbox >/dev/null || ! command -v xdg-open >/dev/null || ! command -v xchm >/dev/null; then
   export DEBIAN_FRONTEND=noninteractive
-  apt-get update -qq && apt-get install -y -qq mono-complete xvfb xauth xdg-utils xchm >/dev/null || exit 1
+  apt-get update -qq && apt-get install -y -qq mono-complete xvfb xauth openbox xdg-utils xchm >/dev/null || exit 1
 fi
 export MONO_IOMAP=all
 dotnet build MimeRia.sln -nologo -v q || exit 1
@@ -20,8 +20,8 @@ for t in LabelTests.CreateTextLabel LabelTests.CreateMarkLabel SawFontTests.Test
   filter="$filter${filter:+&}FullyQualifiedName!=MimeRia.Infrastructure.CutServices.$t"
 done
 # The test assemblies run side by side on one X server; -noreset keeps it from resetting, and refusing
-# connections meanwhile, whenever its last client leaves.
-xvfb-run -a -s '-screen 0 1280x1024x24 -noreset' dotnet test MimeRia.sln --no-build -nologo --filter "$filter" 2>&1 | tee "$log"
+# connections meanwhile, whenever its last client leaves. A window manager runs on it, as on a desktop.
+xvfb-run -a -s '-screen 0 1280x1024x24 -noreset' bash -c 'openbox >/dev/null 2>&1 & sleep 1; exec dotnet test MimeRia.sln --no-build -nologo --filter "$0"' "$filter" 2>&1 | tee "$log"
 status=${PIPESTATUS[0]}
 passed=$(grep -oE 'Passed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')
 failed=$(grep -oE 'Failed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')

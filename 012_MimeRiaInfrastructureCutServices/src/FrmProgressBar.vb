@@ -35,14 +35,6 @@ Public Class FrmProgressBar
         lblMessage.Text = message
     End Sub
 
-    Public Sub CloseForm()
-        If Me.InvokeRequired Then
-            Me.BeginInvoke(New MethodInvoker(AddressOf CloseForm))
-        Else
-            Me.Close()
-        End If
-    End Sub
-
     Protected Overrides Sub OnShown(ByVal e As EventArgs)
         MyBase.OnShown(e)
         setState(FORM_LOADED)
@@ -111,10 +103,6 @@ Public Class ProgressBarPresenter
     Protected Overrides Sub loadViewFromModel()
         Dim args() As Object = CType(pDataModel, Object())
         Form().UpdateProgress(CDbl(args(0)), CStr(args(1)))
-    End Sub
-
-    Public Overrides Sub Close()
-        Form().CloseForm()
     End Sub
 
     Protected Overrides Sub saveToModel()

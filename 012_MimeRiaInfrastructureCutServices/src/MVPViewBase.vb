@@ -28,7 +28,18 @@ Public Class MVPViewBase
         MyBase.Show()
     End Sub
 
+    ''' <summary>
+    ''' Closes the view on its own thread, from whatever thread calls. A modal view ends its ShowDialog through
+    ''' DialogResult, as Close does for one: under a window manager Mono ignores a Close that comes while another
+    ''' modal window is still the active one, as it is right after this view is shown.
+    ''' </summary>
     Private Sub CloseView() Implements IMVPView.Close
-        MyBase.Close()
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New MethodInvoker(AddressOf CloseView))
+        ElseIf Me.Modal Then
+            Me.DialogResult = DialogResult.Cancel
+        Else
+            MyBase.Close()
+        End If
     End Sub
 End Class

@@ -102,8 +102,8 @@ namespace CutOptimizer.Tests
         static int next = 0;
         readonly Dictionary<int, PSJData> made = new Dictionary<int, PSJData>();
 
-        /// <summary>A Cut Only job of three LVL pieces (40", 80", 120") under a new project and site, made, imported (unless not asked) and opened through 023's job service as the Jobs module does; 20 boards of 16' in stock.</summary>
-        int NewJob(bool imported = true)
+        /// <summary>A Cut Only job of three LVL pieces (40", 80", 120", the last of another product if asked) under a new project and site, made, imported (unless not asked) and opened through 023's job service as the Jobs module does; 20 boards of 16' in stock.</summary>
+        int NewJob(bool imported = true, int lastProduct = 1074, string lastDescription = "Microllam LVL")
         {
             IJobDataService jobs = work.Services.Get<IJobDataService>();
             IWorkflowService workflow = work.Services.Get<IWorkflowService>();
@@ -122,7 +122,7 @@ namespace CutOptimizer.Tests
             var doc = new System.Xml.XmlDataDocument();
             doc.LoadXml("<materialList><materialListHeader><projectInformation>Plan</projectInformation><planLevel>First Floor</planLevel></materialListHeader>"
                 + string.Concat(new[] { 1, 2, 3 }.Select(i => "<materialListDetail><plotLabel>P" + i + "</plotLabel><panelID>P1</panelID><bundleID>1</bundleID><productQuantity>1</productQuantity><archicadID>" + i
-                + "</archicadID><productDetail><productID>1074</productID><productDescription>Microllam LVL</productDescription><isCuttable>true</isCuttable><isBlocking>false</isBlocking></productDetail>"
+                + "</archicadID><productDetail><productID>" + (i < 3 ? 1074 : lastProduct) + "</productID><productDescription>" + (i < 3 ? "Microllam LVL" : lastDescription) + "</productDescription><isCuttable>true</isCuttable><isBlocking>false</isBlocking></productDetail>"
                 + "<lengthDetail><unitOfMeasurement>millimeter</unitOfMeasurement><lengthDescription>" + 40 * i + "&quot;</lengthDescription><decimalLength>" + 1016 * i + "</decimalLength></lengthDetail></materialListDetail>")) + "</materialList>");
             Assert.True(!imported || jobs.Import(new List<ProcessEntity>(), jobs.GetJob(job), doc, out JobImportResult result).Result);
             Job opened = jobs.GetJob(job);
@@ -224,6 +224,42 @@ namespace CutOptimizer.Tests
             detail.OptimizeBatch();
             timer.Stop();
             return shown;
+        }
+
+        /// <summary>
+        /// On a desktop, where a window manager shows each window a moment after the program asks (the test run starts one): Optimize on
+        /// a batch of two products shows the scenarios dialog with a scenario for each, Create New Scenario there adds one, and Commit
+        /// writes the batch. Each progress window that a worker thread closes right after it is shown closes; a watchdog closes any
+        /// that stays open, and the test fails then.
+        /// </summary>
+        [Fact]
+        public void OptimiseOnADesktopClosesEachProgressWindow()
+        {
+            var dm = new DataManager(Config.Dsn);
+            TJProductItem stock = dm.NewTJProductItem();
+            stock.ProductID = 1011; stock.InStock = 20; stock.Allocated = 0; stock.Length = 192; stock.UnitOfMeasureID = "inch"; stock.Location = "Infeed";
+            dm.CommitAll();
+            NewBatchWith(NewJob(lastProduct: 1011, lastDescription: "TJI Joist"));
+            bool stuck = false;
+            int scenarios = 0, afterNew = 0;
+            using (new System.Threading.Timer(_ =>
+            {
+                stuck = true;
+                foreach (Form f in Application.OpenForms.OfType<MimeRia.Infrastructure.CutServices.MVPViewBase>().ToList())
+                    f.BeginInvoke(new MethodInvoker(() => f.DialogResult = DialogResult.Cancel));
+            }, null, 60000, 5000))
+                Assert.True(Optimise("BtnCommit", () =>
+                {
+                    var dialog = Application.OpenForms.OfType<CutOptimizationScenariosView>().First();
+                    Func<int> count = () => ((CutOptimizationScenariosViewPresenter)typeof(CutOptimizationScenariosView).GetField("_presenter", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(dialog)).Scenarios.Count;
+                    scenarios = count();
+                    ((Button)dialog.Controls.Find("BtnCreateNewScenario", true)[0]).PerformClick();
+                    afterNew = count();
+                }));
+            Assert.False(stuck);
+            Assert.Equal(2, scenarios);
+            Assert.Equal(3, afterNew);
+            Assert.Equal(BatchStatus.Optimized, service.GetBatch(int.Parse(nav.SelectedBatchID)).BatchStatus.SelectedItem);
         }
 
         /// <summary>A new job batched, optimised and committed; the batch that the batch list then selects.</summary>
