@@ -20,9 +20,12 @@ for t in LabelTests.CreateTextLabel LabelTests.CreateMarkLabel SawFontTests.Test
   filter="$filter${filter:+&}FullyQualifiedName!=MimeRia.Infrastructure.CutServices.$t"
 done
 # The test assemblies run side by side on one X server; -noreset keeps it from resetting, and refusing
-# connections meanwhile, whenever its last client leaves. A window manager runs on it, as on a desktop.
-xvfb-run -a -s '-screen 0 1280x1024x24 -noreset' bash -c 'openbox >/dev/null 2>&1 & sleep 1; exec dotnet test MimeRia.sln --no-build -nologo --filter "$0"' "$filter" 2>&1 | tee "$log"
+# connections meanwhile, whenever its last client leaves.
+xvfb-run -a -s '-screen 0 1280x1024x24 -noreset' dotnet test MimeRia.sln --no-build -nologo --filter "$filter&Category!=Desktop" 2>&1 | tee "$log"
 status=${PIPESTATUS[0]}
+# The Desktop tests run after them on an X server of their own with a window manager, as on a desktop.
+xvfb-run -a -s '-screen 0 1280x1024x24 -noreset' bash -c 'openbox >/dev/null 2>&1 & sleep 1; exec dotnet test tests/CutOptimizer.Tests --no-build -nologo --filter Category=Desktop' 2>&1 | tee -a "$log"
+[ "${PIPESTATUS[0]}" -eq 0 ] || status=1
 passed=$(grep -oE 'Passed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')
 failed=$(grep -oE 'Failed: +[0-9]+' "$log" | awk '{s+=$2} END {print s+0}')
 echo "tests: $passed passed, $failed failed"

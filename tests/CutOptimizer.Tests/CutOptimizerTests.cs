@@ -227,12 +227,12 @@ namespace CutOptimizer.Tests
         }
 
         /// <summary>
-        /// On a desktop, where a window manager shows each window a moment after the program asks (the test run starts one): Optimize on
-        /// a batch of two products shows the scenarios dialog with a scenario for each, Create New Scenario there adds one, and Commit
-        /// writes the batch. Each progress window that a worker thread closes right after it is shown closes; a watchdog closes any
-        /// that stays open, and the test fails then.
+        /// On a desktop, where a window manager shows each window a moment after the program asks (build-and-test runs the Desktop
+        /// tests with one): Optimize on a batch of two products shows the scenarios dialog with a scenario for each, Create New
+        /// Scenario there adds one, and Commit writes the batch. Each progress window that a worker thread closes right after it is
+        /// shown closes; a watchdog closes any that stays open, and the test fails then.
         /// </summary>
-        [Fact]
+        [Fact, Trait("Category", "Desktop")]
         public void OptimiseOnADesktopClosesEachProgressWindow()
         {
             var dm = new DataManager(Config.Dsn);
