@@ -89,15 +89,14 @@ namespace Infragistics.Win.UltraWinEditors
                     var host = new ToolStripControlHost(d.Control) { AutoSize = false, Size = d.Control.Size };
                     var shown = drop = new ToolStripDropDown { Padding = Padding.Empty };
                     drop.Items.Add(host);
-                    // Once closed, the drop-down gives the program's control back, hidden, to where its form placed it, lets go of the keyboard,
-                    // which Mono's keeps until the next click elsewhere, and is disposed.
+                    // Once closed, the drop-down gives the program's control back, hidden, to where its form placed it, lets go of the keyboard
+                    // and is disposed.
                     drop.Closed += (s2, e2) =>
                     {
                         shown.Items.Remove(host);
                         d.Control.Visible = false;
                         home?.Controls.Add(d.Control);
-                        typeof(ToolStrip).GetProperty("KeyboardActive", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)?.SetValue(shown, false);
-                        shown.BeginInvoke(new Action(shown.Dispose));
+                        DropDownHelper.Release(shown);
                     };
                     drop.Show(this, 0, Height);
                 }

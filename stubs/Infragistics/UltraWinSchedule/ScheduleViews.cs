@@ -293,13 +293,12 @@ namespace Infragistics.Win.UltraWinSchedule
             };
             drop.Items.Add(new ToolStripControlHost(month) { AutoSize = false, Size = month.Size });
             // CloseUp comes after the click that closed it, so that a question asked then doesn't run inside the calendar's mouse-down.
-            // Mono's drop-down keeps the keyboard after Close until the next click elsewhere; it lets go of it here.
-            // The closed drop-down and its calendar are disposed, so that no double buffer of theirs is left to a finalizer at exit.
+            // The closed drop-down lets go of the keyboard and is disposed with its calendar.
             drop.Closed += (s, e) =>
             {
                 drop = null;
-                typeof(ToolStrip).GetProperty("KeyboardActive", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)?.SetValue(shown, false);
-                BeginInvoke(new Action(() => { shown.Dispose(); Focus(); OnCloseUp(EventArgs.Empty); }));
+                DropDownHelper.Release(shown);
+                BeginInvoke(new Action(() => { Focus(); OnCloseUp(EventArgs.Empty); }));
             };
             OnDropDown(EventArgs.Empty);
             drop.Show(this, 0, Height);
