@@ -245,14 +245,27 @@ namespace Infragistics.Win.UltraWinEditors
         void Fill()
         {
             Controls.Clear();
-            int y = 2;
             foreach (ValueListItem it in list.ValueListItems)
             {
-                var r = new RadioButton { Text = it.DisplayText, AutoSize = true, Location = new Point(2 + ItemSpacingHorizontal, y), Checked = Controls.Count == index };
+                var r = new RadioButton { Text = it.DisplayText, AutoSize = true, Checked = Controls.Count == index };
                 int n = Controls.Count;
                 r.CheckedChanged += (s, e) => { if (r.Checked) CheckedIndex = n; };
                 Controls.Add(r);
-                y += r.PreferredSize.Height + ItemSpacingVertical;
+            }
+        }
+
+        // Items stand one under the other while they fit the set's height, and go on in a next column beside them when they don't.
+        protected override void OnLayout(LayoutEventArgs e)
+        {
+            base.OnLayout(e);
+            int x = 2 + ItemSpacingHorizontal, y = 2, w = 0;
+            foreach (Control r in Controls)
+            {
+                int h = r.PreferredSize.Height;
+                if (y > 2 && y + h > ClientSize.Height) { x += w + 6 + ItemSpacingHorizontal; y = 2; w = 0; }
+                r.Location = new Point(x, y);
+                w = Math.Max(w, r.Width);
+                y += h + ItemSpacingVertical;
             }
         }
         public void BeginInit() { }
