@@ -99,6 +99,9 @@ namespace Infragistics.Win.UltraWinEditors
                         DropDownHelper.Release(shown);
                     };
                     drop.Show(this, 0, Height);
+                    // Under Mono the control is scaled to the dialog's font only once shown, and its children come out larger still:
+                    // host and control take the size that reaches the farthest right and bottom edge of its visible children.
+                    host.Size = d.Control.Size = Reach(d.Control, d.Control, d.Control.ClientSize) + (d.Control.Size - d.Control.ClientSize);
                 }
                 else EditorButtonClick?.Invoke(this, new EditorButtonEventArgs(b, this));
             };
@@ -108,6 +111,18 @@ namespace Infragistics.Win.UltraWinEditors
         }
 
         public void CloseEditorButtonDropDowns() { drop?.Close(); drop = null; }
+
+        // The farthest right and bottom edge, in top's client area, that c's visible children reach, their parents' borders included.
+        static Size Reach(Control top, Control c, Size z)
+        {
+            foreach (Control k in c.Controls)
+                if (k.Visible)
+                {
+                    var p = top.PointToClient(c.PointToScreen(new Point(k.Right, k.Bottom))) + (c == top ? Size.Empty : c.Size - c.ClientSize);
+                    z = Reach(top, k, new Size(Math.Max(z.Width, p.X), Math.Max(z.Height, p.Y)));
+                }
+            return z;
+        }
     }
 
     public class UltraNumericEditor : UltraControlBase
