@@ -19,10 +19,14 @@ for t in LabelTests.CreateTextLabel LabelTests.CreateMarkLabel SawFontTests.Test
          SmartMoveLabelStrategyTest.PlaceOverlappingLabelsMoveLeft ProdOrderBuilderTest.TestGetInvProductCollectionCuttable; do
   filter="$filter${filter:+&}FullyQualifiedName!=MimeRia.Infrastructure.CutServices.$t"
 done
-# The test assemblies run side by side on one X server; -noreset keeps it from resetting, and refusing
-# connections meanwhile, whenever its last client leaves.
-xvfb-run -a -s '-screen 0 1280x1024x24 -noreset' dotnet test MimeRia.sln --no-build -nologo --filter "$filter&Category!=Desktop" 2>&1 | tee "$log"
-status=${PIPESTATUS[0]}
+# The test assemblies run side by side, each on an X server of its own (displays 100 on), as a program runs on a desktop
+# of its own: Mono's pointer query (Control.MousePosition) holds the server while it walks the windows under the pointer,
+# and walks for ever once one of them goes with another client's ending process, so that on one shared server every
+# assembly's windows hung. -noreset keeps a server from resetting, and refusing connections meanwhile, whenever its last
+# client leaves.
+export filter
+ls tests/*/*.*proj | awk '{print 99 + NR, $0}' | xargs -P 8 -L 1 bash -c 'exec xvfb-run -n "$0" -s "-screen 0 1280x1024x24 -noreset" dotnet test "$1" --no-build -nologo --filter "$filter&Category!=Desktop"' 2>&1 | tee "$log"
+status=${PIPESTATUS[2]}
 # The Desktop tests run after them on an X server of their own with a window manager, as on a desktop.
 xvfb-run -a -s '-screen 0 1280x1024x24 -noreset' bash -c 'openbox >/dev/null 2>&1 & sleep 1; exec dotnet test tests/CutOptimizer.Tests --no-build -nologo --filter Category=Desktop' 2>&1 | tee -a "$log"
 [ "${PIPESTATUS[0]}" -eq 0 ] || status=1
