@@ -48,12 +48,15 @@ namespace MimeRia.Modules.Jobs.Adapters
             if (reader != null)
             {
                 string line = string.Empty;
-                // The read loop is do-while, so the first line is parsed even when the file is
-                // empty. ReadLine then returns null, and Split on null throws.
+                // The read loop is do-while, so the first pass runs even when the file is
+                // empty. ReadLine then returns null, and that line is skipped.
                 do
                 {
                     line = reader.ReadLine();
-                    PopulatePMDObject(line);
+                    if (line != null)
+                    {
+                        PopulatePMDObject(line);
+                    }
 
                 } while (reader.Peek() != -1);
                 reader.Close();
