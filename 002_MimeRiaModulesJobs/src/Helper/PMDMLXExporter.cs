@@ -196,8 +196,8 @@ namespace MimeRia.Modules.Jobs.Helper
             string IsTJProduct = EntityHelper.IsTJProduct(item.XpertID);
 
             // These checks compare "False" and "True", while the importer sets "FALSE" and "TRUE".
-            // Matching is case-sensitive.
-            if (!string.IsNullOrEmpty(IsTJProduct) && item.IsCuttable == "False")
+            // Matching ignores case.
+            if (!string.IsNullOrEmpty(IsTJProduct) && string.Equals(item.IsCuttable, "False", StringComparison.OrdinalIgnoreCase))
             {
                 item.XpertID = Convert.ToString(Convert.ToInt32(item.XpertID) + 10000);
             }
@@ -208,7 +208,7 @@ namespace MimeRia.Modules.Jobs.Helper
 
             // The 10000 offset is applied again for cuttable items. This reverses the shift made
             // on import.
-            item.XpertID = item.IsCuttable == "True" ? Convert.ToString(Convert.ToInt32(item.XpertID) + 10000) : item.XpertID;
+            item.XpertID = string.Equals(item.IsCuttable, "True", StringComparison.OrdinalIgnoreCase) ? Convert.ToString(Convert.ToInt32(item.XpertID) + 10000) : item.XpertID;
             line = GenerateLine(columns, item);
             // The trailing separator is trimmed here. MLX lines use commas because the setting has
             // few columns.
@@ -285,15 +285,15 @@ namespace MimeRia.Modules.Jobs.Helper
             {
                 object value = bribeLioReflectionHelper.GetPropertyValue(item, columns[i]);
                 // With more than five columns values are joined by pipes, otherwise by commas. A
-                // null value goes to the comma branch and throws there.
-                if (value != null && columns.Length > 5)
+                // null value is written as empty.
+                if (columns.Length > 5)
                 {
-                    line = line + value.ToString() + "|";
+                    line = line + Convert.ToString(value) + "|";
 
                 }
                 else
                 {
-                    line = line + value.ToString() + ",";
+                    line = line + Convert.ToString(value) + ",";
                 }
             }
             return line;

@@ -161,8 +161,8 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities
       }
 
       /// <summary>
-      /// Compares the string forms of both sides, so 5 and "5" match; a null property value or a
-      /// null argument throws.
+      /// Compares the string forms of both sides, so 5 and "5" match; a null property value compares
+      /// as an empty string, and a null argument throws.
       /// </summary>
       public IList FindBy(string propertyName, object propertyValue)
       {
@@ -170,7 +170,7 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities
 
          foreach(T obj in this)
          {
-            if(bribeLioReflectionHelper.GetPropertyValue(obj, propertyName.Trim()).ToString() == propertyValue.ToString())
+            if(Convert.ToString(bribeLioReflectionHelper.GetPropertyValue(obj, propertyName.Trim())) == propertyValue.ToString())
                subSet.Add(obj);
          }
 
