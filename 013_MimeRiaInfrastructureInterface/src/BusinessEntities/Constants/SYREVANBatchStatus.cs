@@ -48,8 +48,11 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities.Constants
 
       public override bool Equals(Object obj)
       {
-         // Compares descriptions; a null argument or a non-SYREVANBatchStatus object throws.
-         return this.SelectedItem.Description == (obj as SYREVANBatchStatus).SelectedItem.Description ? true : false;
+         // Compares descriptions; a null argument or a non-SYREVANBatchStatus object returns false.
+         SYREVANBatchStatus other = obj as SYREVANBatchStatus;
+         if (ReferenceEquals(other, null))
+            return false;
+         return this.SelectedItem.Description == other.SelectedItem.Description ? true : false;
       }
 
       public Names EnumName(string @string)
