@@ -177,11 +177,11 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities.Helper
             {
                 if (ExportImport)
                 {
-                    // If the value contains "-" anywhere, only its first character is dropped.
+                    // If the value contains "-" anywhere, the part up to and including the first "-" is dropped.
                     // Example: "-ABC" gives "ABC".
                     if (Ds.Tables[0].Rows[0].ItemArray[1].ToString().IndexOf("-") > -1)
                     {
-                        return Ds.Tables[0].Rows[0].ItemArray[1].ToString().Substring(1);
+                        return Ds.Tables[0].Rows[0].ItemArray[1].ToString().Substring(Ds.Tables[0].Rows[0].ItemArray[1].ToString().IndexOf("-") + 1);
                     }
                     else
                     {
