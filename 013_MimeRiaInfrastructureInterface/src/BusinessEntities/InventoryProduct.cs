@@ -207,6 +207,8 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities
             returnObject.OrigProductQty = this.OrigProductQty;
             returnObject.IsModified = this.IsModified;
             returnObject.version = this.version;
+            returnObject.OrderTo = this.OrderTo;
+            returnObject.IsNewProduct = this.IsNewProduct;
 
            
 

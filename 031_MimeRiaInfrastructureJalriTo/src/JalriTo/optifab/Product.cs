@@ -145,7 +145,7 @@ namespace JalriTo
 		}
 
 		/// <summary>
-		/// A field-by-field copy. OrderTo is not copied, so the clone's OrderTo is always 0.
+		/// A field-by-field copy.
 		/// </summary>
 		public Product Clone()
 		{
@@ -168,6 +168,7 @@ namespace JalriTo
 			prod.Allocated = Allocated;
 			prod.OrigProductQty = OrigProductQty;
 			prod.IsModified = IsModified;
+			prod.OrderTo = OrderTo;
 
 			return prod;
 		}
