@@ -199,13 +199,13 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities
         #endregion
         #region Overrides
         /// <summary>
-        /// Two jobs are equal when their JobID matches. A non-Job argument throws
-        /// InvalidCastException, and null throws NullReferenceException.
+        /// Two jobs are equal when their JobID matches. A non-Job argument or null
+        /// returns false.
         /// </summary>
         public override bool Equals(object obj)
         {
-            Job temp = (Job)obj;
-            return this.JobID == temp.JobID;
+            Job temp = obj as Job;
+            return temp != null && this.JobID == temp.JobID;
         }
 
         public override int GetHashCode()
