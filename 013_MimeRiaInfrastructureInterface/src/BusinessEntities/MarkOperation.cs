@@ -85,9 +85,13 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities
     public class MarkoperationCollection: bribeLioCollectionBase<Markoperation>
     {
         /// <summary>
-        /// Hides the base event with a new declaration. Code that raises the base event will not
-        /// reach handlers attached through this one.
+        /// Overrides the base event and forwards handlers to it, so code that raises the base event
+        /// reaches handlers attached through this one.
         /// </summary>
-        public override event EntityChangedHandler EntityChanged;
+        public override event EntityChangedHandler EntityChanged
+        {
+            add { base.EntityChanged += value; }
+            remove { base.EntityChanged -= value; }
+        }
     }
 }
