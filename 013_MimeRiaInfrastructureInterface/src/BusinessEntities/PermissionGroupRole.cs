@@ -131,9 +131,8 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities
         public static JalriTo.Role GetRole(string roleId)
         {
             EntityHelper.GetDataManager().QueryCriteria.Clear();
-            // The filter uses the RoleID column of the assignment join path, not a column on Role
-            // itself.
-            EntityHelper.GetDataManager().QueryCriteria.And(JalriTo.JoinPath.PermissionGroupRoleAssignment.Columns.RoleID, roleId);
+            // The filter uses the RoleID column on Role itself.
+            EntityHelper.GetDataManager().QueryCriteria.And(JalriTo.JoinPath.Role.Columns.RoleID, roleId);
             return EntityHelper.GetDataManager().GetRole();
         }
 

@@ -109,7 +109,7 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities
         public static MimeRia.Infrastructure.JalriTo.Role GetRole(string roleId)
         {
             EntityHelper.GetDataManager().QueryCriteria.Clear();
-            EntityHelper.GetDataManager().QueryCriteria.And(MimeRia.Infrastructure.JalriTo.JoinPath.UserRoleAssignment.Columns.RoleID, roleId);
+            EntityHelper.GetDataManager().QueryCriteria.And(MimeRia.Infrastructure.JalriTo.JoinPath.Role.Columns.RoleID, roleId);
             return EntityHelper.GetDataManager().GetRole();
         }
         /// <summary>
