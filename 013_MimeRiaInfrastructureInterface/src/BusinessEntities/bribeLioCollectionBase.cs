@@ -26,9 +26,10 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities
       private DataTable dataTable = null;
       private ArrayList columnList = null;
       /// <summary>
-      /// Maps each row's hash code to the entity it was built from, so an edited row can be traced
+      /// Maps each row to the entity it was built from, so an edited row can be traced
       /// back.
       /// </summary>
+      [NonSerialized]
       private Hashtable objectHashMap = new Hashtable();
       /// <summary>
       /// Grows on every row change and is never cleared here, so one entity can appear more than
@@ -107,6 +108,8 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities
          // Hooked before the rows are added, so filling the table raises RowChanged too; those
          // early events find no entity, because each row is mapped only after it is added.
          dataTable.RowChanged += new DataRowChangeEventHandler(dataTable_RowChanged);
+         if(objectHashMap == null)
+            objectHashMap = new Hashtable();
          PopulateData();
          // Cleared so a later call without columns falls back to all properties not marked
          // IgnoreColumn.
@@ -211,8 +214,8 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities
       #region Private methods
       private void dataTable_RowChanged(object sender, DataRowChangeEventArgs e)
       {
-         // Finds the entity through the row hash code recorded when the row was created.
-         T changedEntity = GetObject(e.Row.GetHashCode());
+         // Finds the entity through the row recorded when the row was created.
+         T changedEntity = objectHashMap.ContainsKey(e.Row) ? (T)objectHashMap[e.Row] : default(T);
          if(changedEntity != null)
          {
             UpdateEntity(changedEntity, e.Row);
@@ -280,34 +283,28 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities
       }
 
       /// <summary>
-      /// Any failure here is swallowed, so a bad property or a duplicate hash key silently drops
-      /// that row or its mapping.
+      /// Any failure here is passed on to the caller.
       /// </summary>
       private void CreateDataRow(Object obj)
       {
-         try
+         DataRow rowToInsert = dataTable.NewRow();
+
+         foreach(PropertyInfo objProperty in typeof(T).GetProperties())
          {
-            DataRow rowToInsert = dataTable.NewRow();
+            // Nested entity properties are left out, matching CreateColumns.
+            if(objProperty.PropertyType.IsSubclassOf(typeof(bribeLioBusinessEntityBase)))
+               continue;
 
-            foreach(PropertyInfo objProperty in typeof(T).GetProperties())
-            {
-               // Nested entity properties are left out, matching CreateColumns.
-               if(objProperty.PropertyType.IsSubclassOf(typeof(bribeLioBusinessEntityBase)))
-                  continue;
+            // Must pick the same properties as CreateColumns, or setting a cell with no column
+            // throws.
+            if(columnList != null && columnList.Contains(objProperty.Name)
+               || columnList == null && !bribeLioReflectionHelper.IsAttributeAvailable(objProperty, typeof(IgnoreColumn)))
+               rowToInsert[objProperty.Name] = objProperty.GetValue(obj, null) ?? DBNull.Value;
 
-               // Must pick the same properties as CreateColumns, or setting a cell with no column
-               // throws.
-               if(columnList != null && columnList.Contains(objProperty.Name)
-                  || columnList == null && !bribeLioReflectionHelper.IsAttributeAvailable(objProperty, typeof(IgnoreColumn)))
-                  rowToInsert[objProperty.Name] = objProperty.GetValue(obj, null);
-
-            }
-            dataTable.Rows.Add(rowToInsert);
-            // Keyed by the row hash code; a clash with an earlier row throws and is swallowed by
-            // the catch.
-            objectHashMap.Add(rowToInsert.GetHashCode(), obj);
          }
-         catch{}
+         dataTable.Rows.Add(rowToInsert);
+         // Keyed by the row itself, so rows with equal hash codes do not clash.
+         objectHashMap.Add(rowToInsert, obj);
       }
 
       /// <summary>
@@ -315,10 +312,12 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities
       /// </summary>
       protected T GetObject(Int32 hashCode)
       {
-         if(objectHashMap.ContainsKey(hashCode))
-            return (T)objectHashMap[hashCode];
-         else
-            return default(T);
+         foreach(DictionaryEntry entry in objectHashMap)
+         {
+            if(entry.Key.GetHashCode() == hashCode)
+               return (T)entry.Value;
+         }
+         return default(T);
       }
 
       private void CreateColumns()
@@ -333,13 +332,14 @@ namespace MimeRia.Infrastructure.Interface.BusinessEntities
             if(columnList != null && columnList.Contains(objProperty.Name)
                || columnList == null
                && !bribeLioReflectionHelper.IsAttributeAvailable(objProperty, typeof(IgnoreColumn)))
-               dataTable.Columns.Add(objProperty.Name, objProperty.PropertyType);
+               dataTable.Columns.Add(objProperty.Name, Nullable.GetUnderlyingType(objProperty.PropertyType) ?? objProperty.PropertyType);
          }
       }
 
       #endregion Private methods
 
 
+      [field: NonSerialized]
       public virtual event EntityChangedHandler EntityChanged;
    }
 }
