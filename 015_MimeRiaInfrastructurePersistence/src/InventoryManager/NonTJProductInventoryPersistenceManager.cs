@@ -128,6 +128,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.InventoryManager
             // The second lock is held outside the try so that finally can release it. Only the
             // most recent extra lock is kept in this variable.
             OptifabLock otherLck = null;
+            ArrayList otherLcks = new ArrayList();
             try
             {
                 if (lck.Success)
@@ -221,6 +222,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.InventoryManager
                             rst.Result = false;
                             rst.Message = "Action failed.  Data is outdated.  Click OK,  " +
                                             "refresh the data and try again.";
+                            dataMgr.DataSet.RejectChanges();
                             return rst;
                         }
 
@@ -265,9 +267,11 @@ namespace MimeRia.Infrastructure.PersistenceManager.InventoryManager
                                 {
                                     rst.Result = false;
                                     rst.Message = otherLck.Message;
+                                    dataMgr.DataSet.RejectChanges();
                                     return rst;
                                 }
 
+                                otherLcks.Add(otherLck);
                                 ((NonTJProductItem)tmpList[0]).InStock += v.InStock;
                                 ((NonTJProductItem)tmpList[0]).Allocated += v.Allocated;
                                 ((NonTJProductItem)tmpList[0]).Version += 1;
@@ -289,9 +293,8 @@ namespace MimeRia.Infrastructure.PersistenceManager.InventoryManager
                             //the new item wont get updated.
                             //all the new items has the same productid.
                             NonTJProductItemCollection seriesList = pcoll.FilterBySupplierSeries(key);
-                            // This new row is created even when an existing row is chosen instead,
-                            // so that unused row is still part of the pending changes.
-                            NonTJProductItem item = dataMgr.NewNonTJProductItem();
+                            // A new row is created below only when no existing row is chosen.
+                            NonTJProductItem item = null;
 
                             if (plist.Count > 1)
                             {
@@ -311,16 +314,33 @@ namespace MimeRia.Infrastructure.PersistenceManager.InventoryManager
                             //(this is when we updated the productitemid and the
                             //old productid was split, need to create a new 
                             //productid/locatione item.
+                            bool isNewItem = item == null;
+                            if (isNewItem)
+                            {
+                                item = dataMgr.NewNonTJProductItem();
+                            }
+                            InventoryProduct src = plist[0];
+                            foreach (InventoryProduct pp in plist)
+                            {
+                                if (pp.ProductID == key)
+                                {
+                                    src = pp;
+                                    break;
+                                }
+                            }
                             item.Location = loc;
                             item.InStock = v.InStock;
                             item.Allocated = v.Allocated;
-                            // Description, product ID and order-to are always copied from the
-                            // first list item, whatever the key is.
-                            item.Series = plist[0].ProductDescription;
-                            item.SupplierSeries = plist[0].ProductID;
-                            item.OrderTo = plist[0].OrderTo;
-                            // The version restarts at 1 here, even when an existing row is reused.
-                            item.Version = 1;
+                            // Description and order-to are copied from a list item of the key's
+                            // product; the product ID is the key.
+                            item.Series = src.ProductDescription;
+                            item.SupplierSeries = key;
+                            item.OrderTo = src.OrderTo;
+                            // A new row starts at version 1; a reused row keeps the version raised above.
+                            if (isNewItem)
+                            {
+                                item.Version = 1;
+                            }
                         }
                     }
 
@@ -375,9 +395,9 @@ namespace MimeRia.Infrastructure.PersistenceManager.InventoryManager
                 {
                     locker.ReleaseLock(lck);
                 }
-                if (otherLck != null && otherLck.Success)
+                foreach (OptifabLock ol in otherLcks)
                 {
-                    locker.ReleaseLock(otherLck);
+                    locker.ReleaseLock(ol);
                 }
             }
             return rst;
@@ -407,8 +427,8 @@ namespace MimeRia.Infrastructure.PersistenceManager.InventoryManager
                 // then replaced with the stored one.
                 p.IsNewProduct = p.ProductItemID == -1;
                 p.ProductItemID = ai.ProductItemID;
-                // Assigning version to itself leaves the client's version unchanged.
-                p.version = p.version;
+                // The stored version is copied to the caller's item.
+                p.version = (int)ai.Version;
             }
             return true;
         }
