@@ -171,6 +171,21 @@ namespace Inventory.Tests
         }
 
         [Fact]
+        public void RefusedEditLeavesNothingForTheNextSaveToCommit()
+        {
+            AddLength("10'", 4, "Infeed");
+            AddLength("12'", 1, "Infeed");
+            InventoryProduct a = Item(Array.Find(Rows, r => (int)r[InStock] == 4)), b = Item(Array.Find(Rows, r => (int)r[InStock] == 1));
+            Util.SetUserId("1", "other");
+            Assert.True(new InventoryService().HoldResource(b).Success);
+            Util.SetUserId("1", "test");
+            a.DecimalLength = b.DecimalLength;
+            grid.UpdateProducts(a);
+            AddLength("14'", 1, "Infeed");
+            Assert.Equal(4, Assert.Single(Rows, r => (int)r[Col(ProductDetailColumnNames.ProductItemID)] == a.ProductItemID)[InStock]);
+        }
+
+        [Fact]
         public void DeletedItemLeavesTheGrid()
         {
             AddLength("8'", 1, "Infeed");

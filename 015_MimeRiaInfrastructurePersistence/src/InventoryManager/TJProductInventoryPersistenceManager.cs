@@ -180,6 +180,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.InventoryManager
             // between the version check and the commit.
             OptifabLock ready = lockmgr.GetLock(LockResource.TJProductItem, productItemIDs);
             OptifabLock tempLock = null;
+            ArrayList tempLocks = new ArrayList();
             try
             {
                 if (ready.Success)
@@ -252,6 +253,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.InventoryManager
                         {
                             result.Result = false;
                             result.Message = "Action failed.  Data is outdated.  Click OK , refresh the data and try again.";
+                            dm.DataSet.RejectChanges();
                             return result;
                         }
                         v.Allocated = 0;
@@ -284,10 +286,12 @@ namespace MimeRia.Infrastructure.PersistenceManager.InventoryManager
                                 ArrayList lockPI = new ArrayList();
                                 lockPI.Add(productItemID);
                                 tempLock = lockmgr.GetLock(LockResource.TJProductItem, lockPI);
+                                tempLocks.Add(tempLock);
                                 if (!tempLock.Success)
                                 {
                                     result.Result = false;
                                     result.Message = tempLock.Message;
+                                    dm.DataSet.RejectChanges();
                                     return result;
                                 }
                                 records[0].InStock = records[0].InStock + q.InStock;
@@ -303,7 +307,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.InventoryManager
                             // same length as its target when several items are being edited.
                             // Otherwise a fresh row is created with version 1.
                             TJProductItemCollection collection = pitems.FilterByLength(length);
-                            TJProductItem targetProduct = dm.NewTJProductItem();
+                            TJProductItem targetProduct = null;
 
                             // Find master product in the database
                             if (plist.Count > 1)
@@ -317,6 +321,9 @@ namespace MimeRia.Infrastructure.PersistenceManager.InventoryManager
                                     }
                                 }
                             }
+                            bool isNewTarget = (targetProduct == null);
+                            if (isNewTarget)
+                                targetProduct = dm.NewTJProductItem();
 
                             targetProduct.Location = location;
                             targetProduct.InStock = q.InStock;
@@ -326,7 +333,8 @@ namespace MimeRia.Infrastructure.PersistenceManager.InventoryManager
                             targetProduct.Length = decimal.Parse(item.Key.ToString());
                             targetProduct.ProductID = int.Parse(plist[0].ProductID);
                             targetProduct.OrderTo = plist[0].OrderTo;
-                            targetProduct.Version = 1;
+                            if (isNewTarget)
+                                targetProduct.Version = 1;
                         }
                     }
                     try
@@ -353,9 +361,10 @@ namespace MimeRia.Infrastructure.PersistenceManager.InventoryManager
                 // Locks are released on every path, including the early returns inside the try.
                 if (ready.Success)
                     lockmgr.ReleaseLock(ready);
-                if ((tempLock != null) && (tempLock.Success))
+                foreach (OptifabLock heldLock in tempLocks)
                 {
-                    lockmgr.ReleaseLock(tempLock);
+                    if ((heldLock != null) && (heldLock.Success))
+                        lockmgr.ReleaseLock(heldLock);
                 }
             }
             return result;
