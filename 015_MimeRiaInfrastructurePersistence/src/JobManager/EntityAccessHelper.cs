@@ -401,11 +401,12 @@ namespace MimeRia.Infrastructure.PersistenceManager.JobManager
             list.Add(source.ParentID);
             list.Add(target.UID);
 
-            // A Hashtable throws on a duplicate key, so a source, parent and target that share a
-            // UID cause an exception here before any lock is taken.
+            // A Hashtable throws on a duplicate key, so a source and target that share a UID
+            // cause an exception here before any lock is taken. The old parent may be the target
+            // itself, so its entry is set by index.
             hash.Add(source.UID, source.Version);
             hash.Add(target.UID, target.Version);
-            hash.Add(source.ParentID, source.ParentVersion);
+            hash[source.ParentID] = source.ParentVersion;
 
 
             JalriTo.ILock lockMgr = JalriTo.LockFactory.GetLockMgr(JalriTo.LockFactory.OptiFabLockMgr, JalriTo.Config.Dsn);
