@@ -685,11 +685,12 @@ namespace MimeRia.Infrastructure.PersistenceManager.JobManager
             
             MaterialList ml = dm.GetMaterialList(FetchPath.MaterialList.MaterialListDetail);
             ml.Status = job.Status.ToString();
+            pg.Version = pg.Version + 1;
 
             try
             {
                 dm.CommitAll();
-                this.psjBase.Version = this.psjBase.Version + 1;
+                this.psjBase.Version = (int)pg.Version;
             }
             catch (System.Data.SqlClient.SqlException e)
             {
