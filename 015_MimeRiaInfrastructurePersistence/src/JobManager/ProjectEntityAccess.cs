@@ -209,9 +209,15 @@ namespace MimeRia.Infrastructure.PersistenceManager.JobManager
                 return ret;
             }
 
+            try
+            {
             dm.QueryCriteria.Clear();
             dm.QueryCriteria.And(JoinPath.ProjectGrouping.Columns.Uid, project.UID, MatchType.Exact);
             Infrastructure.JalriTo.ProjectGrouping pg = dm.GetProjectGrouping();
+            if (project.Version != (int)pg.Version)
+            {
+                return EntityAccessHelper.GetStaleResult();
+            }
             // Keeps the parent path up to and including the last backslash and swaps in the new
             // name, e.g. "Root\Old" becomes "Root\New".
             pg.FullName = pg.FullName.Substring(0, pg.FullName.LastIndexOf('\\') + 1) +
@@ -252,8 +258,6 @@ namespace MimeRia.Infrastructure.PersistenceManager.JobManager
                 p.Notes = project.Notes;
                 p.Status = stringStatus;
 
-                try
-                {
                     try
                     {
                         dm.CommitAll();
@@ -264,8 +268,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.JobManager
                         // so it never shows a status that was rolled back.
                         if (psjData != null)
                             UpdatePsjDataTree(psjData, stringStatus);
-                        else
-                            project.Version = (int)pg.Version;
+                        project.Version = (int)pg.Version;
                     }
                     catch (System.Data.SqlClient.SqlException ex)
                     {
@@ -281,15 +284,15 @@ namespace MimeRia.Infrastructure.PersistenceManager.JobManager
                         dm.DataSet.RejectChanges();
                         return ret;
                     }
-                }
-                finally
-                {
-                    // Both locks are released whether the commit succeeds or fails.
-                    if (lck.Success)
-                        lockMgr.ReleaseLock(lck);
-                    if (pLock != null && pLock.Success)
-                        lockMgr.ReleaseLock(pLock);
-                }
+            }
+            }
+            finally
+            {
+                // Both locks are released whether the commit succeeds or fails.
+                if (lck.Success)
+                    lockMgr.ReleaseLock(lck);
+                if (pLock != null && pLock.Success)
+                    lockMgr.ReleaseLock(pLock);
             }
             return ret;
         }
