@@ -177,9 +177,11 @@ namespace MimeRia.Infrastructure.PersistenceManager.JobManager {
                 pg.UID);
 
             if (l.Success) {
+                JalriTo.ProjectGrouping currpg;
+                try {
                 dm.QueryCriteria.Clear();
                 dm.QueryCriteria.And(ProjectGroupingJoinPath.ProjectGrouping.Columns.Uid, pg.UID);
-                JalriTo.ProjectGrouping currpg = dm.GetProjectGrouping();
+                currpg = dm.GetProjectGrouping();
 
                 if (pg.Version != currpg.Version) {
                     result.Result = false;
@@ -196,6 +198,11 @@ namespace MimeRia.Infrastructure.PersistenceManager.JobManager {
                 currpg.FullName = GetFullName(currpg.SName, pg.ParentID);
                 currpg.LastModifiedTime = DateTime.Now;
                 currpg.Version += 1;
+                }
+                catch {
+                    lockMgr.ReleaseLock(l);
+                    throw;
+                }
 
                 try {
                     dm.CommitAll();
