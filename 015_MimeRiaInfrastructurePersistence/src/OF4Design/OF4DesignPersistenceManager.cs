@@ -624,6 +624,8 @@ namespace MimeRia.Infrastructure.PersistenceManager.OF4Design
             orgItem.PlotLabel = prod.PlotLabel;
             orgItem.PieceFunction = prod.PieceFunction;
             orgItem.BundleNumber = prod.BundleNumber;
+            orgItem.PanelNumber = prod.PanelNumber;
+            orgItem.CutOrder = prod.CutOrder;
             orgItem.UnitOfMeasurement = prod.UOM;
             orgItem.IsBlocking = prod.IsBlocking;
             orgItem.IsCuttable = prod.IsCuttable;
