@@ -365,8 +365,11 @@ namespace MimeRia.Infrastructure.PersistenceManager.WorkflowManager
         public JobCollection GetJobCollectionInDateRange(DateTime StartDate, DateTime EndDate)
         {
             //gain the lock on the workflow collection.
-            GetWorkflowCollectionLock();
-            ReleaseLock();
+            OptiFabLockMgr lockMgr = OptiFabLockMgr.GetInstance(Config.Dsn);
+            bool held = lockMgr.CheckLock(LockResource.WorkflowCollection, -999);
+            OptifabLock workflowCollectionLock = GetWorkflowCollectionLock();
+            if (workflowCollectionLock.Success && !held)
+                lockMgr.ReleaseLock(workflowCollectionLock);
 
             var dm = GetDataManager();
                  
