@@ -109,8 +109,14 @@ namespace MimeRia.Modules.CutConfig.Helper
                                 myStream.Close();
                             }
                         }
-                        // This step is reached even when no document was loaded, so it reports
-                        // SUCCESS for a file with nothing written.
+                        else
+                        {
+                            myStream.Close();
+                            this._errorCode = ImportCode.FAIL;
+                            return false;
+                        }
+                        // This step is reached only when a document was loaded and saved, so it
+                        // reports SUCCESS for a written file.
                         FileInfo fInfo = new FileInfo(this._saveDialog.FileName);
                         this._configPath = fInfo.DirectoryName;
                         this._errorCode = ImportCode.SUCCESS;
