@@ -143,8 +143,8 @@ namespace MimeRia.Modules.CutConfig.Helper
                         #region Reading individual nodes and filling into the data tables
                         try
                         {
-                            // The tables have already been changed by the time a version mismatch
-                            // is found. INCOMPATIBLE does not undo those edits.
+                            // A version mismatch is found before the tables are changed, so
+                            // INCOMPATIBLE leaves them as they were.
                             if (!Parse())
                             {
                                 this._ERRORCODE = ImportCode.INCOMPATIBLE;
@@ -193,6 +193,19 @@ namespace MimeRia.Modules.CutConfig.Helper
             DataTable dtUnitsize = this._dsUnitsize.Tables[0];
 
             bool isAppConfigMatched = false;
+
+            // The version is checked before any table is changed, so a rejected file leaves them as they were.
+            foreach (ConfigXmlValues.ConfigValueRow versionRow in configValues.ConfigValue.Rows)
+            {
+                if (versionRow.Key.Contains("ApplicationVersion"))
+                {
+                    int versionIndex = System.Windows.Forms.Application.ProductVersion.LastIndexOf(".");
+                    if (versionRow.Value == System.Windows.Forms.Application.ProductVersion.Substring(0, versionIndex))
+                        isAppConfigMatched = true;
+                }
+            }
+            if (!isAppConfigMatched)
+                return false;
 
             foreach (ConfigXmlValues.ConfigValueRow configValueRow in configValues.ConfigValue.Rows)
             {
