@@ -199,6 +199,19 @@ namespace CutConfig.Tests
         }
 
         [Fact]
+        public void StoredStepsWithANameThisListLacksLoadWithTheKnownOnesChecked()
+        {
+            root.Services.Get<RenvoRaConfigService>().GetConfigValue("PlotLabelCollisionSteps").NewValue = "AltLabel,Move,Truncate";
+            string[] shown = null;
+            Settings(f =>
+            {
+                var steps = ((MimeRia.Modules.CutConfig.Views.User_Control.CntrlCollisionSteps)Field(f, "cntrlCollisionStepsPlotLabel")).LVCollisionSteps;
+                shown = steps.CheckedItems.Cast<ListViewItem>().Select(i => i.Text).ToArray();
+            });
+            Assert.Equal(new[] { "Move", "Truncate" }, shown);
+        }
+
+        [Fact]
         public void SubDialogValuesAreStoredWithTheSettings()
         {
             Settings(f =>

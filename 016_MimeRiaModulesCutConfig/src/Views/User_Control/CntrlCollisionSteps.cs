@@ -111,7 +111,7 @@ namespace MimeRia.Modules.CutConfig.Views.User_Control
                         if (item == itemLv.Text)
                         {
                             itemLv.Remove();
-                            LVCollisionSteps.Items.Insert(arrltemp.IndexOf(item), itemLv);
+                            LVCollisionSteps.Items.Insert(Math.Min(arrltemp.IndexOf(item), LVCollisionSteps.Items.Count), itemLv);
                             itemLv.Checked = true;
                             // Leaving the inner loop right after the move keeps it from
                             // enumerating a changed collection.
