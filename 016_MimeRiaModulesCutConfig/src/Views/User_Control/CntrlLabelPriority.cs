@@ -112,7 +112,7 @@ namespace MimeRia.Modules.CutConfig.Views.User_Control
                         if (item.Trim() == itemLv.Text)
                         {
                             itemLv.Remove();
-                            LVLabelPriorities.Items.Insert(arrltemp.IndexOf(item), itemLv);
+                            LVLabelPriorities.Items.Insert(Math.Min(arrltemp.IndexOf(item), LVLabelPriorities.Items.Count), itemLv);
                             itemLv.Checked = true;
                             // Leaving the inner loop right after the move keeps it from
                             // enumerating a changed collection.
