@@ -36,6 +36,7 @@ namespace MimeRia.Modules.CutConfig
         {
             _presenter.OnViewReady();
             LoadActualValues();
+            base.OnLoad(e);
         }
         
         /// <summary>
