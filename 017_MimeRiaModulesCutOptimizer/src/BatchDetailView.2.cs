@@ -448,13 +448,13 @@ namespace MimeRia.Modules.CutOptimizer
             catch (Exception)
             {
 
-                // The first exception only arms scheduleRunDateState. An error dialog and a date
-                // reset happen only on a later failure once that flag is true.
-                if (scheduleRunDateState)
+                // Every failure shows an error dialog and puts the date back.
+                if (batchStatus == "Optimized")
                 {
-                    _presenter.bribeLioWorkItem.MessageBoxService.ShowDialogForMessageId("InvalidScheduledRunDate", DisplayOption.Error);
-                    CalenderSchedRunDate.Value = OriginalSchedRunDate;
+                    _presenter.Batch.BatchScheduleDate = OriginalSchedRunDate;
                 }
+                _presenter.bribeLioWorkItem.MessageBoxService.ShowDialogForMessageId("InvalidScheduledRunDate", DisplayOption.Error);
+                CalenderSchedRunDate.Value = OriginalSchedRunDate;
                 scheduleRunDateState = true;
             }
 
