@@ -428,8 +428,13 @@ namespace MimeRia.Modules.CutOptimizer
             //Hack: Im creating a selected products ids string that has a comma between the product id and
             //the job id. This is just because thats how i currently identify the products on selection and
             //I dont want to re-do the presenter logic. 
-            foreach (Product product in _presenter.AvailableProducts)
+            foreach (Infragistics.Win.UltraWinGrid.UltraGridRow productRow in availableProductsUltraGrid.Rows)
             {
+                if (productRow.IsFilteredOut)
+                {
+                    continue;
+                }
+                Product product = productRow.ListObject as Product;
                 // Each selected product is keyed as "ProductID,JobID", so the same product under
                 // two jobs gives two keys. For example, product 12 in job 7 becomes "12,7".
                 // ProductGridSelectAll builds keys the same way, and AddProductToBatchById
