@@ -68,10 +68,10 @@ namespace MimeRia.Modules.CutOptimizer
 
 
         /// <summary>
-        /// Runs on a background thread, so adding to the collection and raising
-        /// ScenarioCollectionAltered here happen off the UI thread.
+        /// Runs on the UI thread, so adding to the collection and raising
+        /// ScenarioCollectionAltered here happen on the UI thread.
         /// </summary>
-        [EventSubscription("ScenarioCreatedViaMCP", ThreadOption.BackgroundThread)]
+        [EventSubscription("ScenarioCreatedViaMCP", ThreadOption.UserInterface)]
         public void OnScenarioCreatedViaMCP(object sender, ScenarioCreatedEventArgs eventArgs)
         {
             AddNewScenarioToView(eventArgs.NewScenario);
