@@ -951,7 +951,21 @@ namespace MimeRia.Modules.CutOptimizer.Services
                         // it matches the folder just created by the move.
                         batch.BatchFilePath = GetNewBatchFileDirectoryName(batch);
 
-                        updateResult = UpdateBatchInDb(batch);
+                        bool committed = false;
+                        try
+                        {
+                            updateResult = UpdateBatchInDb(batch);
+                            committed = updateResult.Result;
+                        }
+                        finally
+                        {
+                            if (!committed)
+                            {
+                                // The database still holds the old path, so the folder goes back there.
+                                MoveBatchDirectory(batch.BatchFilePath, ArchivedBatchDirectory);
+                                batch.BatchFilePath = ArchivedBatchDirectory;
+                            }
+                        }
                     }
                 }
                 else
