@@ -247,7 +247,7 @@ namespace MimeRia.Modules.Design
 
         private void GrdAddPieces_KeyDown ( object sender, KeyEventArgs e )
         {
-            if ( e.KeyCode == Keys.Delete )
+            if ( e.KeyCode == Keys.Delete && ( GrdAddPieces.ActiveCell == null || !GrdAddPieces.ActiveCell.IsInEditMode ) )
             {
                 // Marked handled so the grid does not apply its own delete. The key goes through
                 // the same confirmation as the Delete button.
