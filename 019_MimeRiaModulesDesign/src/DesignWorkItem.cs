@@ -282,9 +282,9 @@ namespace MimeRia.Modules.Design
                 
                 product.EntityAction = product.EntityAction != EntityAction.Insert ? EntityAction.Update : EntityAction.Insert;
 			}
-            // This assigns rather than ORs, so it also replaces the true set by the mark and label
+            // This ORs, so it keeps the true set by earlier edits and by the mark and label
             // helpers above.
-            materialListHasChanged = foundChange;
+            materialListHasChanged = materialListHasChanged || foundChange;
             return foundChange;
 		}
 
@@ -505,7 +505,7 @@ namespace MimeRia.Modules.Design
 				}
 
 				product.PlotLabel = optiPlot;
-				product.EntityAction = EntityAction.Update;
+				product.EntityAction = product.EntityAction != EntityAction.Insert ? EntityAction.Update : EntityAction.Insert;
                 this.selectedPlotLabels.Add(product.PlotLabel);
             }
 
@@ -999,6 +999,8 @@ namespace MimeRia.Modules.Design
 			{
 				foreach (Product product in products)
 				{
+					foundFrontEndCut = true;
+					foundBackEndCut = true;
 					if (product.CutOperations != null)
 					{
 						foreach (Cutoperation cutOp in product.CutOperations)
@@ -1098,6 +1100,8 @@ namespace MimeRia.Modules.Design
 			{
 				foreach (Product product in products)
 				{
+					foundFrontEndCut = true;
+					foundBackEndCut = true;
 					if (product.CutOperations != null)
 					{
 						foreach (Cutoperation cutOp in product.CutOperations)
@@ -1110,7 +1114,7 @@ namespace MimeRia.Modules.Design
 								}
 								cutOp.Y = frontEndCutThickness.ToString();
 								cutOp.Bevel = newFrontBevel.ToString();
-								cutOp.EntityAction = EntityAction.Update;
+								cutOp.EntityAction = cutOp.EntityAction != EntityAction.Insert ? EntityAction.Update : EntityAction.Insert;
 								foundFrontEndCut = false;
 							}
 
@@ -1122,7 +1126,7 @@ namespace MimeRia.Modules.Design
 								}
 								cutOp.Y = backEndCutThickness.ToString();
 								cutOp.Bevel = newBackBevel.ToString();
-								cutOp.EntityAction = EntityAction.Update;
+								cutOp.EntityAction = cutOp.EntityAction != EntityAction.Insert ? EntityAction.Update : EntityAction.Insert;
 								foundBackEndCut = false;
 							}
 						} // each cutOp
@@ -1211,7 +1215,7 @@ namespace MimeRia.Modules.Design
                     // The new label is the old one plus the configured delimiter and suffix,
                     // numbered further if that label is taken.
                     product.PlotLabel = GetUniquePlotLabel(product.PlotLabel, incomingPlot + autoRoundingDelimiter + autoRoundingSuffix);
-                    product.EntityAction = EntityAction.Update;
+                    product.EntityAction = product.EntityAction != EntityAction.Insert ? EntityAction.Update : EntityAction.Insert;
                     this.selectedPlotLabels.Add(product.PlotLabel);
                 }
             }

@@ -218,6 +218,52 @@ namespace Design.Tests
         }
 
         [Fact]
+        public void RoundingALengthThatIsAlreadyEvenStillAsksBeforeDroppingTheEdits()
+        {
+            RunShell(() =>
+            {
+                NewJob();
+                Edit(v =>
+                {
+                    AddPieces(v, "9'", "A", "1");
+                    Select(v, "A");
+                    for (int i = 0; i < 2; i++)
+                        Dialog(v, "tBtnEditLength_Click", "EditLength", f => { Find<UltraOptionSet>(f, "rdoLength").CheckedIndex = 2; Click(f, "BtnOK_Click"); });
+                    Assert.Equal(new[] { "10'|1" }, Rows(v));
+                    answer = DialogResult.Cancel;
+                    v.Close();
+                    Assert.True(v.Visible && boxes.Contains("Cancel Changes"));
+                    answer = DialogResult.OK;
+                    v.Close();
+                });
+            });
+        }
+
+        [Fact]
+        public void AngleCutsGoOnEverySelectedPieceThatLacksThem()
+        {
+            RunShell(() =>
+            {
+                NewJob();
+                Edit(v =>
+                {
+                    AddPieces(v, "10'", "A", "1");
+                    AddPieces(v, "10'", "B", "1");
+                    UltraTabControl tabs = Find<UltraTabControl>(v, "TabOperations");
+                    tabs.SelectedTab = tabs.Tabs["AngleCuts"];
+                    Find<UltraOptionSet>(v, "rdFrontAngleCuts").CheckedIndex = 1;
+                    Select(v, "A");
+                    Click(v, "BtnAddAngleCuts_Click");
+                    Select(v, "A", "B");
+                    Click(v, "BtnAddAngleCuts_Click");
+                    Select(v, "B");
+                    Assert.Equal(new[] { "Front Cuts|" }, Operations(v));
+                    v.Close();
+                });
+            });
+        }
+
+        [Fact]
         public void PmdAndMlxFilesHoldTheListAndAnMlxIsReadBack()
         {
             RunShell(() =>
