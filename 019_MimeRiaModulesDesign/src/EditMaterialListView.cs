@@ -75,7 +75,8 @@ namespace MimeRia.Modules.Design
             _presenter.DesignWorkItem.ClearMLChangedFlag();
             PopulateProductInDropDown(_presenter.GetProducts());
 
-            CboProducts.SelectedIndex = 0 ;
+            if (CboProducts.Items.Count > 0)
+                CboProducts.SelectedIndex = 0 ;
             Text = _presenter.DesignWorkItem.Job != null ? _presenter.DesignWorkItem.Job.JobName : string.Empty;
             if (CboProducts.Items.Count == 0)
             {
