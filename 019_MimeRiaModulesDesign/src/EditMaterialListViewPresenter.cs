@@ -134,7 +134,7 @@ namespace MimeRia.Modules.Design
         /// <param name="filePath">The file path.</param>
         private void ExportJobToFile(string filePath)
         {
-            PMD jobPMD = this.designService.GetPMD(DesignWorkItem.Job.JobID);
+            PMD jobPMD = DesignWorkItem.Job != null ? this.designService.GetPMD(DesignWorkItem.Job.JobID) : null;
             PMDMLXExporter exportWriter = new PMDMLXExporter();
             // When the service returns no PMD for the job, no file is written.
             if (jobPMD != null)
@@ -314,8 +314,8 @@ namespace MimeRia.Modules.Design
 
                             case "LE":
                             case "RE":
-                                double angle = Convert.ToDouble(cut.Angle);
-                                double bevel = Convert.ToDouble(cut.Bevel);
+                                double angle = ParseDegrees(cut.Angle);
+                                double bevel = ParseDegrees(cut.Bevel);
                                 // Angles are shown as their offset from 90. An angle of 60 reads
                                 // "L-Angle :30" and an angle of 120 reads "R-Angle :30". Exactly 0
                                 // or 90 leaves the text empty.
@@ -382,7 +382,7 @@ namespace MimeRia.Modules.Design
                                 // End cuts whose angle and bevel are both square (0, 90 or 180)
                                 // are left out of the table, so only real angled or bevelled ends
                                 // show up.
-                                if (!((Convert.ToDouble(cut.Angle) == 90 || Convert.ToDouble(cut.Angle) == 0 || Convert.ToDouble(cut.Angle) == 180) && (Convert.ToDouble(cut.Bevel) == 90 || Convert.ToDouble(cut.Bevel) == 0 || Convert.ToDouble(cut.Bevel) == 180)))
+                                if (!((ParseDegrees(cut.Angle) == 90 || ParseDegrees(cut.Angle) == 0 || ParseDegrees(cut.Angle) == 180) && (ParseDegrees(cut.Bevel) == 90 || ParseDegrees(cut.Bevel) == 0 || ParseDegrees(cut.Bevel) == 180)))
                                 {
                                     operations.Rows.Add(rowOperation);
                                 }
@@ -579,6 +579,11 @@ namespace MimeRia.Modules.Design
                 endCutText.Append("°");
             }
             return endCutText.ToString();
+        }
+
+        private double ParseDegrees(string value)
+        {
+            return string.IsNullOrEmpty(value) ? 0 : Convert.ToDouble(value);
         }
 
         /// <summary>
