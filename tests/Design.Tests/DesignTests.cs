@@ -240,6 +240,20 @@ namespace Design.Tests
         }
 
         [Fact]
+        public void DecimalInchesBecomeTheNearestSixteenth()
+        {
+            RunShell(() =>
+            {
+                var len = new LenInFeetInchesSixteenth();
+                Assert.Equal(new[] { "0' 13 7/16\"", "0' 13 1/16\"" }, new[] { "13.4375\"", "13.05\"" }.Select(s =>
+                {
+                    len.SetLength(s, MimeRia.Infrastructure.bribeLioSharedServices.UOM.UOM.inch.Description.ToString());
+                    return len.Length();
+                }));
+            });
+        }
+
+        [Fact]
         public void AngleCutsGoOnEverySelectedPieceThatLacksThem()
         {
             RunShell(() =>

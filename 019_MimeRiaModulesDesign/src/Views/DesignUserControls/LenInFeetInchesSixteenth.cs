@@ -189,9 +189,9 @@ namespace MimeRia.Modules.Design.Views.DesignUserControls
                     StringTokenizer dummy = StringTokenizer.GetInstance();
                     dummy.Tokenize(tokenizer.GetNextDouble().ToString(), ".".ToCharArray());
                     txtInches.Text = dummy.GetNextInt32().ToString();
-                    // Decimal inches become sixteenths: 13.25 gives 13 inches and Math.Round(4.5),
-                    // which is 4 under the default to-even rounding.
-                    double dValue = System.Math.Round(double.Parse("." + dummy.GetNextInt32()) * 16 + .5);
+                    // Decimal inches become sixteenths: 13.25 gives 13 inches and Math.Round(4),
+                    // which is 4 sixteenths.
+                    double dValue = System.Math.Round(double.Parse("0." + dummy.PeekNextToken()) * 16);
                     txtDecimalInches.Text = dValue.ToString();
                 }
                 else
