@@ -31,6 +31,7 @@ namespace MimeRia.Modules.Inventory
         int onProductID;
         bool refreshGrid = false;
         private InventoryspacePresenter _presenter;
+        private Form _closingForm;
 
         /// <summary>
         /// default constructor
@@ -465,7 +466,8 @@ namespace MimeRia.Modules.Inventory
                 this.InventoryDetailGrid.InitializeLayout += new InitializeLayoutEventHandler(this.InventoryDetailGrid_InitializeLayout);
                 // ParentForm must already exist when OnLoad runs. Closing the form leaves edit
                 // mode so the lock is released.
-                this.ParentForm.Closing += new CancelEventHandler(this.ParentForm_Closing);
+                this._closingForm = this.ParentForm;
+                this._closingForm.Closing += new CancelEventHandler(this.ParentForm_Closing);
                 this.InventoryDetailGrid.AfterRowActivate += new EventHandler(this.InventoryDetailGrid_AfterRowActivate);
             }
         }
@@ -655,6 +657,11 @@ namespace MimeRia.Modules.Inventory
             // disposed with the view.
             if (disposing)
             {
+                if (this._closingForm != null)
+                {
+                    this._closingForm.Closing -= new CancelEventHandler(this.ParentForm_Closing);
+                    this._closingForm = null;
+                }
                 if (this._presenter != null)
                 {
                     this._presenter.Dispose();
