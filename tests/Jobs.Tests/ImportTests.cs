@@ -27,11 +27,14 @@ namespace Jobs.Tests
         public void AnArchiCadFileImportsItsKnownPiecesAndReportsTheUnknownProductID()
         {
             List<string> boxes = null;
+            // The unknown J2's cut goes with J2, not to J1; J3's quantity "x" rejects J3 alone.
             Job job = Import("archicad.txt", b => boxes = b);
             Product piece = Assert.Single(job.ProductCollection);
             Assert.Equal(new object[] { "1011", "J1", 2, "RND" }, new object[] { piece.ProductID, piece.PlotLabel, piece.ProductQuantity, Assert.Single(piece.CutOperations).CutType });
             Assert.Contains(boxes, b => b.StartsWith("Validate Import"));
-            Assert.Contains("Unknown XpertID of '99999'", ImportADesignDrawing.GetInstance().getInvalidProductList().ToString());
+            string invalid = ImportADesignDrawing.GetInstance().getInvalidProductList().ToString();
+            Assert.Contains("Unknown XpertID of '99999'", invalid);
+            Assert.Contains("Bad quantity", invalid);
         }
 
         [Theory]

@@ -228,9 +228,8 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
                             if (validID)
                             {
                                 // The piece is only marked valid if both the ID check and the
-                                // quantity check pass. A failed ID check leaves piecesValid
-                                // holding the previous piece's result, which affects the detail
-                                // lines that follow.
+                                // quantity check pass. A failed ID check marks it invalid, so
+                                // the detail lines that follow are rejected with it.
                                 piecesValid = this.validRecordQtyDecorator(validID, out badField);
 
                                 if (piecesValid)
@@ -244,6 +243,7 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
                             }
                             else
                             {
+                                piecesValid = false;
                                 this.writeBadRecord(badField);
                             }
                         }
@@ -493,7 +493,7 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
 
 		/// <summary>
 		/// Quantities are parsed as double and then truncated. For example, "2.9" counts as 2. A
-		/// non-numeric quantity makes double.Parse throw and stops the import.
+		/// non-numeric quantity counts as 0.
 		/// </summary>
 		bool GetPieceIDs(StreamReader DesignDrawingReader)
 		{  
@@ -517,7 +517,7 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
 						{
 							if (((pieceIDs)pieces[i]).pieceID.Equals(CheckPieceID))
 							{
-								((pieceIDs)pieces[i]).qty += (int)double.Parse(Record[ARCHICAD_PIECE_FIELDS.Qty.Key]);
+								((pieceIDs)pieces[i]).qty += (int)GetDouble(Record[ARCHICAD_PIECE_FIELDS.Qty.Key]);
                                 IDfound = true;
 								i = pieces.Count;
 							}
@@ -526,7 +526,7 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
 						{
 							pieceIDs pIDs = new pieceIDs();
 							pIDs.pieceID = CheckPieceID;
-							pIDs.qty = (int)double.Parse(Record[ARCHICAD_PIECE_FIELDS.Qty.Key]);
+							pIDs.qty = (int)GetDouble(Record[ARCHICAD_PIECE_FIELDS.Qty.Key]);
 							pIDs.written = false;
 							pieces.Add(pIDs);
 						}
@@ -685,10 +685,10 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
 			Writer.WriteLine("      <planLevel>" + Record[ARCHICAD_PIECE_FIELDS.Story.Key] + "</planLevel>");
 			dateStamp = ConvertDateTimeString(Record[ARCHICAD_PIECE_FIELDS.PlanCreatedDateTime.Key]);
 			if ( dateStamp.Length.Equals(0)) 
-				dateStamp = DateAndTime.Today.ToShortDateString();
+				dateStamp = DateAndTime.Today.ToString("yyyy-MM-dd");
 			// The date is split on '-', 'T', ':' and space. Single-digit month and day are padded
-			// with a zero. For example, "2011-3-7" becomes "2011-03-07". The fallback short date
-			// depends on the local culture and may not follow year-month-day order.
+			// with a zero. For example, "2011-3-7" becomes "2011-03-07". The fallback date is
+			// written in year-month-day order.
 			DateStampParts.Tokenize(dateStamp.Trim(), "-T: ".ToCharArray());
 			if (DateStampParts.Tokens[1].Length < 2 | DateStampParts.Tokens[2].Length < 2)
 			{
