@@ -55,6 +55,15 @@ namespace Jobs.Tests
             Assert.Equal(1m, decimal.Parse(detail.archicadID));
         }
 
+        [Fact]
+        public void AnXmlFileWithTwoMaterialListsShowsTheRowsOfBothInThePreview()
+        {
+            Import("twolists.xml", null);
+            int shown = 0;
+            Run(() => shown = bribeLioUtility.GetiLevelWorkItem().WorkItems.Get<JobsWorkItem>("JobsWorkItem").SmartParts.Get<ImportJobView>("ImportJobView").ultraGrid1.Rows.Count, null);
+            Assert.Equal(2, shown);
+        }
+
         /// <summary>
         /// Makes a project, site and job through the Jobs commands, then imports the sample into the job as JobImportMediator does
         /// once its file dialog has answered (MLX becomes PMD first), confirming the preview; returns the job as saved.

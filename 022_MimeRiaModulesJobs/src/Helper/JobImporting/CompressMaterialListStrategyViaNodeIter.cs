@@ -12,8 +12,8 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
     {
         private DataTable _compressedDataTable;
         /// <summary>
-        /// Holds the table built by the constructor. Each ProcessML call replaces it, so after
-        /// several material lists it holds only the rows from the last one processed.
+        /// Holds the table built by the constructor. Each ProcessML call appends to it, so after
+        /// several material lists it holds the rows from every one processed.
         /// </summary>
         public DataTable compressedDataTable
         {
@@ -42,7 +42,7 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
 
         /// <summary>
         /// Reads one material list: its header's plan level, then every detail entry beneath it,
-        /// each becoming one row in a new table.
+        /// each becoming one row in the shared table.
         /// </summary>
         private void ProcessML(XPathNodeIterator nodeIter)
         {
@@ -51,11 +51,11 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
             // It is null when the header has no planLevel.
             string planLevel = ProcessMLHeader(mlHeaderIter);
 
-            DataTable dt = GetEmptyGridViewTable();
+            DataTable dt = _compressedDataTable;
 
             XPathNodeIterator mlDetailIter = nodeIter.Current.SelectDescendants("materialListDetail", "", false);
-            // Each detail node becomes exactly one row. A list with no detail entries gives an
-            // empty table.
+            // Each detail node becomes exactly one row. A list with no detail entries adds no
+            // rows.
             while (mlDetailIter.MoveNext())
             {
                 DataRow dr = dt.NewRow();
@@ -63,7 +63,7 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
 
             }
 
-            // Replaces rather than appends, so rows from earlier lists are dropped.
+            // Appends to the shared table, so rows from earlier lists are kept.
             _compressedDataTable = dt;
         }
 
