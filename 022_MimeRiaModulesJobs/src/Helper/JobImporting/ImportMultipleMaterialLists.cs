@@ -330,14 +330,11 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
                 {
                     String[] filename = File.Split(splitter);
                     String ext = filename[filename.Length - 1];
-                    // An unknown extension makes GetImportType throw. That exception is caught
-                    // below, so the method still returns true.
+                    // An unknown extension makes GetImportType throw. That exception goes on to
+                    // the caller, which reports the file as not a valid file format.
                     ImportType = GetImportType(ext.ToUpper());
                     if (ImportType == null)
                         return false;
-                }
-                catch (Exception)
-                {
                 }
                 finally
                 {
