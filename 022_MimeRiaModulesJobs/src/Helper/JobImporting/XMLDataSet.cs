@@ -101,7 +101,7 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
             _xml = filename;
             XmlDataDoc = new XmlDataDocument();
             loadStrXML();
-            // The result is always true. It does not report whether the XML loaded.
+            // The result is always true. Malformed XML throws instead of returning.
             return true;
         }
 
@@ -180,6 +180,7 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
             }
             catch (XmlException)
             {
+                throw;
             }
         }
         public void loadStreamXML()
@@ -203,6 +204,7 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
                 {
                     _streamXML.WriteTo(writer.BaseStream);
                 }
+                throw;
             }
 
         }
@@ -216,14 +218,18 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
             MemoryStream mStream = null;
             try
             {
+                if (_schema != null)
+                {
+                    settings.Schemas.Add(null, _schema);
+                }
                 // Reading to the end throws on malformed XML, which is caught below and returned
                 // as false.
                 if (_xml != null)
                 {
                     var fileBytes = Encoding.UTF8.GetBytes(File.ReadAllText(_xml));
                     mStream = new MemoryStream(fileBytes);
-                    nav = XmlReader.Create(mStream);
                     settings.ValidationType = ValidationType.Schema;
+                    nav = XmlReader.Create(mStream, settings);
                     while (nav.Read());
                     nav.Close();
                 }
@@ -235,8 +241,8 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
                         // Loading left the stream at its end, so it is rewound before reading.
                         _streamXML.Position = 0;
 
-                        nav = XmlReader.Create(_streamXML);
                         settings.ValidationType = ValidationType.Schema;
+                        nav = XmlReader.Create(_streamXML, settings);
                         while (nav.Read());
                         nav.Close();
                     }
@@ -314,6 +320,7 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
             }
             catch (Exception)
             {
+                throw;
             }
         }
 
