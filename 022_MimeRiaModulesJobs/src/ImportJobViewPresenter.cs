@@ -85,7 +85,8 @@ namespace MimeRia.Modules.Jobs
             // fields are copied.
             pView.JobProperty.PopulateDataFromControl(job);
 
-            job.JobGroup = (WorkflowJobGroup)pView.JobProperty.CBxJobGroup.SelectedItem.ListObject;
+            if (pView.JobProperty.CBxJobGroup.SelectedItem != null)
+                job.JobGroup = (WorkflowJobGroup)pView.JobProperty.CBxJobGroup.SelectedItem.ListObject;
 
 
             // Without a job type the job still gets the copied fields and group; only the OK

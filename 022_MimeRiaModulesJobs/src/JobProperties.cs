@@ -123,7 +123,8 @@ namespace MimeRia.Modules.Jobs
             job.JobNumber = this.txtJobNo.Text.Trim();
             job.Notes = this.txtNotes.Text.Trim();
             job.OutfeedOptimization = EntityHelper.ConvertToOpfeedOptimization(this.cbOutfeedOpt.SelectedItem.DataValue.ToString());
-            job.JobGroup = (WorkflowJobGroup)this.cbJobGroup.SelectedItem.ListObject;
+            if (this.cbJobGroup.SelectedItem != null)
+                job.JobGroup = (WorkflowJobGroup)this.cbJobGroup.SelectedItem.ListObject;
             // The creation date round-trips through the label's short-date text, so the time of
             // day is lost and parsing follows the current culture.
             job.CreationDate = DateTime.Parse(this.lblShowCreationDate.Text);
@@ -136,7 +137,8 @@ namespace MimeRia.Modules.Jobs
                 job.JobLocation = new JobLocation();
                 job.JobLocation.JobLocationName = " ";
             }
-            job.WorkflowJobType = (WorkflowJobType)this.cbJobType.SelectedItem.ListObject;
+            if (this.cbJobType.SelectedItem != null)
+                job.WorkflowJobType = (WorkflowJobType)this.cbJobType.SelectedItem.ListObject;
             // Throws if the editor holds no value, since the value is cast straight to DateTime.
             job.ShipDate = (DateTime)this.ShipmentDate.Value;
         } 
