@@ -879,8 +879,8 @@ namespace MimeRia.Modules.Jobs
             this.materialsListGridView1.ProductGrid.Rows.Band.Columns["ProductName"].SortIndicator = Infragistics.Win.UltraWinGrid.SortIndicator.Ascending;
             this.materialsListGridView1.ProductGrid.Rows.Band.Columns["LengthDescription"].SortIndicator = Infragistics.Win.UltraWinGrid.SortIndicator.Ascending;
             // This is called before the no-material-list check, so a job with a null
-            // ProductCollection fails here.
-            this.materialsListGridView1.ProductGrid.DataSource = job.ProductCollection.GetDataTable();
+            // ProductCollection gets an empty grid here.
+            this.materialsListGridView1.ProductGrid.DataSource = job.ProductCollection != null ? job.ProductCollection.GetDataTable() : null;
         }
 
         protected void UpdateHeaderTextForJob(Job job)
