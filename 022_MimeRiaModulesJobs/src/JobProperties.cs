@@ -169,12 +169,12 @@ namespace MimeRia.Modules.Jobs
             {
                 cbJobGroup.SelectedIndex = cbJobGroup.FindString(job.JobGroup.JobGroupName.ToString());
                 
-                populatedWFJobTypeComboBox((int)cbJobGroup.SelectedItem.DataValue);
+                populatedWFJobTypeComboBox(((WorkflowJobGroup)cbJobGroup.SelectedItem.ListObject).JobGroupId);
                 
                 // Falls back to the first listed type when none matches by name; the list must
                 // hold at least one item.
                 cbJobType.SelectedItem = FindJobTypeFromValueList(cbJobType.Items, job.WorkflowJobType);
-                populateJobLocationsComboBox((int)cbJobGroup.SelectedItem.DataValue);
+                populateJobLocationsComboBox(((WorkflowJobGroup)cbJobGroup.SelectedItem.ListObject).JobGroupId);
                 cbJobLocation.SelectedIndex = cbJobLocation.FindString(job.JobLocation.JobLocationName);                                
             }
 
@@ -242,14 +242,14 @@ namespace MimeRia.Modules.Jobs
                     // cbJobType_AfterCloseUp see a change even if index 0 was already selected, so
                     // the job is always rescheduled for the new group.
                     cbJobTypeIndexTemp = -1;
-                    // Called with null arguments; the handler reads only the combo state, so it
-                    // runs the same confirmation and scheduling path as a user pick.
-                    cbJobType_AfterCloseUp(null, null);
                     populateJobLocationsComboBox(((WorkflowJobGroup)cbJobGroup.SelectedItem.ListObject).JobGroupId);
                     // Picks the last location in the newly loaded list as the default for the new
                     // group; this throws if the list is empty.
                     cbJobLocation.SelectedItem = cbJobLocation.Items[cbJobLocation.Items.Count - 1];
                     cbJobLocation.Refresh();
+                    // Called with null arguments; the handler reads only the combo state, so it
+                    // runs the same confirmation and scheduling path as a user pick.
+                    cbJobType_AfterCloseUp(null, null);
                 }
                 else
                 {
