@@ -42,6 +42,7 @@ namespace MimeRia.Modules.Jobs
         }
         protected override void OnLoad(System.EventArgs e)
         {
+            base.OnLoad(e);
         }
 
         public UltraGrid JobGrid

@@ -38,6 +38,7 @@ namespace MimeRia.Modules.Jobs
 
         protected override void OnLoad(EventArgs e)
         {
+            base.OnLoad(e);
         }
 
         private void createDummyTable()

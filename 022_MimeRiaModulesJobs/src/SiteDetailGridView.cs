@@ -66,6 +66,7 @@ namespace MimeRia.Modules.Jobs
 
         protected override void OnLoad(EventArgs e)
         {
+            base.OnLoad(e);
         }
 
         #endregion UserControl events
