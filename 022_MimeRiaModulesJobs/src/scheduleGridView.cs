@@ -50,6 +50,7 @@ namespace MimeRia.Modules.Jobs
 
         protected override void OnLoad(EventArgs e)
         {
+            base.OnLoad(e);
         }
 
         /// <summary>
