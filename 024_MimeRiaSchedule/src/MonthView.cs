@@ -67,9 +67,9 @@ namespace MimeRia.Schedule
             int intLastWeekOfMonth = schedView.ScheduleCalendarInfo.GetWeekNumberForLastDayOfMonth(dtmFirstDateOfMonth.Month, dtmFirstDateOfMonth.Year);
 
             int intYear = dtmFirstDateOfMonth.Year;
-            // In January the first week is resolved against the previous year; the last week
-            // always uses the month's own year.
-            if (dtmFirstDateOfMonth.Month == 1)
+            // In January a first week that is not week 1 is resolved against the previous year; the last
+            // week always uses the month's own year.
+            if (dtmFirstDateOfMonth.Month == 1 && intFirstWeekOfMonth != 1)
                 intYear = dtmFirstDateOfMonth.Year - 1;
 
             // Get the Monday (date) of the first and last week of the month
