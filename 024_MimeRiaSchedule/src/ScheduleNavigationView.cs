@@ -697,7 +697,10 @@ namespace MimeRia.Schedule
                     date = date.AddDays(1);
                 }
 
-                DateCollection.Add(date);
+                if (date.Date <= ProcessEndDateTime.Date)
+                {
+                    DateCollection.Add(date);
+                }
                 date = date.AddDays(1);
             }
             return DateCollection;
@@ -736,7 +739,7 @@ namespace MimeRia.Schedule
             DateTime adate = date.Date;
             DateTime startDate = adate.AddHours(0);
             AppointmentsSubsetCollection appointObj =
-                ScheduleCalendarInfo.Owners[jobprocess.Process.ProcessID].GetAppointmentsInRange(startDate,
+                ScheduleCalendarInfo.Owners[jobprocess.Process.ProcessID.ToString()].GetAppointmentsInRange(startDate,
                                                                                                  startDate.AddHours(23).
                                                                                                      AddMinutes(59));
 
