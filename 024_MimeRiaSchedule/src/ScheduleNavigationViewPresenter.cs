@@ -29,6 +29,7 @@ namespace MimeRia.Schedule
         private RenvoRaConfigService cutConfigService;
         private BatchCollection batchCollection;
         private int currentmonthnumber;
+        private int currentyearnumber;
         private DateTime activeDate;
         private IiLevelMessageBoxService messageBoxService;
         /// <summary>
@@ -157,24 +158,26 @@ namespace MimeRia.Schedule
             // Records the month of ActiveDate, not of the requested range, as the loaded month
             // that IsDateInRange compares against.
             currentmonthnumber = this.ActiveDate.Month;
+            currentyearnumber = this.ActiveDate.Year;
             return workflowService.GetJobCollectionInDateRange(StartDate, EndDate);
         }
 
         public BatchCollection GetBatchCollection(DateTime startDate, DateTime endDate)
         {
             currentmonthnumber = this.ActiveDate.Month;
+            currentyearnumber = this.ActiveDate.Year;
             return WorkflowService.GetAllBatchesWithJobs(startDate, endDate);
         }
 
         /// <summary>
-        /// True only when something has been loaded and the date falls in the same month number;
-        /// the year is not compared, so March of another year also matches.
+        /// True only when something has been loaded and the date falls in the same month number
+        /// and year.
         /// </summary>
         public bool IsDateInRange(DateTime activeDate)
         {
             if (currentmonthnumber != 0)
             {
-                if (currentmonthnumber == activeDate.Month)
+                if (currentmonthnumber == activeDate.Month && currentyearnumber == activeDate.Year)
                     return true;
                 else
                     return false;
