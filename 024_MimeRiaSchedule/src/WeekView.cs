@@ -83,7 +83,7 @@ namespace MimeRia.Schedule
         {
             if (_presenter.JobSchedulingWorkItem.CalenderView == "WeekView")
             {
-                WeekViewPrintDocument.PrintStyle = SchedulePrintStyle.Daily;
+                WeekViewPrintDocument.PrintStyle = SchedulePrintStyle.Weekly;
                 // The smaller font applies only while printing and is put back to 8 pt afterwards,
                 // even when the dialog is cancelled.
                 WeekViewPrintDocument.CalendarLook.AppointmentAppearance.FontData.SizeInPoints = 7.0f;
