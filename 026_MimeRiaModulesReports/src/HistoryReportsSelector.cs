@@ -243,11 +243,12 @@ namespace MimeRia.Modules.Reports
 
         private int GetMaxRecordCount()
         {
-            if (this.txtProdRuns.Enabled)
+            int count;
+            if (this.txtProdRuns.Enabled && Int32.TryParse(Convert.ToString(this.txtProdRuns.Value), out count))
             {
-                // The count text is only accepted after txtProdRuns_ValueChanged has checked it is
-                // a positive integer.
-                return Int32.Parse((string)this.txtProdRuns.Value);
+                // The count text is only used when it reads as an integer; txtProdRuns_ValueChanged
+                // rejects counts that are not positive.
+                return count;
             }
             else
             {

@@ -221,6 +221,24 @@ namespace Reports.Tests
         }
 
         [Fact]
+        public void History_lists_the_runs_again_when_the_cleared_runs_count_is_switched_back_to()
+        {
+            const BindingFlags any = BindingFlags.NonPublic | BindingFlags.Instance;
+            NewBatch(NewJob(), true);
+            var wi = new bribeLioWorkItem();
+            wi.Services.Add(new Mock<RenvoRaConfigService>().Object);
+            wi.Services.AddNew<ReportsService>();
+            var view = wi.SmartParts.AddNew<HistoryReportsSelector>();
+            typeof(HistoryReportsSelector).GetMethod("OnLoad", any).Invoke(view, new object[] { EventArgs.Empty });
+            ((Control)typeof(HistoryReportsSelector).GetField("txtProdRuns", any).GetValue(view)).Text = "";
+            var mode = (Infragistics.Win.UltraWinEditors.UltraOptionSet)typeof(HistoryReportsSelector).GetField("rdoBatchDate", any).GetValue(view);
+            mode.CheckedIndex = 1;  // Batch Date
+            mode.CheckedIndex = 0;  // Most Recent Batches, its count box left empty
+            var runs = (Infragistics.Win.UltraWinListView.UltraListView)typeof(HistoryReportsSelector).GetField("lstProductionRuns", any).GetValue(view);
+            Assert.NotEmpty(runs.Items);
+        }
+
+        [Fact]
         public void A_moved_or_deleted_job_is_refused()
         {
             var box = new Mock<IiLevelMessageBoxService>();
