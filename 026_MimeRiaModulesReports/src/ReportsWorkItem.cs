@@ -37,7 +37,7 @@ namespace MimeRia.Modules.Reports
         public void DesignReportsHandler(object source, EventArgs e)
         {
             // The designer opens only while the selected job is neither moved nor deleted.
-            if (!ValidateIfDeletedOrMoved(selectedNode))
+            if (selectedNode == null || !ValidateIfDeletedOrMoved(selectedNode))
             {
                 ShowDialog<DesignReportsView>();
             }
