@@ -308,7 +308,17 @@ namespace MimeRia.Modules.Reports.Services
             thrdParms.Add(new DELEGATE_UpdateProgress(this.UpdateProgress));
             thrdParms.Add(new DELEGATE_CloseProgress(this.CloseProgress));
 
-            Thread thrdPrintReport = new Thread(new ParameterizedThreadStart(this.printReports));
+            Thread thrdPrintReport = new Thread(new ParameterizedThreadStart(delegate(Object o)
+            {
+                try
+                {
+                    this.printReports(o);
+                }
+                catch (System.Exception)
+                {
+                    // A failed report ends the batch; the progress display is already closed.
+                }
+            }));
             thrdPrintReport.Name = "PrintReportThread";
             // STA is needed because the report windows and print dialogs use COM and Windows
             // Forms.
@@ -409,13 +419,18 @@ namespace MimeRia.Modules.Reports.Services
 
 
             // Reports print in list order, one at a time on this thread.
-            for (int i = 0; i < reportsToPrint.Count; i++)
+            try
             {
-                PrintReport((Hashtable)parameters[i], reportsToPrint[i].ToString(), printParams);
+                for (int i = 0; i < reportsToPrint.Count; i++)
+                {
+                    PrintReport((Hashtable)parameters[i], reportsToPrint[i].ToString(), printParams);
+                }
             }
-
-            // Runs only when every report has printed without throwing.
-            hideDel();
+            finally
+            {
+                // Runs whether or not every report printed without throwing.
+                hideDel();
+            }
         }
 
         private int LaunchReport(Hashtable parameters,
