@@ -159,6 +159,24 @@ namespace Users.Tests
         }
 
         [Fact]
+        public void DeleteRemovesTheActiveUserThatTheConfirmationNamesWhenNoRowIsSelected()
+        {
+            NewUser("dropped", "pw");
+            FrmUserManager manager = work.SmartParts.FindByType<FrmUserManager>()[0];
+            var userGrid = (CntrlUserDetailsGrid)manager.Controls.Find("cntrlUserDetailsGrid1", true)[0];
+            ToolStrip strip = (ToolStrip)manager.Controls.Find("toolStrip1", true)[0];
+            CloseDialogs(f =>
+            {
+                userGrid.UserGrid.ActiveRow = userGrid.UserGrid.Rows.First(r => r.Cells[0].Text == "dropped");
+                userGrid.UserGrid.Selected.Rows.Clear();
+                strip.Items[4].PerformClick();
+            });
+            root.Commands[CommandNames.UserManager].Execute();
+            Assert.Contains("MSG_CONFIRMDELETE", boxes.Shown);
+            Assert.False(users.UserService.DoesUserExist("dropped"));
+        }
+
+        [Fact]
         public void AUserAddedWithAGroupLogsInWithHisPasswordAndTheGroupsPermissions()
         {
             PermissionGroup stock = NewGroup("Stock", "Inventory");

@@ -608,8 +608,8 @@ namespace MimeRia.Modules.Users.Views
         {
             if (cntrlUserDetailsGrid1.UserGrid.ActiveRow != null)
             {
-                // The confirmation names only the active row. The delete list below is built from
-                // every selected row instead.
+                // The confirmation names only the active row, and the delete list below holds
+                // that same row.
                 string userName = cntrlUserDetailsGrid1.UserGrid.ActiveRow.Cells[0].Text;
                 DialogResult result = this.bribeLioWorkItem.MessageBoxService.ShowDialogForMessageId("MSG_CONFIRMDELETE",
                     "user '" + userName + "'",
@@ -620,9 +620,8 @@ namespace MimeRia.Modules.Users.Views
                     ArrayList userNameCollection = new ArrayList();
                     foreach (UltraGridRow row in cntrlUserDetailsGrid1.UserGrid.Rows)
                     {
-                        // Only rows with Selected set are passed to DeleteUsers. The active row is
-                        // included only if it is also selected, so the list can be empty.
-                        if (row.Selected)
+                        // Only one row can be active, so this list holds at most the active user.
+                        if (row.Activated)
                         {
                             userNameCollection.Add(row.Cells[0].Text);
                         }
