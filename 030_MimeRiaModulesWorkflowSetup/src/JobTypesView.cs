@@ -186,10 +186,11 @@ namespace MimeRia.Modules.WorkflowSetup
                 deletedWorkflowName += (deletedWorkflow.WorkflowJobType == null) ? " " : deletedWorkflow.WorkflowJobType.JobTypeName;
                 // A WorkflowID of 0 marks a workflow added in this session and never saved, so its
                 // row is only removed from the grid and it is not queued in DeletedWorkflows.
-                if (deletedWorkflow.WorkflowID == 0 && _presenter.ConfirmDeleteWorkflow(deletedWorkflowName))
+                if (deletedWorkflow.WorkflowID == 0)
                 {
                     // remove added workflow directly.
-                    this.grdWorkflowKeys.Selected.Rows[0].Delete(false);
+                    if (_presenter.ConfirmDeleteWorkflow(deletedWorkflowName))
+                        this.grdWorkflowKeys.Selected.Rows[0].Delete(false);
                 }
                 else if (_presenter.CanWorkflowBeDeleted(deletedWorkflow))
                 {
