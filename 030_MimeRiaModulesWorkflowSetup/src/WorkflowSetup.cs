@@ -225,7 +225,10 @@ namespace MimeRia.Modules.WorkflowSetup
             // also marks the row for update. Every other key in any cell is suppressed.
             if (grdWorkflowProcessCollection.ActiveCell != null && grdWorkflowProcessCollection.ActiveCell.Column.Key.Equals(durationColumn) && IsNumber(e.KeyCode))
             {
-                ((WorkflowProcess)(grdWorkflowProcessCollection.ActiveRow.ListObject)).EntityAction = EntityAction.Update;
+                if (grdWorkflowProcessCollection.ActiveRow.ListObject != null)
+                {
+                    ((WorkflowProcess)(grdWorkflowProcessCollection.ActiveRow.ListObject)).EntityAction = EntityAction.Update;
+                }
             }
             else
             {
@@ -363,9 +366,12 @@ namespace MimeRia.Modules.WorkflowSetup
 
                 if (result == DialogResult.Yes)
                 {
-                    // Yes saves through OK. If the save fails the dialog stays open. Cancel does
+                    // Yes saves the processes. If the save fails the dialog stays open. Cancel does
                     // nothing and leaves the user here.
-                    okButton_Click(null, null);
+                    if (_presenter.SaveWorkflowProcesses(GetAllProcessesFromGrid(grdWorkflowProcessCollection.Rows)))
+                    {
+                        CloseMeAndOpenWorkflowPopup();
+                    }
                 }
                 else if (result == DialogResult.No)
                 {
