@@ -151,9 +151,9 @@ namespace MimeRia.Modules.WorkflowSetup
 
             //First Validate the processes collection
             UpdateResult res = this.workflowService.ValidateWorkflowProcessCollection
-                (this.workflow.WorkflowProcessCollection);
-            // Validation runs on the workflow's current collection, not on the grid items passed
-            // in, so a reordered grid is checked in its old order before it is taken over.
+                (this.orderChanged ? processes : this.workflow.WorkflowProcessCollection);
+            // Validation runs on the collection that will be saved: the grid items when the order
+            // has changed, otherwise the workflow's current collection.
             if (res.Result == true)
             {
                 //Take over the grid's order if it has changed.
