@@ -66,7 +66,7 @@ namespace MimeRia.Infrastructure.JalriTo
                return;
             }
             // not a property; try for Set-type method
-            MethodInfo TargetMethod = GetType().GetMethod("Set" + property, new Type[]{value.GetType()});
+            MethodInfo TargetMethod = null == value ? null : GetType().GetMethod("Set" + property, new Type[]{value.GetType()});
             if(null != TargetMethod)
                TargetMethod.Invoke(this, new object[]{value});
          }
