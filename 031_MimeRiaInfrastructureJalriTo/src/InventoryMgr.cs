@@ -47,6 +47,7 @@ namespace MimeRia.Infrastructure.JalriTo
 
 			// Deletes take effect only when committed here.
 			dm.CommitAll();
+			inventoryCol = null;
 		}
 
         public InventoryItem[] GetInventoryItems() {
@@ -100,6 +101,7 @@ namespace MimeRia.Infrastructure.JalriTo
             }
             // All new rows are committed together, after every item has been set.
             dm.CommitAll();
+            this.inventoryCol = null;
         }
 
         #region Helper method
