@@ -495,10 +495,12 @@ namespace JalriTo.optifab
 
 			OptifabLock aLock = alock.GetLock( LockResource.TJProductItem, pItemsIDs);
 
-			// Nothing is read or changed unless the lock is held. If loading fails, no catch or
-			// finally runs, so the lock is never released.
+			// Nothing is read or changed unless the lock is held. The finally block frees the lock
+			// even if loading fails.
 			if (aLock.Success)
 			{
+				try
+				{
 				dm.QueryCriteria.Clear();
                 dm.QueryCriteria.And(JoinPath.TJProductItem.Columns.ProductID, pIDs, MatchType.Contained);
                 TJProductItemCollection items = dm.GetTJProductItemCollection();
@@ -566,8 +568,6 @@ namespace JalriTo.optifab
                     }
                 }
 
-                try
-                {
                     dm.CommitAll();
                 }
                 catch (SqlException ex)
@@ -611,6 +611,8 @@ namespace JalriTo.optifab
 
             if (aLock.Success)
             {
+                try
+                {
                 dm.QueryCriteria.Clear();
                 dm.QueryCriteria.And(JoinPath.NonTJProductItem.Columns.SupplierSeries, pIDs, MatchType.Contained);
                 NonTJProductItemCollection items = dm.GetNonTJProductItemCollection();
@@ -682,8 +684,6 @@ namespace JalriTo.optifab
                     p.Delete();
                 }
 
-                try
-                {
                     dm.CommitAll();
                 }
                 catch (SqlException ex)
