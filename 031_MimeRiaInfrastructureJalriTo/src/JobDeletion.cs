@@ -20,6 +20,11 @@ namespace MimeRia.Infrastructure.JalriTo {
             dbMgr = new DataManager(connStr);
         }
 
+        public JobDeletion(string connStr, int jobId) {
+            this.jobId = jobId;
+            dbMgr = new DataManager(connStr);
+        }
+
         public JobDeletion(int jobId) {
             this.jobId = jobId;
             dbMgr = new DataManager(Config.Dsn);
