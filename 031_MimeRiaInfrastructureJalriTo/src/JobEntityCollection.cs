@@ -115,15 +115,18 @@ namespace MimeRia.Infrastructure.JalriTo {
 			dbmgr.QueryCriteria.Clear();
 			dbmgr.QueryCriteria.And(JoinPath.ProjectGrouping.Columns.ChildID, idsList, MatchType.In);
 			ProjectGroupingCollection grpCol = dbmgr.GetProjectGroupingCollection();
-			// This pass does not skip repeated ids, so a job with several rows yields several
-			// entities.
+			// This pass skips repeated ids, so a job with several rows yields one
+			// entity.
+			ArrayList addedIds = new ArrayList();
 			foreach (DataRow dataRow in dataSet.Tables[0].Rows) {
 				//if the job is not open on issue 2800, need to refrest the tree after new JOB created
 				if (dataRow["Status"].ToString() != JobStatus.Open.ToString()
-						|| (bool)dataRow[this.isDelete]) {
+						|| (bool)dataRow[this.isDelete]
+						|| addedIds.Contains(dataRow[this.materialListId].ToString())) {
 					continue;
 				}
 				string thisMaterialListId = dataRow[this.materialListId].ToString();
+				addedIds.Add(thisMaterialListId);
 				JobEntity jobEntity = new JobEntity();
 				jobEntity.JobID = dataRow[this.materialListId].ToString();
 				list.Add(jobEntity);
