@@ -32,7 +32,7 @@ namespace MimeRia.Infrastructure.JalriTo
 
             data.FillDataSet(oResult, ds, false);
 
-            if (oResult.Length > 0 && oCallError != null)
+            if (oResult.Length == 0 && oCallError == null)
             {
                 return ds;
             }
