@@ -1,4 +1,5 @@
 using System;
+using System.Globalization;
 using System.Xml;
 using OrmLib;
 using MimeRia.Infrastructure.JalriTo;
@@ -62,10 +63,10 @@ namespace MimeRia.Infrastructure.JalriTo
 			base.Populate();
 			// Each child element must exist, or the indexer returns null and InnerText throws.
 			// Each value must parse as a decimal.
-			cutOperation.X = decimal.Parse(xmlNode["x"].InnerText);
-			cutOperation.Y = decimal.Parse(xmlNode["y"].InnerText);
-			cutOperation.Length = decimal.Parse(xmlNode["length"].InnerText);
-			cutOperation.Width = decimal.Parse(xmlNode["width"].InnerText);
+			cutOperation.X = decimal.Parse(xmlNode["x"].InnerText, CultureInfo.InvariantCulture);
+			cutOperation.Y = decimal.Parse(xmlNode["y"].InnerText, CultureInfo.InvariantCulture);
+			cutOperation.Length = decimal.Parse(xmlNode["length"].InnerText, CultureInfo.InvariantCulture);
+			cutOperation.Width = decimal.Parse(xmlNode["width"].InnerText, CultureInfo.InvariantCulture);
 		}
 		#endregion
 	}
@@ -78,10 +79,10 @@ namespace MimeRia.Infrastructure.JalriTo
 		{
 			// The fence and table distances go into X and Y. The cut and bevel angles go into
 			// Angle and Bevel.
-			cutOperation.X = decimal.Parse(xmlNode["distanceFromFence"].InnerText);
-			cutOperation.Y = decimal.Parse(xmlNode["distanceFromTableSurface"].InnerText);
-			cutOperation.Angle = decimal.Parse(xmlNode["cutAngle"].InnerText);
-			cutOperation.Bevel = decimal.Parse(xmlNode["bevelAngle"].InnerText);
+			cutOperation.X = decimal.Parse(xmlNode["distanceFromFence"].InnerText, CultureInfo.InvariantCulture);
+			cutOperation.Y = decimal.Parse(xmlNode["distanceFromTableSurface"].InnerText, CultureInfo.InvariantCulture);
+			cutOperation.Angle = decimal.Parse(xmlNode["cutAngle"].InnerText, CultureInfo.InvariantCulture);
+			cutOperation.Bevel = decimal.Parse(xmlNode["bevelAngle"].InnerText, CultureInfo.InvariantCulture);
 		}
 		#endregion
 	}
@@ -94,10 +95,10 @@ namespace MimeRia.Infrastructure.JalriTo
 		{
 			// Reads the same element names and field mapping as the left end cut. Only the CutType
 			// code set by the factory differs.
-			cutOperation.X = decimal.Parse(xmlNode["distanceFromFence"].InnerText);
-			cutOperation.Y = decimal.Parse(xmlNode["distanceFromTableSurface"].InnerText);
-			cutOperation.Angle = decimal.Parse(xmlNode["cutAngle"].InnerText);
-			cutOperation.Bevel = decimal.Parse(xmlNode["bevelAngle"].InnerText);
+			cutOperation.X = decimal.Parse(xmlNode["distanceFromFence"].InnerText, CultureInfo.InvariantCulture);
+			cutOperation.Y = decimal.Parse(xmlNode["distanceFromTableSurface"].InnerText, CultureInfo.InvariantCulture);
+			cutOperation.Angle = decimal.Parse(xmlNode["cutAngle"].InnerText, CultureInfo.InvariantCulture);
+			cutOperation.Bevel = decimal.Parse(xmlNode["bevelAngle"].InnerText, CultureInfo.InvariantCulture);
 		}
 		#endregion
 	}
@@ -110,10 +111,10 @@ namespace MimeRia.Infrastructure.JalriTo
 		{
 			// X is measured along the joist and Y down from its top edge. The hole's length and
 			// width go into Length and Width.
-			cutOperation.X = decimal.Parse(xmlNode["distanceAlongTheJoist"].InnerText);
-			cutOperation.Y = decimal.Parse(xmlNode["distanceFromTopOfJoist"].InnerText);
-			cutOperation.Length = decimal.Parse(xmlNode["lengthOfHole"].InnerText);
-			cutOperation.Width = decimal.Parse(xmlNode["widthOfHole"].InnerText);
+			cutOperation.X = decimal.Parse(xmlNode["distanceAlongTheJoist"].InnerText, CultureInfo.InvariantCulture);
+			cutOperation.Y = decimal.Parse(xmlNode["distanceFromTopOfJoist"].InnerText, CultureInfo.InvariantCulture);
+			cutOperation.Length = decimal.Parse(xmlNode["lengthOfHole"].InnerText, CultureInfo.InvariantCulture);
+			cutOperation.Width = decimal.Parse(xmlNode["widthOfHole"].InnerText, CultureInfo.InvariantCulture);
 		}
 		#endregion
 	}
@@ -125,9 +126,9 @@ namespace MimeRia.Infrastructure.JalriTo
 		internal override void Populate()
 		{
 			// Only Diameter is set for a round hole. Length and Width are left as they were.
-			cutOperation.X = decimal.Parse(xmlNode["distanceAlongTheJoist"].InnerText);
-			cutOperation.Y = decimal.Parse(xmlNode["distanceFromTopOfJoist"].InnerText);
-			cutOperation.Diameter = decimal.Parse(xmlNode["holeDiameter"].InnerText);
+			cutOperation.X = decimal.Parse(xmlNode["distanceAlongTheJoist"].InnerText, CultureInfo.InvariantCulture);
+			cutOperation.Y = decimal.Parse(xmlNode["distanceFromTopOfJoist"].InnerText, CultureInfo.InvariantCulture);
+			cutOperation.Diameter = decimal.Parse(xmlNode["holeDiameter"].InnerText, CultureInfo.InvariantCulture);
 		}
 		#endregion
 	}

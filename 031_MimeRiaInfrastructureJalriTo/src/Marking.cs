@@ -1,4 +1,5 @@
 using System;
+using System.Globalization;
 using System.Xml;
 using OrmLib;
 using MimeRia.Infrastructure.JalriTo;
@@ -87,7 +88,7 @@ namespace MimeRia.Infrastructure.JalriTo
 			// before parsing.
 			base.Populate();
 			this.MarkOperation.Label = xmlNode["textForLabel"].InnerText;
-			this.MarkOperation.X1 = decimal.Parse(xmlNode["lengthToMark"].InnerText);
+			this.MarkOperation.X1 = decimal.Parse(xmlNode["lengthToMark"].InnerText, CultureInfo.InvariantCulture);
 		}
 		#endregion
 	}
@@ -99,8 +100,8 @@ namespace MimeRia.Infrastructure.JalriTo
 		internal override void Populate()
 		{
 			// Both positions are required, and a missing element throws on InnerText.
-			this.MarkOperation.X1 = decimal.Parse(xmlNode["lengthToMark1"].InnerText);
-			this.MarkOperation.X2 = decimal.Parse(xmlNode["lengthToMark2"].InnerText);			
+			this.MarkOperation.X1 = decimal.Parse(xmlNode["lengthToMark1"].InnerText, CultureInfo.InvariantCulture);
+			this.MarkOperation.X2 = decimal.Parse(xmlNode["lengthToMark2"].InnerText, CultureInfo.InvariantCulture);			
 		}
 		#endregion
 	}
@@ -112,7 +113,7 @@ namespace MimeRia.Infrastructure.JalriTo
 		internal override void Populate()
 		{
 			this.MarkOperation.Label = xmlNode["textForLabel"].InnerText;
-			this.MarkOperation.X1 = decimal.Parse(xmlNode["lengthToMark"].InnerText);		
+			this.MarkOperation.X1 = decimal.Parse(xmlNode["lengthToMark"].InnerText, CultureInfo.InvariantCulture);		
 		}
 		#endregion
 	}
@@ -124,7 +125,7 @@ namespace MimeRia.Infrastructure.JalriTo
 		internal override void Populate()
 		{
 			this.MarkOperation.Label = xmlNode["textForLabel"].InnerText;
-			this.MarkOperation.X1 = decimal.Parse(xmlNode["lengthToMark"].InnerText);			
+			this.MarkOperation.X1 = decimal.Parse(xmlNode["lengthToMark"].InnerText, CultureInfo.InvariantCulture);			
 			// The justification element must be present. Its text is converted through
 			// GetJustificaiton.
 			this.MarkOperation.Justification = GetJustificaiton(xmlNode["justification"].InnerText);
@@ -138,7 +139,7 @@ namespace MimeRia.Infrastructure.JalriTo
 		#region Method: Populate
 		internal override void Populate()
 		{
-			this.MarkOperation.X1 = decimal.Parse(xmlNode["lengthToMark"].InnerText);			
+			this.MarkOperation.X1 = decimal.Parse(xmlNode["lengthToMark"].InnerText, CultureInfo.InvariantCulture);			
 		}
 		#endregion
 	}

@@ -349,7 +349,7 @@ namespace MimeRia.Infrastructure.JalriTo
                     }
                     if (lengthNode.LocalName == XmlTag.DECIMAL_LENGTH)
                     {
-                        materialListDetail.DecimalLength = decimal.Parse(lengthNode.InnerText);
+                        materialListDetail.DecimalLength = decimal.Parse(lengthNode.InnerText, System.Globalization.CultureInfo.InvariantCulture);
                     }
                 }
 

@@ -906,7 +906,7 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
 			else
 				ErrorFlag = true;
 			Writer.WriteLine("        <lengthDescription>" + Record[ARCHICAD_PIECE_FIELDS.Length.Key] + "</lengthDescription>");
-			Writer.WriteLine("        <decimalLength>" + GetDouble(Record[ARCHICAD_PIECE_FIELDS.DecimalLength.Key]) + "</decimalLength>");
+			Writer.WriteLine("        <decimalLength>" + GetNumber(Record[ARCHICAD_PIECE_FIELDS.DecimalLength.Key]) + "</decimalLength>");
 			Writer.WriteLine("      </lengthDetail>");
 			string cutValue;
 			if (Record[ARCHICAD_PIECE_FIELDS.CutOrder.Key].ToUpper().Equals(NO_CUT_ORDER))
@@ -941,41 +941,41 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
 			Writer.WriteLine("        <" + cutOp + ">");
 			if (Record[ARCHICAD_SUBCAT_FIELDS.SubCategory.Key].Equals(ARCHICAD_CUT_OPERATIONS.leftEndCut.Description))
 			{
-				Writer.WriteLine("          <distanceFromFence>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field1.Key]) + "</distanceFromFence>");
-				Writer.WriteLine("          <distanceFromTableSurface>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</distanceFromTableSurface>");
-				Writer.WriteLine("          <cutAngle>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field3.Key]) + "</cutAngle>");
-				Writer.WriteLine("          <bevelAngle>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field4.Key]) + "</bevelAngle>");
+				Writer.WriteLine("          <distanceFromFence>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field1.Key]) + "</distanceFromFence>");
+				Writer.WriteLine("          <distanceFromTableSurface>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</distanceFromTableSurface>");
+				Writer.WriteLine("          <cutAngle>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field3.Key]) + "</cutAngle>");
+				Writer.WriteLine("          <bevelAngle>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field4.Key]) + "</bevelAngle>");
 			}
 			else
 				if (Record[ARCHICAD_SUBCAT_FIELDS.SubCategory.Key].Equals(ARCHICAD_CUT_OPERATIONS.rightEndCut.Description))
 				{
-					Writer.WriteLine("          <distanceFromFence>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field1.Key]) + "</distanceFromFence>");
-					Writer.WriteLine("          <distanceFromTableSurface>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</distanceFromTableSurface>");
-					Writer.WriteLine("          <cutAngle>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field3.Key]) + "</cutAngle>");
-					Writer.WriteLine("          <bevelAngle>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field4.Key]) + "</bevelAngle>");
+					Writer.WriteLine("          <distanceFromFence>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field1.Key]) + "</distanceFromFence>");
+					Writer.WriteLine("          <distanceFromTableSurface>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</distanceFromTableSurface>");
+					Writer.WriteLine("          <cutAngle>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field3.Key]) + "</cutAngle>");
+					Writer.WriteLine("          <bevelAngle>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field4.Key]) + "</bevelAngle>");
 				}
 				else
 					if (Record[ARCHICAD_SUBCAT_FIELDS.SubCategory.Key].Equals(ARCHICAD_CUT_OPERATIONS.rectangularCut.Description))
 					{
-						Writer.WriteLine("          <distanceAlongTheJoist>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field1.Key]) + "</distanceAlongTheJoist>");
-						Writer.WriteLine("          <distanceFromTopOfJoist>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</distanceFromTopOfJoist>");
-						Writer.WriteLine("          <lengthOfHole>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field3.Key]) + "</lengthOfHole>");
-						Writer.WriteLine("          <widthOfHole>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field4.Key]) + "</widthOfHole>");
+						Writer.WriteLine("          <distanceAlongTheJoist>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field1.Key]) + "</distanceAlongTheJoist>");
+						Writer.WriteLine("          <distanceFromTopOfJoist>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</distanceFromTopOfJoist>");
+						Writer.WriteLine("          <lengthOfHole>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field3.Key]) + "</lengthOfHole>");
+						Writer.WriteLine("          <widthOfHole>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field4.Key]) + "</widthOfHole>");
 					}
 					else
 						if (Record[ARCHICAD_SUBCAT_FIELDS.SubCategory.Key].Equals(ARCHICAD_CUT_OPERATIONS.roundCut.Description))
 						{
-							Writer.WriteLine("          <distanceAlongTheJoist>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field1.Key]) + "</distanceAlongTheJoist>");
-							Writer.WriteLine("          <distanceFromTopOfJoist>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</distanceFromTopOfJoist>");
-							Writer.WriteLine("          <holeDiameter>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field3.Key]) + "</holeDiameter>");
+							Writer.WriteLine("          <distanceAlongTheJoist>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field1.Key]) + "</distanceAlongTheJoist>");
+							Writer.WriteLine("          <distanceFromTopOfJoist>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</distanceFromTopOfJoist>");
+							Writer.WriteLine("          <holeDiameter>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field3.Key]) + "</holeDiameter>");
 						}
 						else
 							if (Record[ARCHICAD_SUBCAT_FIELDS.SubCategory.Key].Equals(ARCHICAD_CUT_OPERATIONS.ovalCut.Description))
 							{
-								Writer.WriteLine("          <x>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field1.Key]) + "</x>");
-								Writer.WriteLine("          <y>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</y>");
-								Writer.WriteLine("          <length>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field3.Key]) + "</length>");
-								Writer.WriteLine("          <width>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field4.Key]) + "</width>");
+								Writer.WriteLine("          <x>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field1.Key]) + "</x>");
+								Writer.WriteLine("          <y>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</y>");
+								Writer.WriteLine("          <length>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field3.Key]) + "</length>");
+								Writer.WriteLine("          <width>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field4.Key]) + "</width>");
 							}
 			Writer.WriteLine("        </" + cutOp + ">");
 		}
@@ -991,25 +991,25 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
 			if (Record[ARCHICAD_SUBCAT_FIELDS.SubCategory.Key].Equals(ARCHICAD_MARK_OPERATIONS.accessoryLabel.Description))
 			{
 				Writer.WriteLine("          <textForLabel>" + Record[ARCHICAD_SUBCAT_FIELDS.Field1.Key] + "</textForLabel>");
-				Writer.WriteLine("          <lengthToMark>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</lengthToMark>");
+				Writer.WriteLine("          <lengthToMark>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</lengthToMark>");
 			}
 			else
 				if (Record[ARCHICAD_SUBCAT_FIELDS.SubCategory.Key].Equals(ARCHICAD_MARK_OPERATIONS.doubleMark.Description))
 				{
-					Writer.WriteLine("          <lengthToMark1>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field1.Key]) + "</lengthToMark1>");
-					Writer.WriteLine("          <lengthToMark2>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</lengthToMark2>");
+					Writer.WriteLine("          <lengthToMark1>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field1.Key]) + "</lengthToMark1>");
+					Writer.WriteLine("          <lengthToMark2>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</lengthToMark2>");
 				}
 				else
 					if (Record[ARCHICAD_SUBCAT_FIELDS.SubCategory.Key].Equals(ARCHICAD_MARK_OPERATIONS.holeLabel.Description))
 					{
 						Writer.WriteLine("          <textForLabel>" + Record[ARCHICAD_SUBCAT_FIELDS.Field1.Key] + "</textForLabel>");
-						Writer.WriteLine("          <lengthToMark>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</lengthToMark>");
+						Writer.WriteLine("          <lengthToMark>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</lengthToMark>");
 					}
 					else
 						if (Record[ARCHICAD_SUBCAT_FIELDS.SubCategory.Key].Equals(ARCHICAD_MARK_OPERATIONS.intersectLabel.Description))
 						{
 							Writer.WriteLine("          <textForLabel>" + Record[ARCHICAD_SUBCAT_FIELDS.Field1.Key] + "</textForLabel>");
-							Writer.WriteLine("          <lengthToMark>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</lengthToMark>");
+							Writer.WriteLine("          <lengthToMark>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field2.Key]) + "</lengthToMark>");
 							markJustification = ARCHICAD_MARK_JUSTIFICATION.MatchDesc(Record[ARCHICAD_SUBCAT_FIELDS.Field3.Key]).ToString();
 							if (markJustification == null)
 								ErrorFlag = true;
@@ -1018,7 +1018,7 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
 						else
 							if (Record[ARCHICAD_SUBCAT_FIELDS.SubCategory.Key].Equals(ARCHICAD_MARK_OPERATIONS.singleMark.Description))
 							{
-								Writer.WriteLine("          <lengthToMark>" + GetDouble(Record[ARCHICAD_SUBCAT_FIELDS.Field1.Key]) + "</lengthToMark>");
+								Writer.WriteLine("          <lengthToMark>" + GetNumber(Record[ARCHICAD_SUBCAT_FIELDS.Field1.Key]) + "</lengthToMark>");
 							}
 			Writer.WriteLine("        </" + markOp + ">");
 		}
@@ -1070,6 +1070,14 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
 			}
 			catch (Exception ex){}
 			return 0.0;
+		}
+
+		/// <summary>
+		/// A number as the XML layout holds it, with a dot for the decimal separator whatever the culture.
+		/// </summary>
+		private static string GetNumber(string S)
+		{
+			return GetDouble(S).ToString(System.Globalization.CultureInfo.InvariantCulture);
 		}
 	}
 }

@@ -371,7 +371,7 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
         {
             foreach (DataRow dr in dt.Rows)
             {
-                decimal length = Convert.ToDecimal(dr["decimalLength"]);
+                decimal length = Convert.ToDecimal(dr["decimalLength"], System.Globalization.CultureInfo.InvariantCulture);
                 dr["LengthDescription"] = Infrastructure.bribeLioSharedServices.UOM.StringDimenConvert.GetInstance().
                                                                           FormatInchesToFootInchSixteenths(Infrastructure.bribeLioSharedServices.UOM.UnitConversion.GetInstance().
                                                                           Convert((double)length, Infrastructure.bribeLioSharedServices.UOM.UOM.millimeter.Name, Infrastructure.bribeLioSharedServices.UOM.UOM.inch.Name).ToString());
