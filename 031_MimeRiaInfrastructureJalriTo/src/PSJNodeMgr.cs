@@ -177,7 +177,7 @@ namespace MimeRia.Infrastructure.JalriTo
 
 		/// <summary>
 		/// Throws if no project matches, because pjcol[0] is read without a count check. It runs on
-		/// dbmgr, and the finally block closes dbmgr's connection.
+		/// dbmgr, and the finally block releases only the separate dManager, leaving dbmgr open.
 		/// </summary>
 		private string GetProjectStatus(string projectId)
 		{
@@ -196,7 +196,7 @@ namespace MimeRia.Infrastructure.JalriTo
 			}
 			finally
 			{
-				ReleaseConnection(dbmgr);
+				ReleaseConnection(dManager);
 			}
 			return status;
 		}
