@@ -100,7 +100,6 @@ namespace MimeRia.Infrastructure.JalriTo
                 product.TotLinFtg = (decimal)rowx.DecimalLength;
                 product.Quantity = (int)rowx.ProductQuantity;
                 product.ProductId = rowx.ProductID;
-                productsList.Add(product);
 
                 product.OutfeedOptimization = outfeedOptimization;
                 product.Level = level;
@@ -152,6 +151,8 @@ namespace MimeRia.Infrastructure.JalriTo
                 ht.Add(materialListRow.MaterialListID.ToString(), temp);
             }
             this.projectGroup = (string)ht[materialListRow.MaterialListID.ToString()];
+
+            project = materialListRow.Site.Project.ProjectName;
 
             projectName = materialListRow.Site.Project.ProjectName;
             level = materialListRow.PlanLevel;
@@ -265,7 +266,7 @@ namespace MimeRia.Infrastructure.JalriTo
             product.SiteName = siteName;
             product.MaterialListName = materialListName;
             product.ProjectGroup = projectGroup;
-            product.Uom = uom;
+            product.Uom = row.UnitOfMeasurement;
 
             product.materialListDetailId = row.MaterialListDetailID;
             product.OutfeedOptimization = row.OutfeedOptimization;
