@@ -28,7 +28,7 @@ namespace MimeRia.Infrastructure.JalriTo
 			// StatusID is registered as not nullable, unlike PropertyStatus and SortOrder; the key
 			// strings here must match the property accessors exactly.
 			this.Fields.Add("StatusID", new OrmLib.FieldMap("StatusID", System.Data.SqlDbType.Int, 0, 10, false, this));
-			this.Fields.Add("PropertyStatus", new OrmLib.FieldMap("PropertyStatus", System.Data.SqlDbType.VarChar, 0, 50, true, this));
+			this.Fields.Add("PropertyStatus", new OrmLib.FieldMap("Status", System.Data.SqlDbType.VarChar, 0, 50, true, this));
 			this.Fields.Add("SortOrder", new OrmLib.FieldMap("SortOrder", System.Data.SqlDbType.Int, 0, 10, true, this));
 		}
 		
