@@ -647,11 +647,11 @@ namespace MimeRia.Infrastructure.JalriTo
             WorkflowJobGroupToJobLocationAssignment wjg2jl = GetWorkflowJobGroupToJobLocationAssignment(dbManager, groupId, locationid);
             WorkflowJobGroupToWorkflowJobTypeAssignment wjg2wjt = GetWorkflowJobGroupToWorkflowJobTypeAssignment(dbManager, groupId, typeid);
            JobToWorkflowAssignment jw = dbManager.NewJobToWorkflowAssignment(materialList, wjg2wjt);
-           // A null location or "0" means no location link. Note that the raw locationid is stored
-           // here, not the ID of wjg2jl.
+           // A null location or "0" means no location link. Otherwise the looked-up wjg2jl is
+           // linked.
            if (locationid != null && locationid != "0")
            {
-               jw.WorkflowJobGroupToJobLocationAssignmentID = int.Parse(locationid);
+               jw.WorkflowJobGroupToJobLocationAssignment = wjg2jl;
            }
            return jw;
         }

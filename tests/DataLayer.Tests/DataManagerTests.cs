@@ -58,6 +58,20 @@ namespace DataLayer.Tests
         }
 
         [Fact]
+        public void JobIsLinkedToTheAssignmentOfItsGroupAndLocation()
+        {
+            DataManager dm = new DataManager(Config.Dsn);
+            MaterialList job = DbFixture.NewJob(dm, "wall job");
+            JobToWorkflowAssignment jw = Util.InsertJobToWorkflowAssignment(dm, job, "2", "3", "2");
+            dm.CommitAll();
+
+            DataManager read = new DataManager(Config.Dsn);
+            read.QueryCriteria.And(JoinPath.JobToWorkflowAssignment.Columns.JobToWorkflowAssignmentID, jw.JobToWorkflowAssignmentID);
+            var pair = Util.GetWorkflowJobGroupToJobLocationAssignment(new DataManager(Config.Dsn), "2", "3");
+            Assert.Equal(pair.WorkflowJobGroupToJobLocationAssignmentID, read.GetJobToWorkflowAssignment().WorkflowJobGroupToJobLocationAssignmentID.Value);
+        }
+
+        [Fact]
         public void UpdateIsSaved()
         {
             Save("to update");
