@@ -188,6 +188,7 @@ namespace ReportingFramework
                 // A data set supplied through SetDataSource(DataSet) is used as is and no query is
                 // run for the main report.
                 SetDataSource(_reportDocument, ref dataSource);
+                dataSource = null;
 
                 //Now configure the subreports
                 ConfigureReport(_reportDocument);
@@ -367,9 +368,9 @@ namespace ReportingFramework
             {
                 // Fixed values from the settings are used only when UseConfigParameter is "true";
                 // otherwise caller values are passed, but only those named in the settings.
-                if (settings.Parameters.Count > 0 && _reportSettings.UseConfigParameter == "true")
+                if (settings.Parameters.Count > 0 && settings.UseConfigParameter == "true")
                 {
-                    foreach (Parameter param in _reportSettings.Parameters)
+                    foreach (Parameter param in settings.Parameters)
                     {
                         CreateParameter(param.name, param.value);
                     }
