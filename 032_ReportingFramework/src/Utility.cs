@@ -35,7 +35,10 @@ namespace ReportingFramework
             XmlSerializer serializer = new XmlSerializer(typeof(ReportGeneratorSettings));
 
             // Parses the whole file on each call.
-            settings = (ReportGeneratorSettings)serializer.Deserialize(File.OpenText(REPORT_CONFIG_FILE));
+            using (StreamReader reader = File.OpenText(REPORT_CONFIG_FILE))
+            {
+                settings = (ReportGeneratorSettings)serializer.Deserialize(reader);
+            }
 
             return settings;
         }
@@ -86,6 +89,7 @@ namespace ReportingFramework
                         SetTracer();
 
                     tracer.Write(message);
+                    tracer.Flush();
                 }
                 finally
                 {
