@@ -10,7 +10,7 @@ fi
 export MONO_IOMAP=all
 dotnet build MimeRia.sln -nologo -v q || exit 1
 log=$(mktemp)
-# 012 fixtures left out of the run (see the README): they expect the plant's own saw-font settings,
+# MimeRia.Infrastructure.CutServices fixtures left out of the run (see the README): they expect the plant's own saw-font settings,
 # which the first commit doesn't hold, or read a second stock product that the stock proxy never gives.
 filter=""
 for t in LabelTests.CreateTextLabel LabelTests.CreateMarkLabel SawFontTests.TestVariableWidthFont \

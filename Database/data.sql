@@ -22,11 +22,11 @@ INSERT INTO [ProcessStatus]([ProcessStatusName]) VALUES('Not Started'),('Waiting
 INSERT INTO [WorkflowJobGroup]([WorkflowJobGroupName]) VALUES('Floor'),('Wall'),('Roof'),('Whole House'),('Misc');
 INSERT INTO [JobLocation]([JobLocationName]) VALUES('Basement'),('First Floor'),('Second Floor'),('Third Floor'),('Fourth Floor'),('Loose Lumber'),('Other'),('Steel'),('Stairs'),('Trusses'),('Misc');
 INSERT INTO [WorkflowJobGroupToJobLocationAssignment]([WorkflowJobGroupID],[JobLocationID]) SELECT g.[WorkflowJobGroupID],l.[JobLocationID] FROM [WorkflowJobGroup] g,[JobLocation] l;
--- The processes that the code names: the Cutting group's Batch/Optimize and Cutting steps (017, 018), Cutting being process 4, on which the schedule's batch view hangs batches (024)
+-- The processes that the code names: the Cutting group's Batch/Optimize and Cutting steps (MimeRia.Modules.CutOptimizer, MimeRia.Modules.CutOptimizer.Services), Cutting being process 4, on which the schedule's batch view hangs batches (MimeRia.Schedule)
 INSERT INTO [ProcessGroup]([ProcessGroupID],[ProcessGroupName]) VALUES(1,'Design'),(2,'Cutting'),(3,'Production'),(4,'Shipping');
 INSERT INTO [Process]([ProcessID],[ProcessName]) VALUES(1,'Design'),(2,'Batch/Optimize'),(3,'Assembly'),(4,'Cutting'),(5,'Delivery');
 INSERT INTO [ProcessGroupToProcessAssignment]([ProcessGroupID],[ProcessID]) VALUES(1,1),(2,2),(2,4),(3,3),(4,5);
--- Product groupings and the products whose dimension and blocking-panel option the cut-config dialog edits by ID (016)
+-- Product groupings and the products whose dimension and blocking-panel option the cut-config dialog edits by ID (MimeRia.Modules.CutConfig)
 INSERT OR IGNORE INTO [ProductGrouping]([ProductGroupingID],[GroupingName],[IsCustom],[Dimension],[BlockingPanelOptions],[DefaultDimension],[DefaultBlockingPanelOptions]) VALUES(0,'Other',0,'Rectangle',0,'Rectangle',0),(100,'TJI Joist',0,'TJIJoist',0,'TJIJoist',0),(200,'Microllam LVL',0,'Rectangle',0,'Rectangle',0),(300,'Parallam PSL',0,'Rectangle',0,'Rectangle',0),(400,'TimberStrand LSL',0,'Rectangle',0,'Rectangle',0),(500,'TJ Rim',0,'Rectangle',0,'Rectangle',0);
 INSERT OR IGNORE INTO [TJProduct]([ProductID],[ProductLabel],[Series],[ProductGroupingID]) VALUES(1011,'TJI Joist','TJI',100),(1074,'Microllam LVL','LVL',200),(1385,'Parallam PSL','PSL',300),(1371,'TimberStrand LSL','LSL',400),(1715,'TJ Rim','TJ Rim',500),(4001,'Other','Other',0);
 -- The job types that the code names by value (Util.defaultWorkflowTypeName, Configs.DefaultJobType): Floor / Estimated Job Pack and, for every job group, Cut Only, each with a workflow of the seeded processes
@@ -37,13 +37,13 @@ INSERT INTO [WorkflowJobGroupToWorkflowJobTypeAssignment]([WorkflowJobGroupID],[
 INSERT INTO [WorkflowJobGroupToWorkflowJobTypeAssignment]([WorkflowJobGroupID],[WorkflowJobTypeID],[WorkflowID]) SELECT [WorkflowJobGroupID],2,1+[WorkflowJobGroupID] FROM [WorkflowJobGroup];
 INSERT INTO [ProcessToWorkflowAssignment]([WorkflowID],[StartingProcessStatusID],[ProcessGroupToProcessAssignmentID],[ProcessDuration],[IsActive]) SELECT 1,1,[ProcessGroupToProcessAssignmentID],1,1 FROM [ProcessGroupToProcessAssignment] ORDER BY [ProcessGroupToProcessAssignmentID];
 INSERT INTO [ProcessToWorkflowAssignment]([WorkflowID],[StartingProcessStatusID],[ProcessGroupToProcessAssignmentID],[ProcessDuration],[IsActive]) SELECT w.[WorkflowID],1,a.[ProcessGroupToProcessAssignmentID],1,1 FROM [Workflow] w,[ProcessGroupToProcessAssignment] a WHERE w.[WorkflowID]>1 AND a.[ProcessID]=4;
--- The Cut Optimizer's operations (017, 018) for its role
+-- The Cut Optimizer's operations (MimeRia.Modules.CutOptimizer, MimeRia.Modules.CutOptimizer.Services) for its role
 INSERT INTO [AuthorizationPermissionsMap]([RoleID],[AuthorizationTypeID],[AttributeName],[PropertyKey],[PropertyValue],[CRUDPermission]) VALUES(7,1,'CutOptimizerModule','NewBatch','true','CRUD'),(7,1,'CutOptimizerModule','RenameBatch','true','CRUD'),(5,1,'JobManagerModule','EditToolItem','true','CRUD'),(6,1,'InventoryModule','EditToolBar','true','CRUD');
 -- Floor / Estimated Job Pack's processes follow one another in the order of their steps
 INSERT INTO [ProcessToProcessAssignment]([PredecessorProcessID],[SuccessorProcessID],[IsActive]) SELECT a.[ProcessToWorkflowAssignmentID],b.[ProcessToWorkflowAssignmentID],1 FROM [ProcessToWorkflowAssignment] a JOIN [ProcessToWorkflowAssignment] b ON b.[WorkflowID]=a.[WorkflowID] AND b.[ProcessToWorkflowAssignmentID]=a.[ProcessToWorkflowAssignmentID]+1 WHERE a.[WorkflowID]=1;
 -- Each seeded product is its own root product, as the inventory lookup (Inventory.GetProductInfo) expects
 UPDATE [TJProduct] SET [RootProductID]=[ProductID] WHERE [RootProductID] IS NULL;
--- The joist's depth and width in inches, which the design checks of holes and end cuts read (019)
+-- The joist's depth and width in inches, which the design checks of holes and end cuts read (MimeRia.Modules.Design)
 UPDATE [TJProduct] SET [ProductDepth]=11.875,[Width]=1.75 WHERE [ProductID]=1011;
--- The other seeded products' depth and width in inches, which the optimiser writes into each piece (012)
+-- The other seeded products' depth and width in inches, which the optimiser writes into each piece (MimeRia.Infrastructure.CutServices)
 UPDATE [TJProduct] SET [ProductDepth]=11.875,[Width]=CASE [ProductID] WHEN 1385 THEN 3.5 WHEN 1715 THEN 1.25 ELSE 1.75 END WHERE [ProductDepth] IS NULL;

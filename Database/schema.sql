@@ -1,4 +1,4 @@
--- Database schema (SQLite, SQL Server type names) implied by 031 OrmDataSet.cs
+-- Database schema (SQLite, SQL Server type names) implied by MimeRia.Infrastructure.JalriTo OrmDataSet.cs
 CREATE TABLE [AppVersion]([VerID] INTEGER PRIMARY KEY AUTOINCREMENT,[VerNum] nvarchar(40) NOT NULL COLLATE NOCASE);
 CREATE TABLE [ArchiCADSequence]([SequenceID] INTEGER PRIMARY KEY AUTOINCREMENT,[SequenceName] nvarchar(20) COLLATE NOCASE);
 CREATE TABLE [AuthorizationPermissionsMap]([AuthorizationPermissionsMapID] INTEGER PRIMARY KEY AUTOINCREMENT,[RoleID] int NOT NULL REFERENCES [Role]([RoleID]),[AuthorizationTypeID] int NOT NULL REFERENCES [AuthorizationType]([AuthorizationTypeID]),[AttributeName] nvarchar(100) NOT NULL COLLATE NOCASE,[PropertyKey] nvarchar(50) NOT NULL COLLATE NOCASE,[PropertyValue] nvarchar(50) NOT NULL COLLATE NOCASE,[CRUDPermission] nvarchar(50) NOT NULL COLLATE NOCASE);

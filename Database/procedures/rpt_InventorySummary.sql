@@ -1,3 +1,3 @@
--- Stock on hand per product and length over the comma list of locations @Locations (empty = all); run by 032 ReportGenerator from the report settings
+-- Stock on hand per product and length over the comma list of locations @Locations (empty = all); run by ReportingFramework ReportGenerator from the report settings
 SELECT p.[ProductID],p.[ProductLabel],i.[Length],SUM(i.[InStock]) AS [InStock],SUM(i.[Allocated]) AS [Allocated],SUM(IFNULL(i.[InStock],0)-IFNULL(i.[Allocated],0)) AS [Available]
 FROM [TJProductItem] i JOIN [TJProduct] p ON p.[ProductID]=i.[ProductID] WHERE (IFNULL(@Locations,'')='' OR instr(','||replace(replace(@Locations,'''',''),', ',',')||',',','||i.[Location]||',')>0) GROUP BY p.[ProductID],p.[ProductLabel],i.[Length] ORDER BY p.[ProductLabel],i.[Length];

@@ -1,3 +1,3 @@
--- Stock on hand per location, product and length for the comma list @Locations (empty = all); run by 032 ReportGenerator from the report settings
+-- Stock on hand per location, product and length for the comma list @Locations (empty = all); run by ReportingFramework ReportGenerator from the report settings
 SELECT i.[Location],p.[ProductID],p.[ProductLabel],i.[Length],SUM(i.[InStock]) AS [InStock],SUM(i.[Allocated]) AS [Allocated],SUM(IFNULL(i.[InStock],0)-IFNULL(i.[Allocated],0)) AS [Available]
 FROM [TJProductItem] i JOIN [TJProduct] p ON p.[ProductID]=i.[ProductID] WHERE (IFNULL(@Locations,'')='' OR instr(','||replace(replace(@Locations,'''',''),', ',',')||',',','||i.[Location]||',')>0) GROUP BY i.[Location],p.[ProductID],p.[ProductLabel],i.[Length] ORDER BY i.[Location],p.[ProductLabel],i.[Length];

@@ -1,4 +1,4 @@
--- Work orders of production run @ProductionRunID and their jobs (the job pieces, not the drops that the optimiser adds as elrotix pieces); run by 032 ReportGenerator from the report settings
+-- Work orders of production run @ProductionRunID and their jobs (the job pieces, not the drops that the optimiser adds as elrotix pieces); run by ReportingFramework ReportGenerator from the report settings
 SELECT w.[WorkOrderID],w.[WorkOrderName],ml.[MaterialListID],ml.[MaterialListName],s.[SiteName],COUNT(*) AS [Pieces],SUM(d.[ProductQuantity]) AS [Quantity]
 FROM [WorkOrder] w JOIN [ProductionRun] r ON r.[ProductionRunID]=w.[ProductionRunID] JOIN [BatchedMaterialListDetail] b ON b.[WorkOrderID]=w.[WorkOrderID] JOIN [MaterialListDetail] d ON d.[MaterialListDetailID]=b.[MaterialListDetailID] AND d.[State]<>'Produce' JOIN [MaterialList] ml ON ml.[MaterialListID]=d.[MaterialListID] LEFT JOIN [Site] s ON s.[SiteID]=ml.[SiteID]
 WHERE w.[ProductionRunID]=@ProductionRunID AND d.[PieceFunction]<>'elrotix' GROUP BY w.[WorkOrderID],w.[WorkOrderName],ml.[MaterialListID],ml.[MaterialListName],s.[SiteName] ORDER BY w.[WorkOrderName],ml.[MaterialListName];

@@ -1,4 +1,4 @@
--- Linear length per product of job @MaterialListID (lengths as stored, and in feet from mm); run by 032 ReportGenerator from the report settings
+-- Linear length per product of job @MaterialListID (lengths as stored, and in feet from mm); run by ReportingFramework ReportGenerator from the report settings
 SELECT pr.[ProjectName],s.[SiteName],ml.[MaterialListName],ml.[AltJobNo],ml.[PlanLevel],ml.[DeliveryDateTime],d.[ProductID],d.[ProductDescription],SUM(d.[ProductQuantity]) AS [Quantity],SUM(d.[DecimalLength]*d.[ProductQuantity]) AS [TotalLength],SUM(d.[DecimalLength]*d.[ProductQuantity])/304.8 AS [LinearFeet]
 FROM [MaterialListDetail] d JOIN [MaterialList] ml ON ml.[MaterialListID]=d.[MaterialListID] LEFT JOIN [Site] s ON s.[SiteID]=ml.[SiteID] LEFT JOIN [Project] pr ON pr.[ProjectID]=s.[ProjectID]
 WHERE d.[MaterialListID]=@MaterialListID AND d.[State]='Init' AND d.[IsDelete]=0 GROUP BY d.[ProductID],d.[ProductDescription] ORDER BY d.[ProductDescription];

@@ -1,4 +1,4 @@
--- Cut and mark operations of the pieces of job @MaterialListID; run by 032 ReportGenerator from the report settings
+-- Cut and mark operations of the pieces of job @MaterialListID; run by ReportingFramework ReportGenerator from the report settings
 SELECT pr.[ProjectName],s.[SiteName],ml.[MaterialListName],ml.[AltJobNo],ml.[PlanLevel],ml.[DeliveryDateTime],d.[PlotLabel],d.[ProductDescription],'Cut' AS [Kind],o.[CutType] AS [Type],o.[X],o.[Length],o.[Width],o.[Angle],o.[Bevel],o.[Diameter],NULL AS [Label]
 FROM [CutOperation] o JOIN [MaterialListDetail] d ON d.[MaterialListDetailID]=o.[MaterialListDetailID] JOIN [MaterialList] ml ON ml.[MaterialListID]=d.[MaterialListID] LEFT JOIN [Site] s ON s.[SiteID]=ml.[SiteID] LEFT JOIN [Project] pr ON pr.[ProjectID]=s.[ProjectID] WHERE d.[MaterialListID]=@MaterialListID AND o.[IsDelete]=0
 UNION ALL SELECT pr.[ProjectName],s.[SiteName],ml.[MaterialListName],ml.[AltJobNo],ml.[PlanLevel],ml.[DeliveryDateTime],d.[PlotLabel],d.[ProductDescription],'Mark',o.[MarkType],o.[X1],o.[X2],NULL,NULL,NULL,NULL,o.[Label]

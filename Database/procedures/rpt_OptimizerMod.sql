@@ -1,4 +1,4 @@
--- Optimizer report (modified layout) of production run @ProductionRunID: boards, then their pieces; run by 032 ReportGenerator from the report settings
+-- Optimizer report (modified layout) of production run @ProductionRunID: boards, then their pieces; run by ReportingFramework ReportGenerator from the report settings
 SELECT c.[CutPatternID],c.[InfeedSequence],p.[ProductID],p.[ProductLabel],i.[Length] AS [StockLength],i.[Location],c.[ComboLength],c.[WasteLength],c.[TotalKerf],c.[InitialOffCut],c.[Score],c.[StackID],c.[StackCount],c.[BlockingPanelNumber],c.[IsOptimized]
 FROM [CutPattern] c JOIN [TJProductItem] i ON i.[ProductItemID]=c.[ProductItemID] LEFT JOIN [TJProduct] p ON p.[ProductID]=i.[ProductID]
 WHERE c.[CutPatternID] IN (SELECT x.[CutPatternID] FROM [CutPiece] x JOIN [BatchedMaterialListDetail] b ON b.[MaterialListDetailID]=x.[MaterialListDetailID] JOIN [WorkOrder] w ON w.[WorkOrderID]=b.[WorkOrderID] WHERE w.[ProductionRunID]=@ProductionRunID) ORDER BY c.[InfeedSequence],c.[CutPatternID];

@@ -1,4 +1,4 @@
--- Outfeed by deferred pyramid of production run @ProductionRunId: carts by bundle, longest first; run by 032 ReportGenerator from the report settings
+-- Outfeed by deferred pyramid of production run @ProductionRunId: carts by bundle, longest first; run by ReportingFramework ReportGenerator from the report settings
 SELECT r.[ProductionRunName],w.[WorkOrderName],ml.[MaterialListName],s.[SiteName],d.[PlotLabel],d.[ProductID],d.[ProductDescription],d.[ProductQuantity],d.[LengthDescription],d.[DecimalLength],d.[PanelNumber],d.[BundleNumber],b.[OutfeedCartID],b.[PhysicalCartID],b.[BundleOrder],b.[BoardSequence],b.[PieceWithinBoardSequence],b.[PieceSequence]
 FROM [WorkOrder] w JOIN [ProductionRun] r ON r.[ProductionRunID]=w.[ProductionRunID] JOIN [BatchedMaterialListDetail] b ON b.[WorkOrderID]=w.[WorkOrderID] JOIN [MaterialListDetail] d ON d.[MaterialListDetailID]=b.[MaterialListDetailID] AND d.[State]<>'Produce' JOIN [MaterialList] ml ON ml.[MaterialListID]=d.[MaterialListID] LEFT JOIN [Site] s ON s.[SiteID]=ml.[SiteID]
 WHERE w.[ProductionRunID]=@ProductionRunId ORDER BY b.[OutfeedCartID],b.[BundleOrder],d.[DecimalLength] DESC;

@@ -1,4 +1,4 @@
--- Pre-pull detail of production run @ProductionRunID: prepull pieces by job; run by 032 ReportGenerator from the report settings
+-- Pre-pull detail of production run @ProductionRunID: prepull pieces by job; run by ReportingFramework ReportGenerator from the report settings
 SELECT r.[ProductionRunName],w.[WorkOrderName],ml.[MaterialListName],s.[SiteName],d.[PlotLabel],d.[ProductID],d.[ProductDescription],d.[ProductQuantity],d.[LengthDescription],d.[DecimalLength],d.[PanelNumber],d.[BundleNumber],b.[OutfeedCartID],b.[PhysicalCartID],b.[BundleOrder],b.[BoardSequence],b.[PieceWithinBoardSequence],b.[PieceSequence]
 FROM [WorkOrder] w JOIN [ProductionRun] r ON r.[ProductionRunID]=w.[ProductionRunID] JOIN [BatchedMaterialListDetail] b ON b.[WorkOrderID]=w.[WorkOrderID] JOIN [MaterialListDetail] d ON d.[MaterialListDetailID]=b.[MaterialListDetailID] AND d.[State]<>'Produce' JOIN [MaterialList] ml ON ml.[MaterialListID]=d.[MaterialListID] LEFT JOIN [Site] s ON s.[SiteID]=ml.[SiteID]
 WHERE w.[ProductionRunID]=@ProductionRunID AND d.[PieceFunction]='prepull' ORDER BY ml.[MaterialListName],d.[ProductDescription];

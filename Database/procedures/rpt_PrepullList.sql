@@ -1,4 +1,4 @@
--- Pre-pull list of production run @ProductionRunID: prepull quantities by product; run by 032 ReportGenerator from the report settings
+-- Pre-pull list of production run @ProductionRunID: prepull quantities by product; run by ReportingFramework ReportGenerator from the report settings
 SELECT r.[ProductionRunName],ml.[MaterialListName],s.[SiteName],d.[ProductID],d.[ProductDescription],SUM(d.[ProductQuantity]) AS [Quantity],SUM(d.[DecimalLength]*d.[ProductQuantity]) AS [TotalLength]
 FROM [WorkOrder] w JOIN [ProductionRun] r ON r.[ProductionRunID]=w.[ProductionRunID] JOIN [BatchedMaterialListDetail] b ON b.[WorkOrderID]=w.[WorkOrderID] JOIN [MaterialListDetail] d ON d.[MaterialListDetailID]=b.[MaterialListDetailID] AND d.[State]<>'Produce' JOIN [MaterialList] ml ON ml.[MaterialListID]=d.[MaterialListID] LEFT JOIN [Site] s ON s.[SiteID]=ml.[SiteID]
 WHERE w.[ProductionRunID]=@ProductionRunID AND d.[PieceFunction]='prepull' GROUP BY r.[ProductionRunName],ml.[MaterialListName],s.[SiteName],d.[ProductID],d.[ProductDescription] ORDER BY ml.[MaterialListName],d.[ProductDescription];

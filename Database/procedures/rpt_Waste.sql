@@ -1,4 +1,4 @@
--- Waste report of production run @ProductionrunID: waste per product and the run total; run by 032 ReportGenerator from the report settings
+-- Waste report of production run @ProductionrunID: waste per product and the run total; run by ReportingFramework ReportGenerator from the report settings
 SELECT p.[ProductID],p.[ProductLabel],COUNT(*) AS [Boards],SUM(i.[Length]) AS [StockLength],SUM(c.[ComboLength]) AS [UsedLength],SUM(c.[WasteLength]) AS [WasteLength],SUM(c.[TotalKerf]) AS [Kerf],CASE WHEN SUM(i.[Length])>0 THEN 100.0*SUM(c.[WasteLength])/SUM(i.[Length]) END AS [WastePercent]
 FROM [CutPattern] c JOIN [TJProductItem] i ON i.[ProductItemID]=c.[ProductItemID] LEFT JOIN [TJProduct] p ON p.[ProductID]=i.[ProductID]
 WHERE c.[CutPatternID] IN (SELECT x.[CutPatternID] FROM [CutPiece] x JOIN [BatchedMaterialListDetail] b ON b.[MaterialListDetailID]=x.[MaterialListDetailID] JOIN [WorkOrder] w ON w.[WorkOrderID]=b.[WorkOrderID] WHERE w.[ProductionRunID]=@ProductionrunID) GROUP BY p.[ProductID],p.[ProductLabel] ORDER BY p.[ProductLabel];

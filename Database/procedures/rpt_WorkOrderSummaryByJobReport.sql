@@ -1,4 +1,4 @@
--- Work order summary by job of production run @ProductionRunID (the job pieces, not the drops that the optimiser adds as elrotix pieces); run by 032 ReportGenerator from the report settings
+-- Work order summary by job of production run @ProductionRunID (the job pieces, not the drops that the optimiser adds as elrotix pieces); run by ReportingFramework ReportGenerator from the report settings
 SELECT w.[WorkOrderName],ml.[MaterialListName],s.[SiteName],d.[ProductDescription],SUM(d.[ProductQuantity]) AS [Quantity],SUM(d.[DecimalLength]*d.[ProductQuantity]) AS [TotalLength]
 FROM [WorkOrder] w JOIN [ProductionRun] r ON r.[ProductionRunID]=w.[ProductionRunID] JOIN [BatchedMaterialListDetail] b ON b.[WorkOrderID]=w.[WorkOrderID] JOIN [MaterialListDetail] d ON d.[MaterialListDetailID]=b.[MaterialListDetailID] AND d.[State]<>'Produce' JOIN [MaterialList] ml ON ml.[MaterialListID]=d.[MaterialListID] LEFT JOIN [Site] s ON s.[SiteID]=ml.[SiteID]
 WHERE w.[ProductionRunID]=@ProductionRunID AND d.[PieceFunction]<>'elrotix' GROUP BY w.[WorkOrderName],ml.[MaterialListName],s.[SiteName],d.[ProductDescription] ORDER BY w.[WorkOrderName],ml.[MaterialListName];

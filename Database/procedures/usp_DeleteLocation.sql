@@ -1,2 +1,2 @@
--- Removes stock location @Location; called by 012 Inventory.RemoveLocation
+-- Removes stock location @Location; called by MimeRia.Infrastructure.CutServices Inventory.RemoveLocation
 DELETE FROM [Location] WHERE [Location]=@Location;

@@ -1,4 +1,4 @@
--- Next ArchiCADSequence number into @ID; called by 031 StoredProcedures (015 OF4Design, EntityAccessHelper: ArchiCAD ids)
+-- Next ArchiCADSequence number into @ID; called by MimeRia.Infrastructure.JalriTo StoredProcedures (MimeRia.Infrastructure.PersistenceManager OF4Design, EntityAccessHelper: ArchiCAD ids)
 DELETE FROM [ArchiCADSequence];
 INSERT INTO [ArchiCADSequence]([SequenceName]) VALUES('x');
 SELECT last_insert_rowid() AS [@ID];

@@ -1,2 +1,2 @@
--- Full path of grouping node @UID; called by 031 StoredProcedures.usp_GetFullpath
+-- Full path of grouping node @UID; called by MimeRia.Infrastructure.JalriTo StoredProcedures.usp_GetFullpath
 SELECT [FullName] FROM [ProjectGrouping] WHERE [Uid]=@UID;

@@ -1,4 +1,4 @@
--- Inventory reference tables: groupings, TJ products, non-TJ products, product series, locations (in that order); called by 012 Inventory
+-- Inventory reference tables: groupings, TJ products, non-TJ products, product series, locations (in that order); called by MimeRia.Infrastructure.CutServices Inventory
 SELECT * FROM [ProductGrouping];
 SELECT * FROM [TJProduct];
 SELECT * FROM [NonTJProduct] WHERE IFNULL([IsDelete],0)=0;

@@ -1,2 +1,2 @@
--- Size (number of products shown) of job @MaterialListID; called by 031 StoredProcedures.usp_GetSizeForJob
+-- Size (number of products shown) of job @MaterialListID; called by MimeRia.Infrastructure.JalriTo StoredProcedures.usp_GetSizeForJob
 SELECT CAST((SELECT COUNT(DISTINCT d.[ProductID]) FROM [MaterialListDetail] d JOIN [MaterialList] ml ON ml.[MaterialListID]=d.[MaterialListID] WHERE d.[State]='Init' AND d.[IsDelete]=0 AND d.[ProductQuantity]<>0 AND IFNULL(d.[ProductDescription],'')<>'' AND ml.[MaterialListID]=@MaterialListID) AS TEXT) AS [Size];

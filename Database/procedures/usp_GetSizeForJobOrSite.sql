@@ -1,2 +1,2 @@
--- Size of job or site @ID as @JobOrSite says ('Job' or 'Site'); called by 015 EntityAccessHelper and ProjectEntityAccess
+-- Size of job or site @ID as @JobOrSite says ('Job' or 'Site'); called by MimeRia.Infrastructure.PersistenceManager EntityAccessHelper and ProjectEntityAccess
 SELECT CAST((SELECT COUNT(DISTINCT d.[ProductID]) FROM [MaterialListDetail] d JOIN [MaterialList] ml ON ml.[MaterialListID]=d.[MaterialListID] WHERE d.[State]='Init' AND d.[IsDelete]=0 AND d.[ProductQuantity]<>0 AND IFNULL(d.[ProductDescription],'')<>'' AND CASE WHEN @JobOrSite='Site' THEN ml.[SiteID] ELSE ml.[MaterialListID] END=@ID) AS TEXT) AS [Size];

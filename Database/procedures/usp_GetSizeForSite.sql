@@ -1,2 +1,2 @@
--- Size (number of products shown) of the jobs of site @SiteID; called by 031 StoredProcedures.usp_GetSizeForSite
+-- Size (number of products shown) of the jobs of site @SiteID; called by MimeRia.Infrastructure.JalriTo StoredProcedures.usp_GetSizeForSite
 SELECT CAST((SELECT COUNT(DISTINCT d.[ProductID]) FROM [MaterialListDetail] d JOIN [MaterialList] ml ON ml.[MaterialListID]=d.[MaterialListID] WHERE d.[State]='Init' AND d.[IsDelete]=0 AND d.[ProductQuantity]<>0 AND IFNULL(d.[ProductDescription],'')<>'' AND ml.[SiteID]=@SiteID) AS TEXT) AS [Size];

@@ -1,4 +1,4 @@
--- Next CutOperationSeq number into @ID; called by 031 StoredProcedures and Util.ExecSP
+-- Next CutOperationSeq number into @ID; called by MimeRia.Infrastructure.JalriTo StoredProcedures and Util.ExecSP
 DELETE FROM [CutOperationSeq];
 INSERT INTO [CutOperationSeq]([DummyName]) VALUES('x');
 SELECT last_insert_rowid() AS [@ID];

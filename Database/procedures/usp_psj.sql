@@ -1,4 +1,4 @@
--- Job tree like usp_GetPSJTree for a quoted status or state @Status ('Partial', 'Retired'); called by 015 JobPersistenceManager.ReadPSJData
+-- Job tree like usp_GetPSJTree for a quoted status or state @Status ('Partial', 'Retired'); called by MimeRia.Infrastructure.PersistenceManager JobPersistenceManager.ReadPSJData
 DROP TABLE IF EXISTS temp.[psj_p];
 CREATE TEMP TABLE [psj_p] AS SELECT CASE WHEN @CutOffDate LIKE '%/%/%' THEN printf('%04d-%02d-%02d',substr(substr(@CutOffDate,instr(@CutOffDate,'/')+1),instr(substr(@CutOffDate,instr(@CutOffDate,'/')+1),'/')+1,4),substr(@CutOffDate,1,instr(@CutOffDate,'/')-1),substr(substr(@CutOffDate,instr(@CutOffDate,'/')+1),1,instr(substr(@CutOffDate,instr(@CutOffDate,'/')+1),'/')-1)) ELSE @CutOffDate END AS [d],replace(@Status,'''','') AS [s];
 SELECT g.[Uid],g.[ParentID] AS [ParentId],g.[ChildID] AS [ChildId],g.[ImageIndex],g.[SName] AS [Description],g.[Version],COALESCE(ml.[Status],s.[Status],pr.[Status]) AS [Status],ml.[State]

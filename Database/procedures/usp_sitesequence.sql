@@ -1,4 +1,4 @@
--- Next SiteSeq number into @ID; called by 031 StoredProcedures and Util.ExecSP
+-- Next SiteSeq number into @ID; called by MimeRia.Infrastructure.JalriTo StoredProcedures and Util.ExecSP
 DELETE FROM [SiteSeq];
 INSERT INTO [SiteSeq]([DummyName]) VALUES('x');
 SELECT last_insert_rowid() AS [@ID];

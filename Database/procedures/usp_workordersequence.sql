@@ -1,4 +1,4 @@
--- Next WorkOrderSeq number into @ID; called by 031 StoredProcedures (012 Services)
+-- Next WorkOrderSeq number into @ID; called by MimeRia.Infrastructure.JalriTo StoredProcedures (MimeRia.Infrastructure.CutServices Services)
 DELETE FROM [WorkOrderSeq];
 INSERT INTO [WorkOrderSeq]([DummyName]) VALUES('x');
 SELECT last_insert_rowid() AS [@ID];

@@ -102,7 +102,7 @@ namespace CutOptimizer.Tests
         static int next = 0;
         readonly Dictionary<int, PSJData> made = new Dictionary<int, PSJData>();
 
-        /// <summary>A Cut Only job of three LVL pieces (40", 80", 120", the last of another product if asked) under a new project and site, made, imported (unless not asked) and opened through 023's job service as the Jobs module does; 20 boards of 16' in stock.</summary>
+        /// <summary>A Cut Only job of three LVL pieces (40", 80", 120", the last of another product if asked) under a new project and site, made, imported (unless not asked) and opened through MimeRia.Modules.Jobs.Services's job service as the Jobs module does; 20 boards of 16' in stock.</summary>
         int NewJob(bool imported = true, int lastProduct = 1074, string lastDescription = "Microllam LVL")
         {
             IJobDataService jobs = work.Services.Get<IJobDataService>();
@@ -200,7 +200,7 @@ namespace CutOptimizer.Tests
         public void OptimiseTheBatchGivesOneScenarioPerProduct()
         {
             Batch batch = NewBatchWith(NewJob());
-            // 012's progress bar runs the optimiser and closes itself once the production run is written; 240" of pieces take two 192" boards.
+            // MimeRia.Infrastructure.CutServices's progress bar runs the optimiser and closes itself once the production run is written; 240" of pieces take two 192" boards.
             Scenario scenario = Assert.Single(service.OptimizeBatch(batch).Cast<Scenario>());
             Assert.Equal(1074, scenario.ProductID);
             Assert.Equal(2, scenario.InventoryPieces);

@@ -2,7 +2,7 @@ Imports System.IO
 Imports MimeRia.Infrastructure.JalriTo
 Imports NUnit.Framework
 
-''' <summary>Issue 15's jobs that the fixtures don't reach, each through 012's own code.</summary>
+''' <summary>Jobs that the fixtures don't reach, each through MimeRia.Infrastructure.CutServices's own code.</summary>
 <TestFixture()> Public Class JobTests
 
     ''' <summary>A small batch: one cuttable work order of three 2x4 pieces, with 16-foot 2x4s in the infeed.</summary>

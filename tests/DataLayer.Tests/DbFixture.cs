@@ -10,7 +10,7 @@ using Xunit;
 
 namespace DataLayer.Tests
 {
-    /// <summary>Starts the SQL Server stand-in on a fresh database and points 031's Config.Dsn at it.</summary>
+    /// <summary>Starts the SQL Server stand-in on a fresh database and points MimeRia.Infrastructure.JalriTo's Config.Dsn at it.</summary>
     public sealed class DbFixture : IDisposable
     {
         readonly System.Diagnostics.Process server;

@@ -11,7 +11,7 @@ using Product = MimeRia.Infrastructure.Interface.BusinessEntities.Product;
 
 namespace Jobs.Tests
 {
-    /// <summary>Define Bundles on an imported job: the Jobs module's command opens 012's dialog, whose bundles are saved to the material list.</summary>
+    /// <summary>Define Bundles on an imported job: the Jobs module's command opens MimeRia.Infrastructure.CutServices's dialog, whose bundles are saved to the material list.</summary>
     [Collection("db")]
     public class BundlesTests
     {

@@ -161,7 +161,7 @@ namespace Reports.Tests
         }
 
         /// <summary>
-        /// The report as the viewer shows it: its tables, then its subreports'. 032 reads its settings and report DLL from the
+        /// The report as the viewer shows it: its tables, then its subreports'. ReportingFramework reads its settings and report DLL from the
         /// program's folder, so this runs the test assembly as the program in its output folder (Probe), as the shell runs.
         /// </summary>
         static DataTable[] View(Hashtable parms, string report)
@@ -362,7 +362,7 @@ namespace Reports.Tests
         }
     }
 
-    /// <summary>Shows a report as 032's ReportGenerator builds it into the viewer, and writes the viewer's tables out: dsn, report name, then name=value parameters.</summary>
+    /// <summary>Shows a report as ReportingFramework's ReportGenerator builds it into the viewer, and writes the viewer's tables out: dsn, report name, then name=value parameters.</summary>
     public static class Probe
     {
         [STAThread]

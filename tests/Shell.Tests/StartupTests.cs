@@ -21,7 +21,7 @@ using Xunit;
 
 namespace Shell.Tests
 {
-    /// <summary>The start-up behind Main's expiry check: 014's login on its own form, then ShellApplication.Run.</summary>
+    /// <summary>The start-up behind Main's expiry check: MimeRia.Infrastructure.Module's login on its own form, then ShellApplication.Run.</summary>
     [Collection("db")]
     public class StartupTests
     {
