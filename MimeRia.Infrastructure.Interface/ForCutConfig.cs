@@ -30,7 +30,7 @@ namespace MimeRia.Infrastructure.Interface.Services
         string GetProductGroupingIDForProduct(string productID);
         bool GetProductBlockingPanelOption(int productGroupingID);
         bool GetProductDefaultBlockingPanelOption(int productGroupingID);
-        UpdateResult SaveProductDefaultBlockingPanelOption(int productGroupingID, bool option);
+        UpdateResult SaveProductBlockingPanelOption(int productGroupingID, bool option);
     }
 }
 

@@ -531,12 +531,12 @@ namespace MimeRia.Modules.CutConfig
         /// </summary>
         private void SaveBlockingPanel()
         {
-            _presenter.CutConfigService.SaveProductDefaultBlockingPanelOption(200, (bool)ckbxMicrollam.CheckedValue);
-            _presenter.CutConfigService.SaveProductDefaultBlockingPanelOption(100, (bool)ckbxTJIJoist.CheckedValue);
-            _presenter.CutConfigService.SaveProductDefaultBlockingPanelOption(500, (bool)ckbxTJRim.CheckedValue);
-            _presenter.CutConfigService.SaveProductDefaultBlockingPanelOption(400, (bool)ckbxTimberstrand.CheckedValue);
-            _presenter.CutConfigService.SaveProductDefaultBlockingPanelOption(300, (bool)ckbxParallam.CheckedValue);
-            _presenter.CutConfigService.SaveProductDefaultBlockingPanelOption(0, (bool)ckbxOther.CheckedValue);
+            _presenter.CutConfigService.SaveProductBlockingPanelOption(200, (bool)ckbxMicrollam.CheckedValue);
+            _presenter.CutConfigService.SaveProductBlockingPanelOption(100, (bool)ckbxTJIJoist.CheckedValue);
+            _presenter.CutConfigService.SaveProductBlockingPanelOption(500, (bool)ckbxTJRim.CheckedValue);
+            _presenter.CutConfigService.SaveProductBlockingPanelOption(400, (bool)ckbxTimberstrand.CheckedValue);
+            _presenter.CutConfigService.SaveProductBlockingPanelOption(300, (bool)ckbxParallam.CheckedValue);
+            _presenter.CutConfigService.SaveProductBlockingPanelOption(0, (bool)ckbxOther.CheckedValue);
         }
 
         /// <summary>

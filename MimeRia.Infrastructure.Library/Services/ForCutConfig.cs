@@ -112,7 +112,7 @@ namespace MimeRia.Infrastructure.Library.Services
         public string GetProductGroupingIDForProduct(string productID) { return Manager.GetProductGroupingIDForProduct(productID); }
         public bool GetProductBlockingPanelOption(int productGroupingID) { return Manager.GetProductBlockingPanelOption(productGroupingID); }
         public bool GetProductDefaultBlockingPanelOption(int productGroupingID) { return Manager.GetProductDefaultBlockingPanelOption(productGroupingID); }
-        public UpdateResult SaveProductDefaultBlockingPanelOption(int productGroupingID, bool option) { return Manager.SaveProductDefaultBlockingPanelOption(productGroupingID, option); }
+        public UpdateResult SaveProductBlockingPanelOption(int productGroupingID, bool option) { return Manager.SaveProductBlockingPanelOption(productGroupingID, option); }
     }
 }
 

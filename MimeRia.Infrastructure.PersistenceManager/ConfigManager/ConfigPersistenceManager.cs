@@ -173,7 +173,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.ConfigManager
         /// This assigns BlockingPanelOptions, not DefaultBlockingPanelOptions, so it changes the
         /// value read by GetProductBlockingPanelOption.
         /// </summary>
-        public UpdateResult SaveProductDefaultBlockingPanelOption(int productGroupingID, Boolean newDefaultBlockingPanelOption)
+        public UpdateResult SaveProductBlockingPanelOption(int productGroupingID, Boolean newBlockingPanelOption)
         {
             MimeRia.Infrastructure.JalriTo.DataManager dm = DBPortal.GetInstance().GetDBMagr(DBKey);
             UpdateResult result = new UpdateResult();
@@ -182,7 +182,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.ConfigManager
                 productGroupingID,
                 MatchType.Exact);
            MimeRia.Infrastructure.JalriTo.ProductGrouping pdtGrp = dm.GetProductGrouping();
-            pdtGrp.BlockingPanelOptions = newDefaultBlockingPanelOption;
+            pdtGrp.BlockingPanelOptions = newBlockingPanelOption;
             try
             {
                 dm.CommitAll();
