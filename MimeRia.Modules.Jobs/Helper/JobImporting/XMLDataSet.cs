@@ -172,16 +172,9 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
 
         public void loadStrXML()
         {
-            try
-            {
-                // With no resolver, loading does not fetch external DTDs or entities.
-                XmlDataDoc.XmlResolver = null;
-                XmlDataDoc.Load(_xml);
-            }
-            catch (XmlException)
-            {
-                throw;
-            }
+            // With no resolver, loading does not fetch external DTDs or entities.
+            XmlDataDoc.XmlResolver = null;
+            XmlDataDoc.Load(_xml);
         }
         public void loadStreamXML()
         {
@@ -314,14 +307,7 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
 
         public void saveXML(string outputFile)
         {
-            try
-            {
-                XmlDataDoc.Save(outputFile);
-            }
-            catch (Exception)
-            {
-                throw;
-            }
+            XmlDataDoc.Save(outputFile);
         }
 
         public void saveXMLtoStream(MemoryStream xmlStream)
