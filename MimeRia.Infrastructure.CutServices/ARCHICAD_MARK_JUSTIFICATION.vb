@@ -75,6 +75,7 @@ Public NotInheritable Class ARCHICAD_MARK_JUSTIFICATION
 
      Public Sub Reset() Implements System.Collections.IEnumerator.Reset
 
+       Ptr = First
        Curr = Nothing
 
      End Sub
