@@ -95,7 +95,7 @@ Public Class AddBundleSequenceToWorkOrder : Inherits WorkOrderDecoratorBase
                 bundleOrderNode = pWOF.GetXmlNodeListBundleOrder(mlNode).Item(0)
                 ' Entries without a bundle order node are left as they are. A bundle missing
                 ' from its job's list gets 0.
-                If bundleOrderNode IsNot Nothing Then
+                If bundleOrderNode IsNot Nothing AndAlso bundleList IsNot Nothing Then
                     bundleOrderNode.InnerText = bundleList.IndexOf(pWOF.GetXmlNodeListBundleID(mlNode).Item(0).InnerText) + 1
                 End If
             Next
