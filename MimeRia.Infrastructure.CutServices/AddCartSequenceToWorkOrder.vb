@@ -193,9 +193,9 @@ Partial Public Class AddCartSequenceToWorkOrder
     ''' <param name="cartID">existing cart id</param>
     ''' <returns>string representation of these two</returns>
     Private Function GetCartKey(ByVal jobID As String, ByVal cartID As String) As String
-        ' Cart keys are compared with Contains and IndexOf and sorted as plain strings, with
-        ' no separator between job and cart.
-        Return jobID + cartID
+        ' Cart keys are compared with Contains and IndexOf and sorted as plain strings. A null
+        ' character, which XML text cannot contain, separates job and cart.
+        Return jobID + Microsoft.VisualBasic.ControlChars.NullChar + cartID
     End Function
 
     ''' <summary>

@@ -19,11 +19,11 @@ Public Class OutfeedOptimizationXmlNode
     End Function
 
     ''' <summary>
-    ''' The ids are joined with no separator, so job "12" with product "3" and job "1" with product
-    ''' "23" both give "123".
+    ''' A null character, which XML text cannot contain, separates the ids, so job "12" with product
+    ''' "3" and job "1" with product "23" give different keys.
     ''' </summary>
     Public Function JobProductKey() As String
-        Return jobID + productID
+        Return jobID + Microsoft.VisualBasic.ControlChars.NullChar + productID
     End Function
 
     ''' <summary>
