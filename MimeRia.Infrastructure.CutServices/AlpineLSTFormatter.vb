@@ -58,7 +58,8 @@ Partial Public Class AlpineLSTFormatter
         Dim thisPlotLabel As String
 
         ' The body runs before the first MoveNext, so it reads the iterator's current node first
-        ' and always writes at least one line.
+        ' and writes nothing when the iterator has no entries.
+        If MLnodeIter.Count > 0 Then
         Do
             ' Reset per board so one board's marks and labels never carry into the next.
             _thisLabel = ""
@@ -96,6 +97,7 @@ Partial Public Class AlpineLSTFormatter
             _thisString.Append(ControlChars.CrLf)
             _totalQuantity += 1
         Loop Until Not MLnodeIter.MoveNext
+        End If
     End Sub
     Private Sub SetLSTMarkings(ByRef MLnodeIter As System.Xml.XPath.XpathNodeIterator, ByVal partLength As Double)
         Dim MOnodeIter As System.Xml.XPath.XPathNodeIterator = pThisWOF.GetMarkingOperationsIterator(MLnodeIter)
@@ -240,7 +242,7 @@ Partial Public Class AlpineLSTFormatter
         ' Only whether labelToMark2 is positive matters here.
         If labelToMark2 > 0 Then
             'so we need to write the standard mark char again
-            thisMarkChar = thisLine + _cvf.GetConfigValue(Constants.Configs.AlpineMarkChar.Name).Value
+            thisMarkChar = thisMarkChar + _cvf.GetConfigValue(Constants.Configs.AlpineMarkChar.Name).Value
         End If
 
 

@@ -401,11 +401,14 @@ Public Class HundeggerBVNFormatter
 			MLnodeIter = woFac.GetMaterialListDetailIterator(WOnodeIter)
 			' The body runs once before MoveNext is first called, so the first pass handles
 			' whatever node Current points at when the iterator is handed over. Turning this
-			' into a pre-tested loop changes which parts are written.
+			' into a pre-tested loop changes which parts are written. Nothing is written when the
+			' iterator has no entries.
+			If MLnodeIter.Count > 0 Then
 			Do
 				'create the part/member line 1 (see Hundegger BNV format file)
 				Me.processMaterialListDetail(MLnodeIter, wName)
 			Loop While MLnodeIter.MoveNext 'uses XPathNodeIter to get material list parts
+			End If
 
 			'write the terminating production order cut line
 			Me.WriteProdOrderLine(String.Empty)
