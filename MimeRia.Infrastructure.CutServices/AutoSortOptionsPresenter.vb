@@ -638,8 +638,8 @@ Public Class CutPieceSquareBundle
             ' The same rule applies to a lone piece on the bottom level.
             If Levels(LevelCount - 1).PieceCount = 1 Then Exit Sub
             av_piece = CType(RemovePiece(Levels(levelIndex).PieceCount - 1, LevelCount - 1), SquareBundlePiece)
-            If Levels(0).PieceCount = 0 Then
-                RemoveLevel(0)
+            If Levels(LevelCount - 1).PieceCount = 0 Then
+                RemoveLevel(LevelCount - 1)
             End If
             AddPiece(av_piece)
             av_piece = Nothing
@@ -842,7 +842,7 @@ Public Class CutPieceSquareBundle
                 End If
             ElseIf i = LevelCount() - 1 Then
                 lvlJ = Me.Levels(i - 1)
-                lvlI.ScoreLevel(lvlI, lvlJ)
+                lvlI.ScoreLevel(lvlJ)
                 av_score += lvlI.Score
             Else
                 lvlJ = Me.Levels(i - 1)
