@@ -28,6 +28,7 @@ Public MustInherit Class BLIPBase : Implements IBLIP
         Dim MLIterator As System.Xml.XPath.XPathNodeIterator = WorkOrderFacade.GetInstance.GetMaterialListDetailIterator(WOnodeIter)
         ' The log must be opened before the first Write. It is closed after the last part.
         LoggerInit()
+        Try
         ' The logged time covers every part, from here to the end of the loop.
         Dim timeStart As DateTime = Now()
 
@@ -58,7 +59,9 @@ Public MustInherit Class BLIPBase : Implements IBLIP
         pThisLogger.Write("----------------------------------------------------------", 3)
         pThisLogger.Write("Labels Placed in " & timeEnd.Subtract(timeStart).TotalSeconds.ToString & " seconds." & vbCrLf, 3)
 
-        pThisLogger.Close()
+        Finally
+            pThisLogger.Close()
+        End Try
     End Sub
 
     ''' <summary>
