@@ -43,8 +43,8 @@ Public Class BoardLabelerFactory
             mMethod = mLabelType.GetMethod("GetInstance", System.Reflection.BindingFlags.Static Or System.Reflection.BindingFlags.Public)
             GetLabelerInstance = CType(mMethod.Invoke(Nothing, Nothing), IBoardLabeler)
         Catch ex As Exception
-            ' Any failure yields Nothing rather than an exception.
-            Return Nothing
+            ' Any failure is raised with the labeler type name and the original cause.
+            Throw New System.InvalidOperationException("Labeler could not be created: " + labelTypeVal, ex)
         End Try
     End Function
 
