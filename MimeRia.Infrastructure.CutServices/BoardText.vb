@@ -47,10 +47,10 @@ Public Class BoardText
         MyBase.pLabelFontHeight = localSawText.FontHeight
 
         MyBase.pLabelBreaks = 0
-        ' Example: maxLength 10 and 25 characters give Floor(2.5) = 2 breaks, and the length grows
+        ' Example: maxLength 10 and 25 characters give Floor((25 - 1) / 10) = 2 breaks, and the length grows
         ' by 2 × padding. Text of exactly maxLength characters gets no break.
         If MyBase.pLabelValue.Length > maxLength Then
-            MyBase.pLabelBreaks = CInt(Math.Floor(MyBase.pLabelValue.Length / maxLength))
+            MyBase.pLabelBreaks = CInt(Math.Floor((MyBase.pLabelValue.Length - 1) / maxLength))
             MyBase.pLabelLength = MyBase.pLabelLength + (MyBase.pLabelBreaks * padding)
         End If
 
