@@ -118,6 +118,7 @@ Public NotInheritable Class CUSTOM_DATA_TABLE_STYLE
       Public Sub Reset() Implements System.Collections.IEnumerator.Reset
 
          _curr = Nothing
+         _ptr = CUSTOM_DATA_TABLE_STYLE.First
 
       End Sub
 
