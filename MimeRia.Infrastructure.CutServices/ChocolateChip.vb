@@ -221,8 +221,8 @@ Public Class ChocolateChip
 
 		Dim WOpool As ArrayList
 
-		' This is a new list holding the same ProductMetadata objects. The SortOrder and
-		' ProductQty changes made later therefore also show in woCollection.
+		' This is a new list holding the same ProductMetadata objects. The SortOrder changes
+		' made later therefore also show in woCollection.
 		WOpool = New ArrayList(woCollection)		'shallow clone
 
 		fixupSorts(WOpool)
@@ -276,13 +276,8 @@ Public Class ChocolateChip
 			End If
 		Next                    ' wo
 
-        ' assign qty of 1 to all the WO items inside dictionary
-		For Each WOproductMetadata As ProductMetadata In WOqty1Array
-			' The list repeats references, so this sets ProductQty to 1 on the shared objects,
-			' including those in the WO product collection. This keeps the qty > 0 test in
-			' setCartSortWorkArrayValues true for every entry.
-			WOproductMetadata.Product.ProductQty = 1
-		Next                ' WOproductMetadata
+		' The list repeats references to the shared objects, so ProductQty keeps the ordered
+		' count. This keeps the qty > 0 test in setCartSortWorkArrayValues true for every entry.
 		Return WOqty1Array
 
 	End Function	'createQty1WOarray
@@ -863,15 +858,14 @@ Public Class ChocolateChip
 	Private Function AddNotOptimizedToResultsCollection() As Boolean
 
 		For WOix As Integer = 1 To pWOProductCollection.Count         ' for wo collection items, not those in the wo qty 1 array
-			' An item counts as placed if any one of its copies is in a result, so a partly placed
-			' item gets no entries here.
-			If searchRecipeResultsForProdIx(WOix).Equals(False) Then
-				Dim WOproductMetadata As ProductMetadata = CType(pWOProductCollection.Item(WOix), ProductMetadata)
+			' Each copy placed in a result is counted, so a partly placed item gets one entry per
+			' copy that was not placed.
+			Dim WOproductMetadata As ProductMetadata = CType(pWOProductCollection.Item(WOix), ProductMetadata)
+			Dim placedQty As Integer = countRecipeResultsForProdIx(WOix)
+			If placedQty < WOproductMetadata.Product.ProductQty Then
 
-				' ProductQty here is the count left after createQty1WOarray. It is 1 for items
-				' that went into the qty 1 array. It is the ordered count for items too long for
-				' any stock, or for all items when there was no stock.
-				For i As Integer = 1 To WOproductMetadata.Product.ProductQty      '3-20-07 bug fix
+				' ProductQty here is the ordered count.
+				For i As Integer = placedQty + 1 To WOproductMetadata.Product.ProductQty      '3-20-07 bug fix
 					AddToRecipeResultsCollectionNotOptimized(WOproductMetadata, WOix)      ' for non group items
 				Next        ' i
 			End If
@@ -910,6 +904,25 @@ Public Class ChocolateChip
 		Return False
 
 	End Function	'searchRecipeResultsForProdIx
+
+	''' <summary>
+	''' Count how many cut pieces in the recipe results use this WO item.
+	''' </summary>
+	''' <param name="WOix">WOix</param>
+	''' <returns>number of placed copies</returns>
+	Private Function countRecipeResultsForProdIx(ByVal WOix As Integer) As Integer
+
+		Dim placedCount As Integer = 0
+		If Not pRecipeResultsCollection Is Nothing Then
+			For Each recipeResult As RecipeResults In pRecipeResultsCollection
+				For Each prodIx As Integer In recipeResult.GetProdIx
+					If prodIx.Equals(WOix) Then placedCount += 1
+				Next                ' prodIx
+			Next                        ' recipeResult
+		End If
+		Return placedCount
+
+	End Function	'countRecipeResultsForProdIx
 
 	''' <summary>
 	''' Issue startup msg to Log and to event form

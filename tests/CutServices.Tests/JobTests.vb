@@ -128,4 +128,14 @@ Imports NUnit.Framework
         Assert.AreEqual("1016,3048 | 2032", patternOf("#1"))
         Assert.AreEqual("1016,2032 | 3048", patternOf("#2"))
     End Sub
+    ''' <summary>Optimise, pieces beyond the stock: a detail of fifty 100" pieces with a sort order, against the infeed's twenty 192" boards (one piece a board), keeps all fifty in the scenario, those that no board takes as not optimised.</summary>
+    <Test(), Timeout(60000)> Public Sub PiecesThatNoBoardTakesStayInTheScenarioAsNotOptimised()
+        Dim xml As String = Path.GetFullPath("JobTestBatch.xml")
+        File.WriteAllText(xml, "<workOrders><workOrder><name>Batch1</name><isCuttable>true</isCuttable><materialListDetail><jobID>1</jobID><productDetail><productID>1001</productID><productDescription>2x4 SPF #2</productDescription></productDetail><unitOfMeasurement>inch</unitOfMeasurement><lengthDetail><decimalLength>100</decimalLength></lengthDetail><productQuantity>50</productQuantity><pieceFunction>job</pieceFunction><plotLabel>P1</plotLabel><sortOrder>1</sortOrder><outfeedOptimization>External Sort By Unitsize</outfeedOptimization><outfeedCartID>1</outfeedCartID></materialListDetail></workOrder></workOrders>")
+        WorkOrderFacade.GetInstance.XMLDataSet(New XMLDataSet(xml))
+        ProdRunFactory.GetInstance().GetProdRun(ProdRunTypes.ScheduleProdRun.Name).DryRun(CutServicesFacade.WorkStation, "")
+        Dim results = DirectCast(OptimizerOutputManager.GetInstance.GetObject(OptimizerOutputManager.OptimizerOutputKey.GetInstance("1001", "#1")), ProductInventoryAndRecipeResults).RecipeResultsCollection.OfType(Of RecipeResults)()
+        Assert.AreEqual(50, results.Sum(Function(r) r.GetProdIx().Length))
+        Assert.AreEqual(30, results.Where(Function(r) Not r.Optimized).Sum(Function(r) r.GetProdIx().Length))
+    End Sub
 End Class
