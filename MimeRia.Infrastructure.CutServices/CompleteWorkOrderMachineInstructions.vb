@@ -131,7 +131,7 @@ Public Class CompleteWorkOrderMachineInstructions
 #Region "Public Build Subroutine"
 
  Public Function Build(ByVal Workstation As String) As Boolean
-   GetInv(Workstation)
+   Return GetInv(Workstation)
  End Function
 
 #End Region
@@ -656,6 +656,7 @@ Public Class CompleteWorkOrderMachineInstructions
 
    For Each OutfeedOptimizationXmlNode As OutfeedOptimizationXmlNode In outfeedOptimizationNodes
      ' The outer Try skips only the failing node. The loop goes on with the rest.
+     outfeedCartID = String.Empty
      Try
        Try
          ' The node's existing bundleID becomes the cart number, and its own sortOrder is written
@@ -959,7 +960,9 @@ Public Class CompleteWorkOrderMachineInstructions
 
        End Try
        ' Set or change width node value
-       productWidthNode = AddNode(productDetailNode, "productWidth", Nothing)
+       If productWidthNode Is Nothing Then
+         productWidthNode = AddNode(productDetailNode, "productWidth", Nothing)
+       End If
        productWidthNode.InnerText = CStr(productWidth)
 
        Dim productDepthString As String = GetProductDepthWidth.GetInstance.Depth
@@ -971,7 +974,9 @@ Public Class CompleteWorkOrderMachineInstructions
        Catch ex As Exception
 
        End Try
-       productDepthNode = AddNode(productDetailNode, "productDepth", Nothing)
+       If productDepthNode Is Nothing Then
+         productDepthNode = AddNode(productDetailNode, "productDepth", Nothing)
+       End If
        productDepthNode.InnerText = CStr(productDepth)
      End If
    End If
