@@ -24,9 +24,10 @@ Public Class ConfigObservationProxy
 
     <CLSCompliant(False)> _
     Public Function Attach(ByRef observer As IObserver) As Boolean Implements IObservable.Attach
-        ' Duplicates are allowed: an observer attached twice gets Update twice. No Return is set,
-        ' so this always yields False.
+        ' Duplicates are allowed: an observer attached twice gets Update twice. Returns True once
+        ' the observer is added.
         _observers.Add(observer)
+        Return True
     End Function
     <CLSCompliant(False)> _
     Public Function Detach(ByRef observer As IObserver) As Boolean Implements IObservable.Detach
