@@ -7,6 +7,7 @@ Public Class CustomDataTableStyleFactory
 
    Public Function Build(ByVal CDTS_Type As CUSTOM_DATA_TABLE_STYLE, ByRef grd As DataGrid) As ICustomDataTableStyle
       Dim sClassName As String = Nothing
+      I_CDTS = Nothing
       Try
          ' Builds a full type name from the style ID, e.g.
          ' "MimeRia.Infrastructure.CutServices.CustomDataTableStyleAvailableInventory". An
