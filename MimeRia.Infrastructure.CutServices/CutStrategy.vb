@@ -269,6 +269,7 @@ Public Class NonCuttable
     ''' </summary>
     Public Overrides Function CreateProdOrder(ByVal recipeResultsCollection As Collection, ByVal WOnodeIter As System.Xml.XPath.XPathNodeIterator) As Boolean
         pFullyQualifiedFileName = CutServices.NonCutReport.GetInstance().WriteNonCuttableFile(WOnodeIter)
+        Return pFullyQualifiedFileName IsNot Nothing
     End Function
 
 End Class
