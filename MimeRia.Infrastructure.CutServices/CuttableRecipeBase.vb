@@ -286,8 +286,10 @@ Public MustInherit Class CuttableRecipeBase
                 Dim tstr As RecipeResultsCollectionUniqueProdIxTest = RecipeResultsCollectionUniqueProdIxTest.GetInstance()
                 If Not tstr.Test(pRecipeResultsCollection) Then
                     SYREVAN.ExceptionService.Notify("Cut pieces product indeces are not unique.")
+                    Return False
                 End If
             End If
+            Return True
         End Function
 
         ''' <summary>
