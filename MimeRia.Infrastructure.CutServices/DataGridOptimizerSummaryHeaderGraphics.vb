@@ -19,8 +19,10 @@ Public Class DataGridOptimizerSummaryHeaderGraphics
     Public Sub DrawGraphics(ByRef g As System.Drawing.Graphics, ByRef rect As System.Drawing.Rectangle) Implements IDataGridColumnHeaderGraphics.DrawGraphics
         ' This fill and text are painted first, then covered wherever the groups overlap. Only the
         ' part of rect beyond the groups keeps them.
-        g.FillRectangle(New SolidBrush(Color.LightBlue), rect)
-        g.DrawString("Testing... Testing...", New Font("Arial", 8), New SolidBrush(Color.DarkBlue), rect.X, rect.Y)
+        Using headerBrush As New SolidBrush(Color.LightBlue), headerFont As New Font("Arial", 8), headerTextBrush As New SolidBrush(Color.DarkBlue)
+            g.FillRectangle(headerBrush, rect)
+            g.DrawString("Testing... Testing...", headerFont, headerTextBrush, rect.X, rect.Y)
+        End Using
 
         ' Groups start at column 0, 1, 2, 4, 7, 10 and 13. That puts them at 0, 60, 120, 240, 420,
         ' 600 and 780 pixels from rect.X.
@@ -95,6 +97,17 @@ Public Class DataGridOptimizerSummaryHeaderGraphics
         g.DrawString("Pieces", fontB, textBrushB, rectO.X, rectO.Y + rectO.Height / 2)
         g.DrawString("Length", fontB, textBrushB, rectO.X + columnWidth, rectO.Y + rectO.Height / 2)
         g.DrawString("Percent", fontB, textBrushB, rectO.X + columnWidth * 2, rectO.Y + rectO.Height / 2)
+
+        fontB.Dispose()
+        textBrushB.Dispose()
+        penB.Dispose()
+        brushWB.Dispose()
+        brushG.Dispose()
+        brushBrown.Dispose()
+        brushP.Dispose()
+        brushGr.Dispose()
+        brushBl.Dispose()
+        brushO.Dispose()
     End Sub
 
 End Class
