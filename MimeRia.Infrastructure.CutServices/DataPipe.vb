@@ -64,6 +64,7 @@ Public NotInheritable Class DataPipe
         End Function
         Public Sub Reset() Implements System.Collections.IEnumerator.Reset
             _curr = Nothing
+            _ptr = DataPipe._first
         End Sub
 
         Public ReadOnly Property Current() As Object Implements System.Collections.IEnumerator.Current
