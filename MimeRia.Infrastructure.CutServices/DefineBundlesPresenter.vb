@@ -921,7 +921,9 @@ Public Class DefineBundlesPresenter
                     bundle.Text = UNDEFINED_BUNDLE_TEXT
                 Else
                     Dim bdm As BundleDataModel
-                    bdm = DirectCast(DirectCast(pProductHT(product.Text), Collection)(numericID), BundleDataModel)
+                    If pProductHT(product.Text) IsNot Nothing Then
+                        bdm = DirectCast(DirectCast(pProductHT(product.Text), Collection)(numericID), BundleDataModel)
+                    End If
                     bundle.Text = numericID.ToString()
                     numericID += 1
                 End If
@@ -1171,7 +1173,11 @@ Public Class DefineBundlesPresenter
                 ' activeBundle is -1 when the pointer is not over the bundle panel; the drop then
                 ' only reorders pieces within the current bundle.
                 If activeBundle > -1 Then
+                    Dim sourceEmptied As Boolean = (piecePattern.LevelCount = 0)
                     Me.movePieceIntoAnotherBundle(activeBundle, currentBundle, piecePattern)
+                    If sourceEmptied Then
+                        activeBundle = _displayBundlesRenderer.currentBundle
+                    End If
                 End If
                 checkForUndefinedBundleAtIndex(currentBundle)
                 Me.addActivePieceToModel(piecePattern)
@@ -1320,7 +1326,8 @@ Public Class DefineBundlesPresenter
 
         cleanPieceRender()
         displayBundles(node)
-        _defineBundlesRenderer.ObjectToRender = Model.getUnitSize(node)
+        pUnitSize = Model.getUnitSize(node)
+        _defineBundlesRenderer.ObjectToRender = pUnitSize
         Me.setBundleNamesOnTree(Me.frmDefineBundles.tvJobProductBundle)
     End Sub
     Private Sub autoSortButtonClicked()
