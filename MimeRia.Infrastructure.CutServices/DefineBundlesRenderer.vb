@@ -66,6 +66,7 @@ Partial Public Class DefineBundlesRenderer
                     g.FillRectangle(pieceBrush, p.Rectangle)
                     g.DrawRectangle(pInvPen, p.Rectangle)
                     g.DrawString(p.PlotLabel, pInvFont, pFontBrush, p.Rectangle.X + 2, p.Rectangle.Y + 2)
+                    pieceBrush.Dispose()
                 Next t
             Next i
             ' The insertion markers read level entries, so they are only drawn when at least one
@@ -337,6 +338,8 @@ Partial Public Class DefineBundlesRenderer
             Dim outlinePen As New Pen(Color.FromArgb(120, Color.Black))
             g.FillRectangle(backBrush, rect)
             g.DrawRectangle(outlinePen, rect)
+            backBrush.Dispose()
+            outlinePen.Dispose()
         Next
         Return g
     End Function
@@ -373,6 +376,7 @@ Partial Public Class DefineBundlesRenderer
         ' -1 puts it on the bottom edge of the panel.
         height = _height - CInt(yScale * _pieceHeight) * (UnitSize + 1)
         g.DrawLine(p, 0, height, _width, height)
+        p.Dispose()
         Return g
     End Function
     Private Function drawLevelInsertionPoint(ByRef g As Graphics) As Graphics
@@ -410,6 +414,7 @@ Partial Public Class DefineBundlesRenderer
         End If
         p = New Pen(Color.DarkGreen, 3)
         g.DrawLine(p, x, y, x1, y1)
+        p.Dispose()
         Return g
     End Function
     Public Event MasterCutPatternHasChanged As IRendererCutPattern.MasterCutPatternHasChangedEventHandler Implements IRendererCutPattern.MasterCutPatternHasChanged
