@@ -63,6 +63,7 @@ Public Class DisplayBundlesRenderer
                     borderBrush.Color = Color.White
                     backBrush.Color = Color.Blue
                 ElseIf i - maxColumns + 1 = activeBundle Then
+                    borderBrush.Color = Color.Black
                     backBrush.Color = Color.LightBlue
                 Else
                     borderBrush.Color = Color.Black
@@ -101,6 +102,8 @@ Public Class DisplayBundlesRenderer
                 g.DrawString(p.BundleID, pInvFont, borderBrush, CSng(styleRect.X), CSng(styleRect.Y))
                 g.DrawImage(p.Image, imageRect)
             Next
+            borderBrush.Dispose()
+            backBrush.Dispose()
         End If
         Return g
 
@@ -123,6 +126,8 @@ Public Class DisplayBundlesRenderer
         ElseIf index >= bundleCollection.Count Then
             index = -1
         ElseIf index < 0 Then
+            index = -1
+        ElseIf X >= maxColumns Then
             index = -1
 
         End If
