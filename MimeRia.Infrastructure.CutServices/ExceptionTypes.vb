@@ -102,6 +102,7 @@ Public NotInheritable Class ExceptionTypes
 
         Public Sub Reset() Implements System.Collections.IEnumerator.Reset
             Curr = Nothing
+            Ptr = ExceptionTypes.First
         End Sub
 
         Public ReadOnly Property Current() As Object Implements System.Collections.IEnumerator.Current
