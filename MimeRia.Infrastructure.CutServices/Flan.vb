@@ -135,6 +135,7 @@ Public Class Flan
 				If recipeResult.prodCnt = 0 Then
 					If Log Then LogMsg("***error: could not optimize any WO product given constraints (inv length, package:sort)")
 					pRecipeResultsCollection.Remove(pRecipeResultsCollection.Count)		'remove empty recipe result
+					recipeInvProduct.ProductQty += 1
 					Exit Do
 				End If
 			Else
@@ -157,16 +158,23 @@ Public Class Flan
 
 	Private Sub updateProgressDisplay(ByRef WOArray As ArrayList)
 		Dim pieceCount As Integer = 0
+		Dim cutCount As Integer = 0
 		Dim mprod As ProductMetadata
+		Dim rr As RecipeResults
 
 		'update progress display
 		For Each mprod In WOArray
 			pieceCount += mprod.Product.ProductQty
 		Next
-		' Progress is 1 minus the remaining quantity per WOArray entry. Example: 4 entries with
-		' one piece left in total give "0.75". WOArray is not empty here, because the loop only
-		' runs while pieces remain.
-		updateProgressRatio((1 - (pieceCount / WOArray.Count)).ToString)
+		If Not pRecipeResultsCollection Is Nothing Then
+			For Each rr In pRecipeResultsCollection
+				cutCount += rr.prodCnt
+			Next
+		End If
+		' Progress is the share of pieces already cut out of the cut and remaining pieces.
+		' Example: 3 pieces cut and one left give "0.75". The total is not zero here, because
+		' the loop only runs while pieces remain.
+		updateProgressRatio((1 - (pieceCount / (pieceCount + cutCount))).ToString)
 
 		'update percent complete
 		Dim tmpList As New ArrayList
@@ -499,10 +507,9 @@ Public Class Flan
 						Next
 
 						If cartSortOKflag = False Then
-							' A cart with nothing placed yet starts from sort 0, shifted by
-							' piecesToSkip. That value is the count of tagged entries across the
-							' whole WOarray, not only this cart.
-							CheckAndAddToWOpool(mprod, adjInvLength, 0, piecesToSkip, WOpool)
+							' A cart with nothing placed yet starts from sort 0, shifted by the
+							' count of tagged entries of this cart with a lower sort order.
+							CheckAndAddToWOpool(mprod, adjInvLength, 0, CountTaggedLowerInCart(WOarray, mprod), WOpool)
 						End If
 					End If
 				End If
@@ -512,6 +519,23 @@ Public Class Flan
 			LogMsg(sbuff.ToString)
 		End If
 		Return WOpool
+	End Function
+
+	Private Function CountTaggedLowerInCart(ByRef WOarray As ArrayList, ByRef mprod As ProductMetadata) As Integer
+		Dim cnt As Integer = 0
+		Dim mpcompare As ProductMetadata
+
+		For Each mpcompare In WOarray
+			If mpcompare.Product.ProductQty < 0 _
+					AndAlso mpcompare.Cart.Equals(mprod.Cart) _
+					AndAlso mpcompare.SortOrder.Length > 0 _
+					AndAlso mprod.SortOrder.Length > 0 _
+					AndAlso CInt(mpcompare.SortOrder) < CInt(mprod.SortOrder) Then
+				cnt += 1
+			End If
+		Next
+
+		Return cnt
 	End Function
 
 	''' <summary>

@@ -138,4 +138,17 @@ Imports NUnit.Framework
         Assert.AreEqual(50, results.Sum(Function(r) r.GetProdIx().Length))
         Assert.AreEqual(30, results.Where(Function(r) Not r.Optimized).Sum(Function(r) r.GetProdIx().Length))
     End Sub
+    ''' <summary>Optimise a piece longer than every board: the 200" piece is reported not optimised, and the scenario's infeed boards all stay in stock.</summary>
+    <Test(), Timeout(60000)> Public Sub APieceLongerThanEveryBoardTakesNoBoardFromStock()
+        Dim xml As String = Path.GetFullPath("JobTestBatch.xml")
+        File.WriteAllText(xml, "<workOrders><workOrder><name>Batch1</name><isCuttable>true</isCuttable><materialListDetail><productDetail><productID>1001</productID><productDescription>2x4 SPF #2</productDescription></productDetail><unitOfMeasurement>inch</unitOfMeasurement><lengthDetail><decimalLength>200</decimalLength></lengthDetail><productQuantity>1</productQuantity><pieceFunction>job</pieceFunction><plotLabel>P1</plotLabel></materialListDetail></workOrder></workOrders>")
+        WorkOrderFacade.GetInstance.XMLDataSet(New XMLDataSet(xml))
+        ProdRunFactory.GetInstance().GetProdRun(ProdRunTypes.ScheduleProdRun.Name).DryRun(CutServicesFacade.WorkStation, "")
+        Dim scenario As ProductInventoryAndRecipeResults = DirectCast(OptimizerOutputManager.GetInstance.GetObject(OptimizerOutputManager.OptimizerOutputKey.GetInstance("1001", "#1")), ProductInventoryAndRecipeResults)
+        Assert.IsFalse(scenario.RecipeResultsCollection.OfType(Of RecipeResults)().Any(Function(r) r.Optimized))
+        Assert.IsTrue(scenario.InvProductCollection.Count > 0)
+        For Each board As Product In scenario.InvProductCollection
+            Assert.AreEqual(board.OriginalProductQty, board.ProductQty)
+        Next
+    End Sub
 End Class
