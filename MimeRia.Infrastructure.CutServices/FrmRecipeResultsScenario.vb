@@ -62,6 +62,7 @@ Partial Public Class FrmRecipeResultsScenario
             ' The Invoke call re-enters Show on the stats control's thread.
             If .InvokeRequired Then
                 .Invoke(New MethodInvoker(AddressOf Show))
+                Exit Sub
             Else
                 MyBase.Show()
             End If
@@ -232,6 +233,7 @@ Partial Public Class FrmRecipeResultsScenario
 
     Private Sub dgInventoryAtAllSelectedLocationsMouseIsUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgInventoryAtAllSelectedLocations.MouseUp
         Cursor = System.Windows.Forms.Cursors.Default
+        _inventoryDragUnderway = False
         RaiseEvent InventoryDropped(userCtrlRecipeResultsCutPatternsMousePoint())
     End Sub
 
@@ -263,9 +265,9 @@ Partial Public Class FrmRecipeResultsScenario
         ' A 20-pixel margin keeps the drag counted as over the patterns when it runs slightly past
         ' the edge.
         If pt.X < 0 - 20 OrElse _
-            pt.X >= Me.Size.Width + 20 OrElse _
+            pt.X >= Me.UserCtrlRecipeResultsCutPatterns.Size.Width + 20 OrElse _
             pt.Y < 0 - 20 OrElse _
-            pt.Y >= Me.Height + 20 Then
+            pt.Y >= Me.UserCtrlRecipeResultsCutPatterns.Height + 20 Then
             Return False
         Else
             Return True
