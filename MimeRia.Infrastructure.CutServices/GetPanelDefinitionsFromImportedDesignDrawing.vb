@@ -67,11 +67,12 @@ Public Class GetPanelDefinitionsFromImportedDesignDrawing
 
         Dim aNode As XmlNode
         Dim tmp As XPath.XPathNodeIterator
-		Dim aDef As New PanelDefinition
+		Dim aDef As PanelDefinition
 
         For i As Integer = 0 To _panelDefinitionNodeList.Count - 1
 
         aNode = _panelDefinitionNodeList.Item(i)
+        aDef = New PanelDefinition
 
         ' SelectDescendants searches every depth below the node, so the first matching element is
         ' read; if none exists the field is not assigned.
