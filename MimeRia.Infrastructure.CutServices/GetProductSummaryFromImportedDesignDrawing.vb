@@ -102,11 +102,13 @@ Public Class GetProductSummaryFromImportedDesignDrawing
 		Dim n2 As Xml.XmlNode
 		Dim navigator As XPathNodeIterator
 		Dim planLevelNavigator As XPathNodeIterator
-		' One ProductSummary is reused for every node, so a field missing from a node keeps
-		' the previous node's value. Add also rewrites uom and len on this same object.
-		Dim summary As ProductSummary = New ProductSummary
+		' A new ProductSummary is made for every node, so a field missing from a node keeps
+		' its default value.
+		Dim summary As ProductSummary
 
 		For i = 0 To _cuttablesNodelist.Count - 1
+
+			summary = New ProductSummary
 
 			' get parent
 			n1 = _cuttablesNodelist(i).ParentNode.ParentNode
