@@ -495,13 +495,14 @@ Public Class HundeggerBVNFormatter
 			' This placeholder also becomes the member label text below.
 			partName = "no plotLabel"
 		End If
-		sfpartline1.s.partName = partName
+		sfpartline1.s.partName = partName.PadRight(NON_CUTTABLE_COLUMN_WIDTH, " ")
+		If sfpartline1.s.partName.Length > NON_CUTTABLE_COLUMN_WIDTH Then sfpartline1.s.partName = sfpartline1.s.partName.Substring(0, NON_CUTTABLE_COLUMN_WIDTH)
 
 		tNodeIter = MLnodeIter.Current.SelectDescendants("comment", "", False)
 		If tNodeIter.MoveNext Then
 			sfpartline1.s.comment = tNodeIter.Current.Value.PadRight(30, " ")
 		Else
-			sfpartline1.s.comment = "no comment".PadRight(NON_CUTTABLE_COLUMN_WIDTH, " ")
+			sfpartline1.s.comment = "no comment".PadRight(30, " ")
 		End If
 		testComment = "part line 1"
 
@@ -592,6 +593,7 @@ Public Class HundeggerBVNFormatter
 		' before processLeftEndCut. For example, 96 inches is 2438.4 mm, which becomes 24384
 		' padded to six characters.
 		strLength = CStr(Me.getDimensionFromNodeUsingUOM(tNodeIter)).PadLeft(6, " ")
+		sfpartline2.s.length = strLength
 
 		testComment = "part line 2"
 

@@ -151,4 +151,25 @@ Imports NUnit.Framework
             Assert.AreEqual(board.OriginalProductQty, board.ProductQty)
         Next
     End Sub
+    ''' <summary>Produce for a BVN saw: each piece's first part line holds its plot label in a 20-wide name column, so that its comment starts at column 70, and its second part line gives its length, in tenths of a millimetre, in the 6-wide length column at column 50.</summary>
+    <Test(), Timeout(60000)> Public Sub ProduceWritesBvnPartLinesInTheirColumns()
+        ProdRunFactory.GetInstance().GetProdRun(ProdRunTypes.ScheduleProdRun.Name).DryRun(CutServicesFacade.WorkStation, "")
+        Dim scenario As ProductInventoryAndRecipeResults = DirectCast(OptimizerOutputManager.GetInstance.GetObject(OptimizerOutputManager.OptimizerOutputKey.GetInstance("1001", "#1")), ProductInventoryAndRecipeResults)
+        Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Try
+            Library.ConfigValueFacade.GetInstance.GetConfigValue(MimeRia.Infrastructure.Interface.Constants.Configs.ProductionReportsDirectory.Name).Value = folder & Path.DirectorySeparatorChar
+            OutputDirectory.GetInstance.OutputFolderName = "Batch1"
+            Dim bvn As IProdOrder = HundeggerBVN.GetInstance
+            bvn.CreateProdOrder(scenario.RecipeResultsCollection, WorkOrderFacade.GetInstance.GetWOIterator)
+            Dim lines As List(Of String) = File.ReadAllLines(bvn.FullyQualifiedFileName).ToList()
+            For i As Integer = 1 To 3
+                Dim partLine As Integer = lines.FindIndex(Function(l) l.StartsWith($"00000{i} P{i} "))
+                Assert.AreEqual(69, lines(partLine).IndexOf("no comment"))
+                Assert.AreEqual($" {10160 * i}", lines(partLine + 1).Substring(49, 6))
+            Next
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
 End Class
