@@ -838,6 +838,10 @@ Public Class HundeggerBVXFormatter
         ' numbers where stacks repeat or results are not optimized.
         For boardIndex = 1 To Me._thisCollection.Count
 
+            ' Prepulled pieces are not RecipeResults and have no board.
+            If Me._thisCollection.Item(boardIndex).GetType Is GetType(PrepulledPieceCollection.PrepulledPiece) Then
+                Continue For
+            End If
             Dim thisOptimization As RecipeResults = CType(Me._thisCollection.Item(boardIndex), RecipeResults)
             Dim pieceArray() As Integer
 
@@ -904,7 +908,12 @@ Public Class HundeggerBVXFormatter
     ''' through IComparable.
     ''' </summary>
     Private Function CheckForStackedParts(ByVal prodIx As Object) As Boolean
-        For Each thisResult As RecipeResults In Me._thisCollection
+        For Each resultRecord As Object In Me._thisCollection
+            ' Prepulled pieces are not RecipeResults and would fail the cast below.
+            If resultRecord.GetType Is GetType(PrepulledPieceCollection.PrepulledPiece) Then
+                Continue For
+            End If
+            Dim thisResult As RecipeResults = CType(resultRecord, RecipeResults)
 
             Dim thisPieceArray() As Integer = thisResult.GetProdIx
             ' BinarySearch needs a sorted array, so each result's indices are sorted before
