@@ -4,12 +4,13 @@ Imports MimeRia.Infrastructure.Library
 <TestFixture()> Public Class HundeggerBVXtest
 
     ''' <summary>
-    ''' The dataset is a field, so rows added by GenerateBVX stay in it for later tests that run on
-    ''' the same fixture instance.
+    ''' The dataset is a field; it is cleared before each test so rows added by GenerateBVX do not
+    ''' carry over to later tests that run on the same fixture instance.
     ''' </summary>
     Private BVX As New BVXDataSet
 
     <SetUp()> Sub Init()
+        BVX.Clear()
         CutServiceSetup.GetInstance()
         ConfigValueFacade.GetInstance.LoadConfig()
     End Sub
@@ -64,6 +65,7 @@ Imports MimeRia.Infrastructure.Library
             BVX.WriteXml("testBVX.bvx")
             Assert.IsTrue(True)
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
