@@ -66,6 +66,7 @@ Public NotInheritable Class IDType
         End Function
         Public Sub Reset() Implements IEnumerator.Reset
             _curr = Nothing
+            _ptr = _first
         End Sub
         Public ReadOnly Property Current() As Object Implements IEnumerator.Current
             Get
