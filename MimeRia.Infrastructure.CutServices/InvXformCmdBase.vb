@@ -88,6 +88,7 @@ Public MustInherit Class InvXformCmdBase
 		Dim InventoryChanges As ArrayList
 		Dim itemsList() As InventoryItem = Nothing
 		Dim workOrderNames As Hashtable = New Hashtable()
+		Dim workOrders As Hashtable = New Hashtable()
 		Dim aProductID As Int32 = -1
 
 		''//Find _11318
@@ -119,6 +120,7 @@ Public MustInherit Class InvXformCmdBase
                    orderXform.WorkOrder = item.WorkOrderName
 
                    workOrderNames.Add(item.WorkOrderName, InventoryChanges)
+                   workOrders.Add(item.WorkOrderName, orderXform)
                    xformCollection.AddRecipeResult(orderXform)
                    xformCollection.SourceInventory = "Inventory"
                    xformCollection.DestInventory = "Inventory"
@@ -126,7 +128,8 @@ Public MustInherit Class InvXformCmdBase
                ''/When a workOrderName is repeated as is often the case for reallocations
                ''/Add the serialized invXform to an arrayList and re-set the inventoryChanges
                ''/property of the prodOrderXform
-               InventoryChanges = CType(workOrderNames.Item(orderXform.WorkOrder), ArrayList)
+               orderXform = CType(workOrders.Item(item.WorkOrderName), ProdOrderXform)
+               InventoryChanges = CType(workOrderNames.Item(item.WorkOrderName), ArrayList)
                xform = InvXform.GetInstance
                xform.DestLocation = item.DestLocaiton
                xform.SourceLocation = item.SourceLocaiton
