@@ -62,7 +62,7 @@ Public Class Inventory
 
         Dim commandTimeout As Integer = _dm.CommandTimeout
         ' The base timeout is saved first, then tripled to cover all three attempts. It is put
-        ' back only after a successful commit.
+        ' back after a successful commit or once the attempts run out.
         _dm.CommandTimeout = iRetry * commandTimeout
 
         While iRetry > 0
@@ -98,6 +98,7 @@ Public Class Inventory
 					' The lock is held until after the commit and the reload have finished.
 					If locks IsNot Nothing AndAlso locks.Success Then
 						alock.ReleaseLock(locks)
+						locks = Nothing
 					End If
 
 					Exit While  '' successful execution so exit loop
@@ -132,7 +133,7 @@ Public Class Inventory
             Catch ex As Exception
                 iRetry = iRetry - 1
 
-                _dm.CommandTimeout = iRetry * _dm.CommandTimeout
+                _dm.CommandTimeout = Math.Max(iRetry, 1) * commandTimeout
 
                 '' delay in seconds as a result of lock timeout
 				System.Threading.Thread.Sleep(1000)
@@ -147,6 +148,13 @@ Public Class Inventory
                     Continue While
                 End If
             Finally
+                If iRetry <= 0 Then
+                    _dm.CommandTimeout = commandTimeout
+                End If
+                If locks IsNot Nothing AndAlso locks.Success Then
+                    alock.ReleaseLock(locks)
+                    locks = Nothing
+                End If
                 '' Clear dataset
                 _dm.DataSet.Clear()
             End Try
