@@ -69,6 +69,7 @@ Public Class InventoryLocationFilterMediator
         Next
 
         ' Hashtable values come in no defined order; Sort fixes it.
+        Locations.Clear()
         Locations.AddRange(locationHt.Values)
         Locations.Sort()
 
