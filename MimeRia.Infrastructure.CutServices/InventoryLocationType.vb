@@ -59,6 +59,7 @@ Public Class InventoryLocationType
         End Function
         Public Sub Reset() Implements System.Collections.IEnumerator.Reset
             _curr = Nothing
+            _ptr = _first
         End Sub
         Public ReadOnly Property Current() As Object Implements System.Collections.IEnumerator.Current
             Get
