@@ -75,6 +75,7 @@ End If
 End Function
 Public Sub Reset() Implements System.Collections.IEnumerator.Reset
 _curr = Nothing
+_ptr = LabelPrintLengthUnits._first
 End Sub
 Public ReadOnly Property Current() As System.Object Implements System.Collections.IEnumerator.Current
 Get
