@@ -11,6 +11,8 @@ Public Class LabelRegion
 #Region "     Private Variables     "
 
     Private _myLabels As ArrayList = New ArrayList
+    Private _frontGuardband As ILabel
+    Private _rearGuardband As ILabel
     Private _regionLength As Double
     Private _regionHeight As Double
     Private pReferenceSide As Integer
@@ -23,8 +25,6 @@ Public Class LabelRegion
 #Region "     Private Methods     "
 
     Private Sub New()
-        SetFrontGuardband()
-        SetRearGuardband()
     End Sub
 
 #End Region
@@ -74,6 +74,11 @@ Public Class LabelRegion
 
         Set(ByVal Value As Double)
             Me._regionLength = Value
+            ' The guard bands follow the length, so setting it again moves them instead of adding more.
+            _myLabels.Remove(_frontGuardband)
+            _myLabels.Remove(_rearGuardband)
+            SetFrontGuardband()
+            SetRearGuardband()
         End Set
 
     End Property
@@ -137,6 +142,7 @@ Public Class LabelRegion
         Dim guardband As BoardSpacer = BoardSpacer.GetInstance
         ' Height 0, with the configured front guard band length as the width, at RefX 0.
         guardband.Build("", 0, CType(ConfigValueFacade.GetInstance.GetConfigValue(Configs.PartFrontGuardband.Name).Value, Double), LabelTypes.BoardSpacer)
+        _frontGuardband = guardband
         ' A configured length of zero or less adds no guard band.
         If guardband.LabelLength > 0 Then AddLabel(guardband)
 
@@ -146,6 +152,8 @@ Public Class LabelRegion
 
         Dim guardband As BoardSpacer = BoardSpacer.GetInstance
         guardband.Build("", 0, CType(ConfigValueFacade.GetInstance.GetConfigValue(Configs.PartRearGuardband.Name).Value, Double), LabelTypes.BoardSpacer)
+        guardband.LabelRefX = Me.Length - guardband.LabelLength
+        _rearGuardband = guardband
         If guardband.LabelLength > 0 Then AddLabel(guardband)
 
     End Sub

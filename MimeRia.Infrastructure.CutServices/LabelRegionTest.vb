@@ -27,6 +27,38 @@ Imports MimeRia.Infrastructure.Library
 
     End Sub
 
+    ''' <summary>
+    ''' With guard bands of 30 at both ends, a region of 300 keeps labels out of 0 to 30 and 270 to
+    ''' 300, also when its length is set twice, as a part with an angled end does.
+    ''' </summary>
+    <Test()> Public Sub GuardBandsKeepLabelsOffBothEnds()
+
+        Dim front = ConfigValueFacade.GetInstance.GetConfigValue(MimeRia.Infrastructure.Interface.Constants.Configs.PartFrontGuardband.Name)
+        Dim rear = ConfigValueFacade.GetInstance.GetConfigValue(MimeRia.Infrastructure.Interface.Constants.Configs.PartRearGuardband.Name)
+        Dim loaded As String() = {front.Value, rear.Value}
+        front.Value = "30"
+        rear.Value = "30"
+        Try
+            Dim lblr As LabelRegion = LabelRegion.GetInstance
+            lblr.Length = 260
+            lblr.Length = 300
+            Dim labelAt = Function(x As Double)
+                              Dim lbl As BoardText = BoardText.GetInstance
+                              lbl.Build("TestLabel", SawFontTypes.Large, TextDirections.Normal, LabelTypes.PlotLabel)
+                              lbl.LabelRefX = x
+                              Return lbl
+                          End Function
+
+            Assert.IsFalse(lblr.AddLabel(labelAt(20)))
+            Assert.IsFalse(lblr.AddLabel(labelAt(290 - labelAt(0).LabelLength)))
+            Assert.IsTrue(lblr.AddLabel(labelAt(265 - labelAt(0).LabelLength)))
+        Finally
+            front.Value = loaded(0)
+            rear.Value = loaded(1)
+        End Try
+
+    End Sub
+
     <Test()> Public Sub AddCollidingLabel()
 
         Dim lbl As BoardText = BoardText.GetInstance
