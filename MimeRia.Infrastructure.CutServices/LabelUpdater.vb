@@ -96,6 +96,7 @@ Public Class LabelUpdater
 
                     labelSecondaryRefX = label.LabelSecondaryRefX
 
+                    text = Nothing
                     If label.LabelValue IsNot Nothing Then
                         text = GetLabelSubstring(label.LabelValue, label.TextDirection, i, iLabelMaxLength)
 
