@@ -111,7 +111,7 @@ Public Class MasterCutPatternModel
             ' prepare data from PrepulledPieceCollection
             Dim itemNumber As Integer
             Dim prepulledPieceCollection As PrepulledPieceCollection = getPrepulledPieceCollection()
-            Dim prepullEnum As System.Collections.IEnumerator = prepulledPieceCollection.GetPrepullEnum
+            Dim prepullEnum As System.Collections.IEnumerator = Nothing
 
             ' prepare data from RecipeResultsCollection
             Dim productTemp As ArrayList = New ArrayList
@@ -124,6 +124,7 @@ Public Class MasterCutPatternModel
             ' Add Prepull items from PrepulledPieceCollection
             Dim invProductCollection As Collection = getProductCollection()
             If Not prepulledPieceCollection Is Nothing AndAlso prepulledPieceCollection.PrepulledPieceCount > 0 Then
+                prepullEnum = prepulledPieceCollection.GetPrepullEnum
                 While prepullEnum.MoveNext
                     Dim index As Integer = 1
                     Dim prepullPiece As PrepulledPieceCollection.PrepulledPiece = CType(prepullEnum.Current, PrepulledPieceCollection.PrepulledPiece)
@@ -154,6 +155,7 @@ Public Class MasterCutPatternModel
 
             ' Add Prepull items from PrepulledPieceCollection
             If Not prepulledPieceCollection Is Nothing AndAlso prepulledPieceCollection.PrepulledPieceCount > 0 Then
+                prepullEnum = prepulledPieceCollection.GetPrepullEnum
                 While prepullEnum.MoveNext
 
                     Dim prepullPiece As PrepulledPieceCollection.PrepulledPiece = CType(prepullEnum.Current, PrepulledPieceCollection.PrepulledPiece)
@@ -295,11 +297,11 @@ Public Class MasterCutPatternModel
     Public Function RemoveIventory(ByVal boardIndex As Integer) As MasterCutPiecePattern Implements RenvoRaPieceModel.RemoveIventory
         Dim productCollection As Collection
         Dim inventoryProduct As Product
-        ' Reads the recipe at the raw index, and then removes at the stacking-adjusted index.
+        boardIndex = findIndexWithStacking(boardIndex)
+        ' Reads and removes the recipe at the stacking-adjusted index.
         Dim recipe As RecipeResults = CType(getRecipeResultsCollection()(boardIndex + 1), RecipeResults)
         productCollection = getProductCollection()
         inventoryProduct = CType(productCollection(recipe.InvIx), Product)
-        boardIndex = findIndexWithStacking(boardIndex)
         getRecipeResultsCollection().Remove(boardIndex + 1)
         ' Returns to inventory the unit that addProduct took when the board was inserted.
         inventoryProduct.ProductQty += 1
@@ -335,6 +337,7 @@ Public Class MasterCutPatternModel
                             recipeResultsCollection.Remove(recipeIndex)
                         End If
                         Me.persistPattern()
+                        pRecipeResultsMaterialLists = Nothing
                         ' Stops at the first recipe holding this ProdIx, so only one piece is
                         ' removed.
                         Return
@@ -683,7 +686,7 @@ Public Class MasterCutPatternModel
             End If
         Next
 
-        Return cutPattern.Level(tmpCount)
+        Return board
     End Function
 
     ''' <summary>
@@ -861,6 +864,7 @@ Public Class MasterCutPatternModel
         inventoryPiece.Level = levelCount
         levelModel.AddPiece(inventoryPiece)
         cutPattern.InsertLevel(levelCount, levelModel)
+        cutPattern = adjustPieceLevels(cutPattern)
         Return cutPattern
     End Function
 
@@ -1114,7 +1118,7 @@ Public Class MasterCutPatternModel
         Dim recipeResult As RecipeResults = RecipeResults.GetInstance()
 
         recipeResult.CreateNotOptimizedPiece(piece.PieceID, piece.Length)
-        recipeResult.Variance = Convert.ToDouble(ConfigValueFacade.GetInstance.GetConfigValue("MathVariance").Value)
+        recipeResult.Variance = UnitConversion.GetInstance.Convert(CInt(ConfigValueFacade.GetInstance.GetConfigValue("MathVariance").Value), UOM.millimeter.Description.ToString, RecipeBase.RECIPE_UOM.ToString)
         recipeResult.IsMovable(-1)
         recipeResult.PersistPattern()
         getRecipeResultsCollection.Add(recipeResult)
