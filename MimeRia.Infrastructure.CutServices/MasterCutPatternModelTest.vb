@@ -1268,8 +1268,8 @@ Public Class MasterCutPatternModelTest
        ''' <param name="location"></param>
        ''' <returns></returns>
 	Protected Function addProductToInventoyCollection(ByVal length As Double, ByVal location As String) As Integer
-		' Only DecimalLength and Location are set before the loop. ProductID is compared at
-		' whatever Product.GetInstance returns.
+		' Only DecimalLength and Location are set before the loop, and an existing product is
+		' matched on those two values.
 		Dim newInvProduct As Product = Product.GetInstance
 		newInvProduct.DecimalLength = length
 		newInvProduct.Location = location
@@ -1277,7 +1277,7 @@ Public Class MasterCutPatternModelTest
 		Dim invPC As Collection = prs.InvProductCollection
 		For invIX As Integer = 1 To invPC.Count
 			Dim invProd As Product = CType(invPC(invIX), Product)
-               If invProd.ProductID.Equals(newInvProduct.ProductID) And invProd.Location.Equals(newInvProduct.Location) Then
+               If invProd.DecimalLength.Equals(newInvProduct.DecimalLength) And invProd.Location.Equals(newInvProduct.Location) Then
                    invProd.ProductQty -= 1
                    ' A match uses up one unit of the existing product and returns its one-based
                    ' index, so no duplicate is added.
