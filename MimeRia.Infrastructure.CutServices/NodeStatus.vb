@@ -65,6 +65,7 @@ Public NotInheritable Class NodeStatus
             Return ret
         End Function
         Public Sub Reset() Implements IEnumerator.Reset
+            _ptr = _first
             _curr = Nothing
         End Sub
         Public ReadOnly Property Current() As Object Implements IEnumerator.Current
