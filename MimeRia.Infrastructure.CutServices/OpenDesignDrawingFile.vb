@@ -56,8 +56,12 @@ Public Class OpenDesignDrawingFile
 				fileDialog.InitialDirectory = ConfigValueFacade.GetInstance.GetConfigValue(Configs.OpenDesignDrawingInitialDirectory.Name).Value
 			End If
 			' Doubled backslashes collapse to single ones, so "C:\\Designs" becomes
-			' "C:\Designs".
-			fileDialog.InitialDirectory = fileDialog.InitialDirectory.Replace("\\", "\")
+			' "C:\Designs"; a leading network share prefix keeps its two backslashes.
+			If fileDialog.InitialDirectory.StartsWith("\\") Then
+				fileDialog.InitialDirectory = "\\" & fileDialog.InitialDirectory.TrimStart("\"c).Replace("\\", "\")
+			Else
+				fileDialog.InitialDirectory = fileDialog.InitialDirectory.Replace("\\", "\")
+			End If
 			fileDialog.Title = CStr(AppConfig.GetInstance.OpenDesignDrawingDialog("Title"))
 			fileDialog.Filter = CStr(AppConfig.GetInstance.OpenDesignDrawingDialog("Filter"))
 			fileDialog.FilterIndex = CInt(AppConfig.GetInstance.OpenDesignDrawingDialog("FilterIndex"))
@@ -69,12 +73,15 @@ Public Class OpenDesignDrawingFile
 			' OpenFile opens the first selected file, which confirms it is readable.
 			myStream = fileDialog.OpenFile()
 			If (myStream IsNot Nothing) Then
+				myStream.Close()
 				' Get the user selected filenames
 				Filenames = fileDialog.FileNames
+				fileDialog.Dispose()
 				Return True
 			End If
 		End If
 		' Filenames keeps its incoming value when the dialog is cancelled.
+		fileDialog.Dispose()
 		Return False
 	End Function
 

@@ -82,8 +82,11 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
                 }
 
                 // Collapses doubled backslashes that come from the stored path text into single
-                // ones.
-                OpenFile.InitialDirectory = OpenFile.InitialDirectory.Replace("\\\\", "\\");
+                // ones; a leading network share prefix keeps its two backslashes.
+                if (OpenFile.InitialDirectory.StartsWith("\\\\"))
+                    OpenFile.InitialDirectory = "\\\\" + OpenFile.InitialDirectory.TrimStart('\\').Replace("\\\\", "\\");
+                else
+                    OpenFile.InitialDirectory = OpenFile.InitialDirectory.Replace("\\\\", "\\");
                 OpenFile.Title = (string)AppConfig.GetInstance().OpenDesignDrawingDialog["Title"];
                 OpenFile.Filter = (string)AppConfig.GetInstance().OpenDesignDrawingDialog["Filter"];
                 OpenFile.FilterIndex = int.Parse(AppConfig.GetInstance().OpenDesignDrawingDialog["FilterIndex"].ToString());
