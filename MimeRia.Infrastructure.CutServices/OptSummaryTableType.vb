@@ -88,6 +88,7 @@ Public Class OptSummaryTableType
       Public Sub Reset() Implements System.Collections.IEnumerator.Reset
 
          _curr = Nothing
+         _ptr = OptSummaryTableType._first
 
       End Sub
 
