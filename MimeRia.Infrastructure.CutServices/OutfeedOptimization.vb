@@ -62,6 +62,7 @@ Public Class OutfeedOptimization
         End Function
         Public Sub Reset() Implements IEnumerator.Reset
             _curr = Nothing
+            _ptr = _first
         End Sub
         Public ReadOnly Property Current() As Object Implements IEnumerator.Current
             Get
