@@ -36,8 +36,8 @@ Public Class OutputDirectory
 	Public ReadOnly Property FinalDirectory() As String
 		Get
                ' Rebuilt after OutputFolderName changes. Each rebuild takes the current time, so
-               ' it makes a new folder. FinalTempDirectory is cached separately and is not
-               ' rebuilt along with this.
+               ' it makes a new folder. FinalTempDirectory is cached separately and is rebuilt
+               ' on its next read after OutputFolderName changes.
                If _finalDirectory Is Nothing Or _hasStalePath Then
                    CreateFinalDirectory()
                End If
@@ -48,7 +48,7 @@ Public Class OutputDirectory
 
 	Public ReadOnly Property FinalTempDirectory() As String
 		Get
-			' Built once, under whatever FinalDirectory is at first access.
+			' Built at first access, and again after OutputFolderName changes, under the current FinalDirectory.
 			If _finalTempDirectory Is Nothing Then
 				CreateFinalTempDirectory("Temp")
 			End If
@@ -69,6 +69,7 @@ Public Class OutputDirectory
 		Set(ByVal Value As String)
                _outputFolderName = Value
                _hasStalePath = True
+               _finalTempDirectory = Nothing
 		End Set
 	End Property
 
@@ -87,7 +88,7 @@ Public Class OutputDirectory
                                            Constants.Configs.ProductionReportsDirectory.Name).Value
            ' Falls back to the application folder when the setting is missing or names a folder
            ' that does not exist.
-           If reportsPath Is Nothing Then
+           If String.IsNullOrEmpty(reportsPath) Then
                reportsPath = AppDomain.CurrentDomain.BaseDirectory
            End If
 

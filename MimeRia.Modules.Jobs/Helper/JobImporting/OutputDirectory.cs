@@ -112,7 +112,7 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
 
             // Falls back to the application folder when the config value is missing or names a
             // folder that does not exist.
-            if (tempPath == null)
+            if (string.IsNullOrEmpty(tempPath))
                 tempPath = AppDomain.CurrentDomain.BaseDirectory;
 
             if (!new DirectoryInfo(tempPath).Exists)
