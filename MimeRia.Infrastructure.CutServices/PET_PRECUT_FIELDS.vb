@@ -74,10 +74,10 @@ Public NotInheritable Class PET_PRECUT_FIELDS
             Return b
         End Function
         ''' <summary>
-        ''' This does not move back to First, so a reused enumerator continues from where it
-        ''' stopped.
+        ''' This moves back to First, so a reused enumerator starts again from the first item.
         ''' </summary>
         Public Sub Reset() Implements System.Collections.IEnumerator.Reset
+            Ptr = First
             Curr = Nothing
         End Sub
         Public ReadOnly Property Current() As Object Implements System.Collections.IEnumerator.Current
