@@ -93,8 +93,8 @@ Public Class PanelDefinitionArray
             ' With fewer than three pieces, 8" is read as 8 inches and 10' as 120.
             If ss.Length >= 3 Then
                 inches = CDbl(ss(2))
-                ' The throw is caught below, and the value already assigned to inches is still
-                ' used in the result.
+                ' The throw is caught below and passed on to the caller, so no result is
+                ' produced from this value.
                 If inches > 12 Or inches < 0 Then
                     Throw New Exception("invalid inches")
                 End If
@@ -115,6 +115,7 @@ Public Class PanelDefinitionArray
                 End If
             End If
         Catch ex As System.Exception
+            Throw
         End Try
 
         result = CStr(feet * 12 + inches)
