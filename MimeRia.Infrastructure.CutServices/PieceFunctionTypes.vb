@@ -58,6 +58,7 @@ Public NotInheritable Class PieceFunctionTypes
             Return ret
         End Function
         Public Sub Reset() Implements IEnumerator.Reset
+            _ptr = _first
             _curr = Nothing
         End Sub
         Public ReadOnly Property Current() As Object Implements IEnumerator.Current
@@ -177,6 +178,7 @@ Public NotInheritable Class PieceFunctionTypes
         None
         Unknown
         Job
+        Prepull
         BlockingPanel
         Elrotix
     End Enum
