@@ -31,13 +31,16 @@ Public Class TestMVPRenderer
                                                             Color.LightBlue, Color.DarkGray)
 
                 g.FillRectangle(br, New Rectangle(0, 0, width - 1, height - 1))
+                br.Dispose()
 
                 'Drawing 2d
                 Dim pn As New Pen(Color.Blue)
                 g.DrawLine(pn, 100, 100, 200, 500)
+                pn.Dispose()
 
                 pn = New Pen(Color.Turquoise, 5)
                 g.DrawLine(pn, 50, 50, width, height)
+                pn.Dispose()
 
                 'ellipse
                 Dim peWidth As Integer = 4
@@ -47,12 +50,15 @@ Public Class TestMVPRenderer
                 ' width. For example, with peWidth 4 it starts at 2,2 and is width-4 wide, so
                 ' the stroke spans 0 to width.
                 g.DrawEllipse(pe, CInt(peWidth / 2), CInt(peWidth / 2), width - peWidth, height - peWidth)
+                pe.Dispose()
 
                 pe = New Pen(Color.LightPink, 1)
                 g.DrawEllipse(pe, 1, 1, width - peWidth, height - peWidth)
+                pe.Dispose()
 
                 pe = New Pen(Color.Red, 1)
                 g.DrawEllipse(pe, 1, 1, CInt(width / 2), CInt(height / 2))
+                pe.Dispose()
 
             Catch ex As Exception
                 ' Errors are reported rather than rethrown, and g is still returned to the
