@@ -18,6 +18,7 @@ Public MustInherit Class ProdOrderBase
                     .GetSawFileFormatter, _
                     recipeResultsCollection, WOnodeIter)
         End With
+        Return True
     End Function
 
     Public Overridable ReadOnly Property FullyQualifiedFileName() As String Implements IProdOrder.FullyQualifiedFileName
