@@ -113,7 +113,7 @@ Public MustInherit Class ProdOrderBuilderBase
         Try
             GetMLIterator(productID)
             InitRatingsDictionary(workStation)
-            GetWOProductCollection()
+            If Not GetWOProductCollection() Then Return False
             GetStockResourceCollection()
             GetRecipeResourceCollection()
             GetProdOrderResourceCollection()
@@ -171,6 +171,7 @@ Public MustInherit Class ProdOrderBuilderBase
 
         Catch e As Exception
             ' On any error the method returns False, and pWOProductCollection is not reassigned.
+            SYREVAN.ExceptionService.Notify(e)
             Return False
         End Try
         Return True
@@ -224,7 +225,7 @@ Public MustInherit Class ProdOrderBuilderBase
         End If
 
         If Not pRatingsDictionary.Contains(RatingParameter.isCuttable.ToString) Then
-            pRatingsDictionary.Add(RatingParameter.isCuttable.ToString, pWorkOrderFacade.WOIsCuttable(pWorkOrderFacade.GetWOIterator))
+            pRatingsDictionary.Add(RatingParameter.isCuttable.ToString, pWorkOrderFacade.WOIsCuttable(pWOIter))
         Else
             pRatingsDictionary.Item(RatingParameter.isCuttable.ToString) = pWorkOrderFacade.WOIsCuttable(pWOIter)
         End If
