@@ -91,7 +91,7 @@ Public Class ProdOrderBuilderVirtual
             ' for outfeed optimization; later code sees the iterator where this loop left it.
             Do
                 outfeedSetting = pWorkOrderFacade.GetMLOutfeedOptimization(pMLIter)
-                If Not (outfeedSetting.Equals(OutfeedOptimization.None.Description) Or outfeedSetting.Equals(Nothing)) Then
+                If Not (outfeedSetting Is Nothing OrElse outfeedSetting.Equals(OutfeedOptimization.None.Description)) Then
                     hasMoreOutfeeds = True
                     Exit Do
                 End If
