@@ -216,7 +216,7 @@ Public Class ProdOrderIterator
             MergeFileNames(prodOrder.FileNames)
             MergeOptimizerRejects(prodOrder.OptimizerRejects)
             MergeResultsCollections(prodOrder.RecipeResultsCollection, _
-                        _workOrderFacade.GetMLProductID(iter), _
+                        _workOrderFacade.GetMLProductID(_workOrderFacade.GetMaterialListDetailIterator(iter)), _
                         _workOrderFacade.GetWOName(iter), _
                         prodOrder.InvProductCollection, _
                         prodOrder.PrepullCollection, _
