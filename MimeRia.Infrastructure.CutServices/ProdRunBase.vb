@@ -53,6 +53,7 @@ Public MustInherit Class ProdRunBase
            pWorkStation = workstation
 
            Call RunStrategy(workstation, prodRun)
+           Return True
        End Function
 
        Public MustOverride Function Undo(ByVal prodRun As String) As Boolean Implements IProdRun.Undo
@@ -60,7 +61,9 @@ Public MustInherit Class ProdRunBase
 	Public Overridable Function DryRun(ByVal workstation As String, ByVal prodRun As String) As Boolean Implements IProdRun.DryRun
 		pWorkStation = workstation
 
-		Call RunStrategy(workstation, prodRun)
+		Call SetProductionRun(prodRun)
+		Call GetResultsCollection(workstation)
+		Call SetProductionPhase()
 	End Function
 
 	''//-----------------------------------------------------------
