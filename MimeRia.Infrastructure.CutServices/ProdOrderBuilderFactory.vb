@@ -27,8 +27,8 @@ Public Class ProdOrderBuilderFactory
             Return DirectCast(thisObject, IProdOrderBuilder)
         Catch e As Exception
             ' An unknown type, a missing GetInstance, or an object that is not an
-            ' IProdOrderBuilder all give Nothing.
-            Return Nothing
+            ' IProdOrderBuilder all throw with the original exception as the inner cause.
+            Throw New InvalidOperationException("Could not create production order builder of type '" + labelTypeVal + "'.", e)
         End Try
     End Function
 End Class

@@ -30,8 +30,8 @@ Public Class ProdRunFactory
                prodRun = CType(method.Invoke(Nothing, Nothing), IProdRun)
            Catch ex As Exception
                ' An unknown name, a missing GetInstance or a failed cast all end here, and the
-               ' method returns Nothing instead of throwing.
-               Exit Function
+               ' method throws with the original exception as the inner cause.
+               Throw New InvalidOperationException("Could not create production run of type '" + labelTypeVal + "'.", ex)
            End Try
 
            Return prodRun
