@@ -189,7 +189,7 @@ Public Class Product
 
     Public ReadOnly Property IsModified() As Boolean
         Get
-            Return _origProductQty = _productQty
+            Return _origProductQty <> _productQty
         End Get
     End Property
 #End Region
