@@ -230,9 +230,15 @@ Public Class ProductInventoryAndRecipeResults
     End Function
 
     ''' <summary>
-    ''' Always returns a new collection, which is empty when the source has no pieces.
+    ''' Returns Nothing when the source is Nothing; otherwise a new collection, which is empty
+    ''' when the source has no pieces.
     ''' </summary>
     Private Function ClonePrepullCollection() As PrepulledPieceCollection
+
+        If (_prepullCollection Is Nothing) Then
+            Return Nothing
+        End If
+
         Dim prepullPieceCollection As PrepulledPieceCollection = PrepulledPieceCollection.GetInstance
 
 
