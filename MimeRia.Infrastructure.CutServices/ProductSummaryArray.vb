@@ -134,6 +134,7 @@ Public Class ProductSummaryArray
 		Try
 			sw = New System.IO.StreamWriter(filename)
 		Catch e As Exception
+			Throw
 		End Try
 
 		sw.WriteLine("<xs:materialListProductSummary xmlns:xs=""http://schemas.example/OptiFab/ProductSummary"" xsi:schemaLocation=""http://schemas.example/OptiFab/ProductSummary materialListProductSummary.xsd"" xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"">")
@@ -143,22 +144,22 @@ Public Class ProductSummaryArray
 			' new format
 			sw.WriteLine("<productSummary>")
 
-			sw.WriteLine("<projectName>" + CType(_productSummary.Item(i), ProductSummary).projectName + "</projectName>")
-			sw.WriteLine("<siteName>" + CType(_productSummary.Item(i), ProductSummary).siteName + "</siteName>")
-			sw.WriteLine("<jobID>" + CType(_productSummary.Item(i), ProductSummary).jobID + "</jobID>")
-			sw.WriteLine("<jobName>" + CType(_productSummary.Item(i), ProductSummary).jobName + "</jobName>")
-			sw.WriteLine("<materialList>" + CType(_productSummary.Item(i), ProductSummary).materialList + "</materialList>")
+			sw.WriteLine("<projectName>" + System.Security.SecurityElement.Escape(CType(_productSummary.Item(i), ProductSummary).projectName) + "</projectName>")
+			sw.WriteLine("<siteName>" + System.Security.SecurityElement.Escape(CType(_productSummary.Item(i), ProductSummary).siteName) + "</siteName>")
+			sw.WriteLine("<jobID>" + System.Security.SecurityElement.Escape(CType(_productSummary.Item(i), ProductSummary).jobID) + "</jobID>")
+			sw.WriteLine("<jobName>" + System.Security.SecurityElement.Escape(CType(_productSummary.Item(i), ProductSummary).jobName) + "</jobName>")
+			sw.WriteLine("<materialList>" + System.Security.SecurityElement.Escape(CType(_productSummary.Item(i), ProductSummary).materialList) + "</materialList>")
 
 
-			sw.WriteLine("<planLevel>" + CType(_productSummary.Item(i), ProductSummary).planLevel + "</planLevel>")
+			sw.WriteLine("<planLevel>" + System.Security.SecurityElement.Escape(CType(_productSummary.Item(i), ProductSummary).planLevel) + "</planLevel>")
 			sw.WriteLine("<isCuttable>" + CType(_productSummary.Item(i), ProductSummary).isCuttable.ToString().ToLower + "</isCuttable>")
-			sw.WriteLine("<productID>" + CType(_productSummary.Item(i), ProductSummary).productID + "</productID>")
+			sw.WriteLine("<productID>" + System.Security.SecurityElement.Escape(CType(_productSummary.Item(i), ProductSummary).productID) + "</productID>")
 
-			sw.WriteLine("<productDescription>" + CType(_productSummary.Item(i), ProductSummary).desc + "</productDescription>")
+			sw.WriteLine("<productDescription>" + System.Security.SecurityElement.Escape(CType(_productSummary.Item(i), ProductSummary).desc) + "</productDescription>")
 			sw.WriteLine("<productQuantity>" + CType(_productSummary.Item(i), ProductSummary).qty.ToString + "</productQuantity>")
-			sw.WriteLine("<unitOfMeasurement>" + CType(_productSummary.Item(i), ProductSummary).uom + "</unitOfMeasurement>")
-			' Double.ToString follows the current culture's decimal separator.
-			sw.WriteLine("<decimalLength>" + CType(_productSummary.Item(i), ProductSummary).len.ToString + "</decimalLength>")
+			sw.WriteLine("<unitOfMeasurement>" + System.Security.SecurityElement.Escape(CType(_productSummary.Item(i), ProductSummary).uom) + "</unitOfMeasurement>")
+			' The invariant culture always writes a period as the decimal separator.
+			sw.WriteLine("<decimalLength>" + CType(_productSummary.Item(i), ProductSummary).len.ToString(System.Globalization.CultureInfo.InvariantCulture) + "</decimalLength>")
 
 			sw.WriteLine("</productSummary>")
 		Next
