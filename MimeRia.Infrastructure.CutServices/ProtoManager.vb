@@ -100,7 +100,7 @@ Public Class ProtoManager
             ' Type.GetType with a namespace-qualified name searches only this assembly and
             ' mscorlib, so prototype classes must live here. The comparison matches the exact
             ' runtime type, not subclasses.
-            If (base.GetType() Is System.Type.GetType(GetType(ProtoManager).Namespace.ToString + "." + thisPrototype)) Then
+            If (base IsNot Nothing) AndAlso (base.GetType() Is System.Type.GetType(GetType(ProtoManager).Namespace.ToString + "." + thisPrototype)) Then
                 Return cnt
             End If
             cnt = cnt + 1
