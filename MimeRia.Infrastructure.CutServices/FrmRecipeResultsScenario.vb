@@ -93,7 +93,7 @@ Partial Public Class FrmRecipeResultsScenario
                     ' Single quotes in the location are doubled so the name stays one RowFilter
                     ' string literal; the filter narrows the view to rows with this product's
                     ' location and length.
-                    dv.RowFilter = "location = '" & Replace(CType(key(0), Product).Location, "'", "''") & "' and decimallength = " & CType(key(0), Product).DecimalLength.ToString
+                    dv.RowFilter = "location = '" & Replace(CType(key(0), Product).Location, "'", "''") & "' and decimallength = " & CType(key(0), Product).DecimalLength.ToString(System.Globalization.CultureInfo.InvariantCulture)
                     For Each drv In dv
                         ' Each entry holds a Product and a usage count, and the count is taken
                         ' from quantity, not from the running value. For example, quantity 10 and

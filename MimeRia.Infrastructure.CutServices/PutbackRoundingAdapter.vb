@@ -3,6 +3,7 @@ Imports MimeRia.Infrastructure.Library
 Imports MimeRia.Infrastructure.bribeLioSharedServices.UOM
 Imports MimeRia.Infrastructure.JalriTo
 Imports System.Math
+Imports System.Globalization
 
 ''' <summary>
 ''' Client code that rounds the length of the offcuts down to the nearest available POS gain length
@@ -45,7 +46,7 @@ Public Class PutbackRoundingAdapter
             Return paramProductLength
         End If
         'gets the POS gain table corresponding to the supplied product
-        Dim myNearestGainDecimalLengths() As DataRow = Me.GetPOSGainTable(paramProductID, paramUOM).Select("DecimalLength<=" & paramProductLength & " ", "DecimalLength DESC")
+        Dim myNearestGainDecimalLengths() As DataRow = Me.GetPOSGainTable(paramProductID, paramUOM).Select("DecimalLength<=" & paramProductLength.ToString("R", CultureInfo.InvariantCulture) & " ", "DecimalLength DESC")
         If myNearestGainDecimalLengths.Length > 0 Then
             Return CType(myNearestGainDecimalLengths(0)("DecimalLength"), Double)
         Else
