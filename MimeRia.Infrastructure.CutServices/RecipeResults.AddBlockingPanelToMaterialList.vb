@@ -48,6 +48,7 @@ Public Class RecipeResultsAddBPToWorkOrderDataModel
 	''' </summary>
 	Public Overloads Function Decorate(ByRef recipeResultsCollection As Microsoft.VisualBasic.Collection, ByVal WoIter As System.Xml.XPath.XPathNodeIterator) As Microsoft.VisualBasic.Collection
 		pWOIter = WoIter
+		pMLNodeCopiedFrom = Nothing
 		If VerifyCanDecorate(recipeResultsCollection) Then
 			For Each recipeResults As RecipeResults In recipeResultsCollection
 				' BlockingPanelNumber is filled by RecipeResultsBlockingPanelDecorator. Zero
@@ -70,9 +71,11 @@ Public Class RecipeResultsAddBPToWorkOrderDataModel
 		' the minus one.
 		pWONode = pWONodelist.Item((pWOIter.CurrentPosition - 1))
 		pMLNodeList = WorkOrderFacade.GetInstance.GetXmlNodeListMaterialListDetail(pWONode)
-		' The template is read once per call, so every panel written by this loop is cloned
+		' The template is read once per decorate call, so every panel written here is cloned
 		' from the same entry.
-		pMLNodeCopiedFrom = pMLNodeList.Item(pMLNodeList.Count - 1)
+		If pMLNodeCopiedFrom Is Nothing Then
+			pMLNodeCopiedFrom = pMLNodeList.Item(pMLNodeList.Count - 1)
+		End If
 
 		For pieces As Integer = 1 To times
 			CreateMaterialListNodeForBP(quantity)
