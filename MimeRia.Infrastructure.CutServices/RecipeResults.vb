@@ -421,8 +421,9 @@ Public Class RecipeResults
     End Function
 
     ''' <summary>
-    ''' Returns False and changes nothing when no piece has this product index. The remaining
-    ''' pieces keep their order.
+    ''' Returns False and changes nothing when no piece has this product index. Only the first
+    ''' piece with it is removed, as pieces of one detail share it. The remaining pieces keep their
+    ''' order.
     ''' </summary>
     Public Function RemovePiece(ByRef _prodIx As Integer) As Boolean
         ' remove this piece 
@@ -431,7 +432,7 @@ Public Class RecipeResults
         Dim ix As Integer = 0
         Dim removed As Boolean
         For Each cp As CutPiece In CutPieces
-            If cp.ProdIx.Equals(_prodIx) Then
+            If Not removed AndAlso cp.ProdIx.Equals(_prodIx) Then
                 removed = True
             Else
                 newCutPieces(ix) = cp
@@ -722,6 +723,9 @@ Public Class RecipeResultsCollectionUniqueProdIxTest
         Dim r As RecipeResults
         Dim rNext As Object
         For Each rNext In rr
+            If Not GetType(RecipeResults).FullName.Equals(rNext.GetType.FullName) Then
+                Return False
+            End If
             r = CType(rNext, RecipeResults)
             Dim v0 As Integer
             For Each v0 In r.GetProdIx

@@ -172,4 +172,19 @@ Imports NUnit.Framework
             Directory.Delete(folder, True)
         End Try
     End Sub
+    ''' <summary>Manual cut pattern, one of two pieces of a detail: with the detail's two 40" pieces on one board, taking one of them off the board leaves the other on it.</summary>
+    <Test(), Timeout(60000)> Public Sub TakingOneOfTwoPiecesOfADetailOffABoardLeavesTheOther()
+        Dim xml As String = Path.GetFullPath("JobTestBatch.xml")
+        File.WriteAllText(xml, "<workOrders><workOrder><name>Batch1</name><isCuttable>true</isCuttable><materialListDetail><productDetail><productID>1001</productID><productDescription>2x4 SPF #2</productDescription></productDetail><unitOfMeasurement>inch</unitOfMeasurement><lengthDetail><decimalLength>40</decimalLength></lengthDetail><productQuantity>2</productQuantity><pieceFunction>job</pieceFunction><plotLabel>P1</plotLabel></materialListDetail></workOrder></workOrders>")
+        WorkOrderFacade.GetInstance.XMLDataSet(New XMLDataSet(xml))
+        ProdRunFactory.GetInstance().GetProdRun(ProdRunTypes.ScheduleProdRun.Name).DryRun(CutServicesFacade.WorkStation, "")
+        Dim scenario As ProductInventoryAndRecipeResults = DirectCast(OptimizerOutputManager.GetInstance.GetObject(OptimizerOutputManager.OptimizerOutputKey.GetInstance("1001", "#1")), ProductInventoryAndRecipeResults)
+        Dim shown As ProductInventoryAndRecipeResults = DirectCast(scenario.Clone(), ProductInventoryAndRecipeResults)
+        Dim board As RecipeResults = shown.RecipeResultsCollection.OfType(Of RecipeResults)().Single(Function(r) r.Optimized)
+        Dim detail As Integer = board.GetProdIx()(0)
+        Dim model As MasterCutPatternModel = MasterCutPatternModel.GetInstance.Build(shown)
+        Dim boardPieces As IMultiPieceModel = model.GetCutPiecePattern().Level(0)
+        model.RemovePiece(Enumerable.Range(0, boardPieces.PieceCount).Select(Function(p) CType(boardPieces.Piece(p), PieceRectangleModel)).First(Function(p) p.PieceType = PieceRectangleModel.CutPieceType.CutPiece))
+        Assert.AreEqual({detail}, board.GetProdIx())
+    End Sub
 End Class
