@@ -239,6 +239,7 @@ Public Class RecipeResultsAddCutPieceCalculator
         ' Without a material list, outfeed cart or sort order for the searched piece, no board is
         ' blocked.
         If materialListSearchedCp Is Nothing Then Exit Sub
+        If materialListSearchedCp.OutfeedCartID Is Nothing Then Exit Sub
         If materialListSearchedCp.OutfeedCartID.Length.Equals(0) Then Exit Sub
         If materialListSearchedCp.SortOrder Is Nothing Then Exit Sub
         If materialListSearchedCp.SortOrder.Length.Equals(0) Then Exit Sub
@@ -269,13 +270,13 @@ Public Class RecipeResultsAddCutPieceCalculator
                         ' order of the searched piece.
                         Dim openingSortOrder As Integer = retrieveSortOrder(openingMaterialList.SortOrder)
                         If retrieveSortOrder(materialListSearchedCp.SortOrder) > openingSortOrder Then
-                            If openingMaterialList.SortOrder >= ClosestLowSortOrderNeighbor Then
+                            If openingSortOrder >= ClosestLowSortOrderNeighbor Then
                                 ClosestLowSortOrderNeighbor = openingSortOrder
                                 ClosestLowSortOrderBoardIx = boardIx
                                 ClosestLowSortOrderCutPieceIx = componentIx
                             End If
                         ElseIf retrieveSortOrder(materialListSearchedCp.SortOrder) < openingSortOrder Then
-                            If openingMaterialList.SortOrder < ClosestHighSortOrderNeighbor Then
+                            If openingSortOrder < ClosestHighSortOrderNeighbor Then
                                 ClosestHighSortOrderNeighbor = openingSortOrder
                                 ClosestHighSortOrderBoardIx = boardIx
                                 ClosestHighSortOrderCutPieceIx = componentIx
@@ -284,8 +285,8 @@ Public Class RecipeResultsAddCutPieceCalculator
                     End If
                     componentIx = componentIx + 1
                 Next
-                boardIx = boardIx + 1
             End If
+            boardIx = boardIx + 1
         Next
 
         'set CanAddCutPiece to false if appropriate
