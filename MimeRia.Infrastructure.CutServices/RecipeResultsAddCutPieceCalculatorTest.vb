@@ -18,9 +18,8 @@ Imports MimeRia.Infrastructure.Interface
     Private _recipeResultsAddCutPieceCalculator As RecipeResultsAddCutPieceCalculator
 
     ''' <summary>
-    ''' TearDown writes this fixed value back to GuaranteedMinimumLengthInches. It is not read from
-    ''' the config before Init overwrites the key, so whatever the key held before the fixture ran
-    ''' ends up as 48.
+    ''' TearDown writes this value back to GuaranteedMinimumLengthInches. Init reads it from the
+    ''' config before overwriting the key, so the key gets back whatever it held before the test ran.
     ''' </summary>
     Private _PreserveGuaranteedMinimumLengthInches As Double = 48
     ''' <summary>
@@ -42,7 +41,8 @@ Imports MimeRia.Infrastructure.Interface
         ' the key and edits it in place.
         ConfigValueFacade.GetInstance.LoadConfig()
         With Me
-            ' Overrides the minimum length for the length of one test; Dispose writes 48 back.
+            ' Overrides the minimum length for the length of one test; Dispose writes the saved value back.
+            _PreserveGuaranteedMinimumLengthInches = Double.Parse(ConfigValueFacade.GetInstance.GetConfigValue("GuaranteedMinimumLengthInches").Value)
             .SaveConfigValue("GuaranteedMinimumLengthInches", TestGuaranteedMinimumLengthInches.ToString())
         End With
 
@@ -1404,7 +1404,7 @@ Public Sub SortOrderTestAcrossCollectionDupSortsAcrossSameCarts()
 
     <TearDown()> _
     Public Sub Dispose()
-        ' Writes back the fixed 48, not a value captured before Init changed the key.
+        ' Writes back the value captured before Init changed the key.
         Me.SaveConfigValue("GuaranteedMinimumLengthInches", _PreserveGuaranteedMinimumLengthInches.ToString())
 
     End Sub
