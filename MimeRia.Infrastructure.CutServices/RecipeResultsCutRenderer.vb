@@ -58,7 +58,7 @@ Public Class RecipeResultsCutRenderer : Inherits RecipeResultsRendererBase
             Dim totalStripHeight As Integer = numBars * stripHeight 'this is the total height of the allbars if all are painted at the "normal" stripHeight
             ' Example: 60 bars * 10 px = 600 px against height 250 gives Ceiling(2.4) = 3
             ' strips. Then barWidth = width / 3 and there are 20 bars per strip.
-            Dim numStrips As Integer = Math.Max(CInt(Math.Ceiling(totalStripHeight / height)), 1)
+            Dim numStrips As Integer = Math.Max(CInt(Math.Ceiling(totalStripHeight / Math.Max(height, 1))), 1)
             Dim barWidth As Integer = CInt(width / numStrips)
             'do the math to adjust for barWidth 
             Dim numBarsPerStrip As Integer = Math.Max(CInt(Math.Ceiling(numBars / numStrips)), 1)
@@ -179,6 +179,12 @@ Public Class RecipeResultsCutRenderer : Inherits RecipeResultsRendererBase
 
                 ractualBarCount += 1
             Next
+
+            ibrush.Dispose()
+            elrotixBrush.Dispose()
+            npBrush.Dispose()
+            cpBrush.Dispose()
+            notOptBrush.Dispose()
 
         End If
         pRendering = False
