@@ -136,7 +136,7 @@ Public MustInherit Class PieceRectangleModel
     ''' <summary>
     ''' Used only to estimate label width; nothing is drawn with it here.
     ''' </summary>
-    Protected sInvFont As New Font("Arial", 8.0F)
+    Protected Shared sInvFont As New Font("Arial", 8.0F)
 
     Public Enum CutPieceType
         CutPiece
