@@ -29,8 +29,9 @@ Public Class RecipeResultsInvChangeAdapter
     ByVal workStation As String, ByVal thisProduct As String) As ArrayList
         _invCollection = invCollection
         If Not thisCollection Is Nothing Then
-            ' An exception stops processing silently. The records added before it are still
-            ' returned.
+            ' An exception removes the records added in this call and is reported; the records of
+            ' earlier calls are returned.
+            Dim startCount As Integer = _thisChangeArray.Count
             Try
                 If thisCollection.Count > 0 Then
                     Dim enumerator As IEnumerator = thisCollection.GetEnumerator
@@ -45,6 +46,8 @@ Public Class RecipeResultsInvChangeAdapter
                     End While
                 End If
             Catch ex As Exception
+                _thisChangeArray.RemoveRange(startCount, _thisChangeArray.Count - startCount)
+                SYREVAN.ExceptionService.Notify(ex)
             End Try
         End If
         Return _thisChangeArray
