@@ -392,7 +392,7 @@ Public Class RecipeResultsManipulationPresenter
     ''' other drop into the area just cancels the drag.
     ''' </summary>
     Private Sub MoveBoardToInventory()
-        If Not _manipulateCutPatternsRenderer.DraggingInventory Then
+        If Not _manipulateCutPatternsRenderer.DraggingInventory OrElse Not m_removingInventory Then
             afterDropCleanUp()
             FrmRecipeResultsScenario().RenderCutPatterns()
         Else
