@@ -86,10 +86,12 @@ Partial Public Class RecipeResultsManipulationRenderer
                         ' While a cut piece is dragged, boards that cannot take another piece
                         ' are grayed. Dragging a whole board shows them normally.
                         If Me.grayOutPiece(tr) AndAlso Not Me.DraggingInventory Then
+                            newpen.Dispose()
                             newpen = New SolidBrush(Color.LightGray)
                         End If
                     End If
                     g.FillRectangle(newpen, tr.Rectangle)
+                    newpen.Dispose()
                     g.DrawRectangle(pInvPen, tr.Rectangle)
                     ' Label errors are swallowed. An escaping exception would leave pRendering
                     ' True and stop every later render.
@@ -261,6 +263,7 @@ Partial Public Class RecipeResultsManipulationRenderer
         Else
             TargetIndex = -1
         End If
+        Return TargetIndex
     End Function
     ''' <summary>
     ''' Maps a point to the level index where a dragged board would go, clamped to LevelCount.
@@ -278,7 +281,9 @@ Partial Public Class RecipeResultsManipulationRenderer
         ' step with them. Example: 60 levels at height 400 give 2 columns of 30 levels.
         Dim totalRectangles As Integer = desiredLevelCount * maxLevelWidth
         Me.Columns = CInt(Math.Ceiling(totalRectangles / _height))
+        If Me.Columns < 1 Then Me.Columns = 1
         Dim levelsPerColumn As Integer = CInt(Math.Ceiling(desiredLevelCount / Me.Columns))
+        If levelsPerColumn < 1 Then levelsPerColumn = 1
         Dim columnHeight As Integer = CInt(Math.Ceiling(_height / levelsPerColumn))
         Dim columnWidth As Integer = CInt(Me._width / Me.Columns)
         ' The column is 1-based. X at 0 gives 0 and is raised to 1.
@@ -374,6 +379,7 @@ Partial Public Class RecipeResultsManipulationRenderer
             ' matching the third quiet zone in setScale.
             If PatternHasStackedBoards() Then x_startpoint += 20
             Dim columnCount As Integer = CInt(Math.Ceiling(totalRectangles / _height))
+            If columnCount < 1 Then columnCount = 1
 
             Dim width As Integer = CInt(Me._width / columnCount)
 
@@ -492,6 +498,9 @@ Partial Public Class RecipeResultsManipulationRenderer
         Catch ex As Exception
 
         End Try
+        newPen.Dispose()
+        newBrush.Dispose()
+        outlinePen.Dispose()
 
         If DraggingInventory Then
             g = drawInventoryInsertion(g)
@@ -576,6 +585,7 @@ Partial Public Class RecipeResultsManipulationRenderer
             g.DrawLine(fatGreenPen, newPoint, lastPoint)
 
         End If
+        fatGreenPen.Dispose()
 
 
         Return g
@@ -657,8 +667,10 @@ Partial Public Class RecipeResultsManipulationRenderer
         Dim maxLevelWidth As Integer = 10
         Dim totalRectangles As Integer = levelCount * maxLevelWidth
         Me.Columns = CInt(Math.Ceiling(totalRectangles / _height))
+        If Me.Columns < 1 Then Me.Columns = 1
         Dim width As Integer = CInt(Me._width / Me.Columns)
         Dim levelsPerColumn As Integer = CInt(Math.Ceiling(levelCount / Me.Columns))
+        If levelsPerColumn < 1 Then levelsPerColumn = 1
 
         'Allow for quite zone
         If width - (QuiteZoneX * 2) <= 0 Then
@@ -689,13 +701,13 @@ Partial Public Class RecipeResultsManipulationRenderer
 
     ''' <summary>
     ''' Starts at the first piece whose right edge is at or past the mouse X. If the mouse is
-    ''' past every piece, the start stays 0 and pcm is the last piece. From there it steps right
+    ''' past every piece, the start and pcm are both the last piece. From there it steps right
     ''' until isValidIndex accepts an index, turns left after the end, and stops at -1.
     ''' </summary>
     Private Function findNearestValidIndex_forInsertion(ByVal boardNum As Integer, ByVal xMousePoint As Integer) As Integer
         Dim mc As MasterCutPiecePattern = Me.GetPattern()
         Dim pcm As PieceRectangleModel = Nothing
-        Dim startIndex As Integer
+        Dim startIndex As Integer = mc.Level(boardNum).PieceCount - 1
         Dim x As Integer = 0
         For x = 0 To mc.Level(boardNum).PieceCount - 1
             Dim midPoint As Integer

@@ -25,7 +25,9 @@ Public MustInherit Class RecipeResultsRendererBase
         Dim target As Integer = Math.Min(renderer.TargetIndex, level.PieceCount - 1)
         Dim rect As Rectangle = CType(level.Piece(target), IPieceModel).Rectangle
         Dim x As Integer = If(renderer.TargetIndex >= level.PieceCount, rect.Right, rect.X)
-        g.DrawLine(New Pen(Color.DarkGreen, 3), x, rect.Y, x, rect.Bottom)
+        Using insertionPen As New Pen(Color.DarkGreen, 3)
+            g.DrawLine(insertionPen, x, rect.Y, x, rect.Bottom)
+        End Using
         Return g
     End Function
 
