@@ -260,7 +260,7 @@ Public Class RecipeResultsMaterialLists
         For Each al As ArrayList In MaterialLists
             For Each ml As MaterialList In al
                 'if the job is valid, determine if it is already added
-                If Not ml.JobID Is Nothing AndAlso Not ml.OutfeedCartID Is Nothing Then
+                If Not ml Is Nothing AndAlso Not ml.JobID Is Nothing AndAlso Not ml.OutfeedCartID Is Nothing Then
                     Dim cart As Cart = searchCarts(ml)
                     'if a cart is not found, then create the cart and add add it to _carts
                     If cart Is Nothing Then
@@ -330,11 +330,13 @@ Public Class RecipeResultsMaterialLists
             Dim cpList As ArrayList = CType(_materialLists(boardIx), ArrayList)
             For cpIx As Integer = cpList.Count - 1 To 0 Step -1
                 Dim ccp As MaterialList = CType(cpList(cpIx), MaterialList)
-                Dim cart As Cart = CType(_carts(ccp.CartsIx), Cart)
+                If Not ccp Is Nothing AndAlso Not ccp.JobID Is Nothing AndAlso Not ccp.OutfeedCartID Is Nothing Then
+                    Dim cart As Cart = CType(_carts(ccp.CartsIx), Cart)
 
-                If cart.CompletionSequence.Equals(uninitializedCompletedSequenceValue) Then
-                    cart.CompletionSequence = _completedCartsEncountered
-                    _completedCartsEncountered = _completedCartsEncountered - 1
+                    If cart.CompletionSequence.Equals(uninitializedCompletedSequenceValue) Then
+                        cart.CompletionSequence = _completedCartsEncountered
+                        _completedCartsEncountered = _completedCartsEncountered - 1
+                    End If
                 End If
             Next
         Next
