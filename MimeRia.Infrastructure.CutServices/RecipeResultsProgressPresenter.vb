@@ -50,6 +50,7 @@ Imports MimeRia.Infrastructure.bribeLioSharedServices.Observer
         ' The waste shown is the drop length, replacing whatever CalcStats set.
         stats.Stats.WasteLength = stats.Stats.DropLength
         frmRecipeResultsProgress.RenderStats(CType(stats, Object))
+        Return True
 
     End Function
 
