@@ -153,8 +153,9 @@ Public Class RecipeResultsStackingComparer
             If firstProdRectColl.Count = secondProdRectColl.Count Then
                 result = False
                 ' The second list advances until it matches the current hole of the first. When
-                ' the second list runs out, the first list advances. The loop stops at the first
-                ' matching pair or when the first list is exhausted.
+                ' the second list runs out, the pieces differ. After a match the second list starts
+                ' again and the first list advances. The loop ends when the first list is exhausted.
+                Dim secondRectStart As XPathNodeIterator = secondProdRectColl.Clone()
                 While Not result
                     If _WOF.GetMLWidthOfHole(firstProdRectColl) = _WOF.GetMLWidthOfHole(secondProdRectColl) _
                         AndAlso _WOF.GetMLLengthOfHole(firstProdRectColl) = _WOF.GetMLLengthOfHole(secondProdRectColl) _
@@ -167,12 +168,12 @@ Public Class RecipeResultsStackingComparer
                         If secondProdRectColl.MoveNext Then
                             Continue While
                         End If
+                        Return False
                     End If
 
-                    If result Then
-                        Exit While
-                    ElseIf Not firstProdRectColl.MoveNext Then
-                        Exit While
+                    secondProdRectColl = secondRectStart.Clone()
+                    If firstProdRectColl.MoveNext Then
+                        result = False
                     End If
 
                 End While
@@ -192,6 +193,7 @@ Public Class RecipeResultsStackingComparer
 
             If firstProdRoundColl.Count = secondProdRoundColl.Count Then
                 result = False
+                Dim secondRoundStart As XPathNodeIterator = secondProdRoundColl.Clone()
                 While Not result
                     ' Round holes are compared by diameter and position, not by width and length.
                     If _WOF.GetMLHoleDiameter(firstProdRoundColl) = _WOF.GetMLHoleDiameter(secondProdRoundColl) _
@@ -204,12 +206,12 @@ Public Class RecipeResultsStackingComparer
                         If secondProdRoundColl.MoveNext Then
                             Continue While
                         End If
+                        Return False
                     End If
 
-                    If result Then
-                        Exit While
-                    ElseIf Not firstProdRoundColl.MoveNext Then
-                        Exit While
+                    secondProdRoundColl = secondRoundStart.Clone()
+                    If firstProdRoundColl.MoveNext Then
+                        result = False
                     End If
                 End While
             Else
@@ -227,6 +229,7 @@ Public Class RecipeResultsStackingComparer
 
             If firstProdOvalColl.Count = secondProdOvalColl.Count Then
                 result = False
+                Dim secondOvalStart As XPathNodeIterator = secondProdOvalColl.Clone()
                 While Not result
                     ' Oval holes are compared by x, y, width and length.
                     If _WOF.GetMLx(firstProdOvalColl) = _WOF.GetMLx(secondProdOvalColl) _
@@ -240,12 +243,12 @@ Public Class RecipeResultsStackingComparer
                         If secondProdOvalColl.MoveNext Then
                             Continue While
                         End If
+                        Return False
                     End If
 
-                    If result Then
-                        Exit While
-                    ElseIf Not firstProdOvalColl.MoveNext Then
-                        Exit While
+                    secondProdOvalColl = secondOvalStart.Clone()
+                    If firstProdOvalColl.MoveNext Then
+                        result = False
                     End If
                 End While
             Else

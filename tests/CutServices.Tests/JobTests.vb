@@ -187,4 +187,24 @@ Imports NUnit.Framework
         model.RemovePiece(Enumerable.Range(0, boardPieces.PieceCount).Select(Function(p) CType(boardPieces.Piece(p), PieceRectangleModel)).First(Function(p) p.PieceType = PieceRectangleModel.CutPieceType.CutPiece))
         Assert.AreEqual({detail}, board.GetProdIx())
     End Sub
+    ''' <summary>Optimise with board stacking on: two 150" pieces P1 whose first holes match but whose second holes lie at different places are cut from boards of different stacks, so the saw cuts each board's own holes.</summary>
+    <Test(), Timeout(60000)> Public Sub BoardsWhosePiecesDifferInOneHoleAreNotStacked()
+        Dim hole = Function(along As Integer) $"<rectangularCut><widthOfHole>2</widthOfHole><lengthOfHole>4</lengthOfHole><distanceAlongTheJoist>{along}</distanceAlongTheJoist><distanceFromTopOfJoist>1</distanceFromTopOfJoist></rectangularCut>"
+        Dim xml As String = Path.GetFullPath("JobTestBatch.xml")
+        File.WriteAllText(xml, "<workOrders><workOrder><name>Batch1</name><isCuttable>true</isCuttable>" &
+            String.Concat({30, 60}.Select(Function(along) $"<materialListDetail><productDetail><productID>1001</productID><productDescription>2x4 SPF #2</productDescription><productWidth>1.5</productWidth><productDepth>3.5</productDepth></productDetail><unitOfMeasurement>inch</unitOfMeasurement><lengthDetail><decimalLength>150</decimalLength></lengthDetail><productQuantity>1</productQuantity><pieceFunction>job</pieceFunction><plotLabel>P1</plotLabel><cuttingOperations><leftEndCut><distanceFromFence>0</distanceFromFence><distanceFromTableSurface>0</distanceFromTableSurface><cutAngle>90</cutAngle><bevelAngle>90</bevelAngle></leftEndCut><rightEndCut><distanceFromFence>0</distanceFromFence><distanceFromTableSurface>0</distanceFromTableSurface><cutAngle>90</cutAngle><bevelAngle>90</bevelAngle></rightEndCut>{hole(10)}{hole(along)}</cuttingOperations><markingOperations><plotMemberLabel><textForLabel>P1</textForLabel><lengthToMark>0</lengthToMark></plotMemberLabel></markingOperations></materialListDetail>")) &
+            "</workOrder></workOrders>")
+        WorkOrderFacade.GetInstance.XMLDataSet(New XMLDataSet(xml))
+        Dim stacking = Library.ConfigValueFacade.GetInstance.GetConfigValue(MimeRia.Infrastructure.Interface.Constants.Configs.BoardStackingOn.Name)
+        Dim loaded As String = stacking.Value
+        stacking.Value = "true"
+        Try
+            ProdRunFactory.GetInstance().GetProdRun(ProdRunTypes.ScheduleProdRun.Name).DryRun(CutServicesFacade.WorkStation, "")
+        Finally
+            stacking.Value = loaded
+        End Try
+        Dim boards = DirectCast(OptimizerOutputManager.GetInstance.GetObject(OptimizerOutputManager.OptimizerOutputKey.GetInstance("1001", "#1")), ProductInventoryAndRecipeResults).RecipeResultsCollection.OfType(Of RecipeResults)().Where(Function(r) r.Optimized).ToList()
+        Assert.AreEqual(2, boards.Count)
+        Assert.AreNotEqual(boards(0).StackID, boards(1).StackID)
+    End Sub
 End Class
