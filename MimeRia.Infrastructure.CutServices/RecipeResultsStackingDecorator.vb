@@ -79,6 +79,10 @@ Public Class RecipeResultsStackingDecorator : Inherits RecipeResultsDecoratorBas
                     nextRR.StackID = currentStackingID
                     i += 1
                 End While
+                If rrCollection.Count = 1 Then
+                    currentRR = CType(rrCollection(1), RecipeResults)
+                    currentRR.StackID = currentStackingID
+                End If
             End If
         End If
         Return rrCollection
