@@ -119,10 +119,10 @@ Public Class RecipeResultsStatsManipulationRenderer
                     sb.Append("    Drops Inv:")
                     g.DrawString(sb.ToString, font, myColor, xCutLineTitles, cutY * 3)
                     sb.Remove(0, sb.Length)
-                    If NetDrops < 0 Then
+                    If myResults.NetOffcutLength < 0 Then
                         sb.Append("Decrease")
                         g.DrawString(sb.ToString, font, myColorG, xCutLinesChange, cutY * 3)
-                    ElseIf NetDrops > 0 Then
+                    ElseIf myResults.NetOffcutLength > 0 Then
                         sb.Append("Increase")
                         g.DrawString(sb.ToString, font, myColorR, xCutLinesChange, cutY * 3)
                     Else
@@ -184,6 +184,9 @@ Public Class RecipeResultsStatsManipulationRenderer
                     sb.Append(Format(100 * myResults.PrepullLength / myResults.InvLength, "0.0"))
                     sb.Append("%")
                     g.DrawString(sb.ToString, font, myColor, xCutLinesPercentage, cutY * 6)
+                    font.Dispose() : outl.Dispose() : myColor.Dispose() : myColorG.Dispose() : myColorR.Dispose()
+                    myColorBoards.Dispose() : myColorCreatedDrops.Dispose() : myColorUsedDrops.Dispose() : myColorInvDrops.Dispose()
+                    myColorBPs.Dispose() : myColorWaste.Dispose() : myColorPrepulls.Dispose()
                 Else
                     nothingToDisplay(g)
                 End If
@@ -197,8 +200,9 @@ Public Class RecipeResultsStatsManipulationRenderer
     End Function
 
     Private Sub nothingToDisplay(ByRef g As System.Drawing.Graphics)
-        g.DrawString("(nothing to display)", New System.Drawing.Font("Arial", 8), _
-                             New System.Drawing.SolidBrush(System.Drawing.Color.Black), 0, 0)
+        Using font As New System.Drawing.Font("Arial", 8), brush As New System.Drawing.SolidBrush(System.Drawing.Color.Black)
+            g.DrawString("(nothing to display)", font, brush, 0, 0)
+        End Using
     End Sub
 End Class
 
@@ -348,6 +352,8 @@ Public Class RecipeResultsStatsRenderer
                     sb.Append(Format(100 * myResults.PrepullLength / myResults.InvLength, "0.0"))
                     sb.Append("%")
                     g.DrawString(sb.ToString, font, myColor, xCutLinesPercentage, cutY * 4)
+                    font.Dispose() : outl.Dispose() : myColor.Dispose() : myColorBoards.Dispose()
+                    myColorOffcut.Dispose() : myColorBPs.Dispose() : myColorWaste.Dispose() : myColorPrepulls.Dispose()
                 Else
                     nothingToDisplay(g)
                 End If
@@ -361,8 +367,9 @@ Public Class RecipeResultsStatsRenderer
     End Function
 
     Private Sub nothingToDisplay(ByRef g As System.Drawing.Graphics)
-        g.DrawString("(nothing to display)", New System.Drawing.Font("Arial", 8), _
-                             New System.Drawing.SolidBrush(System.Drawing.Color.Black), 0, 0)
+        Using font As New System.Drawing.Font("Arial", 8), brush As New System.Drawing.SolidBrush(System.Drawing.Color.Black)
+            g.DrawString("(nothing to display)", font, brush, 0, 0)
+        End Using
 
     End Sub
 End Class
