@@ -206,6 +206,7 @@ Public Class RecipeType
         End Function
 
         Public Sub Reset() Implements System.Collections.IEnumerator.Reset
+            _ptr = RecipeType._first
             _curr = Nothing
         End Sub
 
