@@ -30,7 +30,7 @@ Public Class FruitCake
 
   Public Overrides Function GetRecipeResultsCollection(ByVal invCollection As Collection, ByVal woCollection As Collection, ByVal prepullCollection As PrepulledPieceCollection) As Collection
 
-    MyBase.GetRecipeResultsCollection(invCollection, woCollection, pPrepullCollection)
+    MyBase.GetRecipeResultsCollection(invCollection, woCollection, prepullCollection)
 
     ' For each where, foreach inventory, first inventory larger, assign it
     Dim WoEnum As IEnumerator = woCollection.GetEnumerator
@@ -52,7 +52,7 @@ Public Class FruitCake
         Dim invPM As Product = CType(invEnum.Current, Product)
         invIx = invIx + 1
 
-        If woPMD.Product.ProductDescription.IndexOf(invPM.ProductID) > 0 Then
+        If woPMD.Product.ProductDescription.IndexOf(invPM.ProductID) >= 0 Then
           ' if this is really workorder for the inventory item (Otherwise we're still examining wo's for a prior inventory item)
           If invPM.ProductQty > 0 Then
             ' if still some left
