@@ -27,7 +27,7 @@ Public Class ScheduleProdRun
 	''//-----------------------------------------------------
 	Public Overrides Function Execute(ByVal workstation As String, ByVal prodRun As String) As Boolean
 		_myWorkstationStep = WorkstationStepTypes.Execute.Description
-		Call MyBase.Execute(workstation, prodRun)
+		Return MyBase.Execute(workstation, prodRun)
 
 	End Function
 
@@ -37,7 +37,7 @@ Public Class ScheduleProdRun
 	''//-----------------------------------------------------
 	Public Overrides Function Undo(ByVal prodRun As String) As Boolean
 
-		Call UndoSchedule(prodRun)
+		Return UndoSchedule(prodRun)
 
 	End Function
 
@@ -53,6 +53,7 @@ Public Class ScheduleProdRun
 		Call GetWhatIfResults(workstation)
 		' DryRun never calls PersistResults, so nothing is saved or dispatched.
 		Call SetProductionPhase()
+		Return True
 
 	End Function
 
@@ -126,6 +127,7 @@ Public Class ScheduleProdRun
 		If pTotalResults.Collection.Count > 0 Then
 			EmissaryFactory.GetInstance.GetEmissary(pTotalResults.Phase).UndoChanges(pTotalResults, prodRun)
 		End If
+		Return True
 
 	End Function
 
