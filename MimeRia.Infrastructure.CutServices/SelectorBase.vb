@@ -52,9 +52,9 @@ Public MustInherit Class SelectorBase
         For x As Integer = 0 To (SponsorTypeList.Count - 1)
             SponsorClassFound = CType(SponsorTypeList(x), Type)
 
-            ' A sponsor that fails to construct comes back as Nothing, and the GetRating call
-            ' below then throws.
+            ' A sponsor that fails to construct comes back as Nothing and is skipped.
             SponsorObject = GetSponsorInstance(SponsorClassFound)
+            If SponsorObject Is Nothing Then Continue For
 
             'Pass RatingParameter to Sponsor
             CurrentRating = SponsorObject.GetRating(RatingParm)
@@ -110,6 +110,7 @@ Public MustInherit Class SelectorBase
         For x As Integer = 0 To UpperBound
             SponsorClassFound = CType(SponsorTypeList(x), Type)
             SponsorObject = GetSponsorInstance(SponsorClassFound)
+            If SponsorObject Is Nothing Then Continue For
             'Pass RatingParm to Sponsor
             CurrentRating = SponsorObject.GetRating(RatingParm)
 
