@@ -571,7 +571,7 @@ Public Class CompressMaterialListStrategyViaNodeIter
             Dim dr As DataRow = dt.NewRow
             dt.Rows.Add(ProcessMLDetail(subNodeIter, dr, planLevel))
         Loop
-        _compressedDataTable = dt
+        _compressedDataTable.Merge(dt)
     End Sub
     ''' <summary>
     ''' Returns Nothing when the header has no planLevel.
