@@ -59,8 +59,8 @@ Public Class SmartMoveLabelStrategy : Inherits CollisionReconcilerBase
         If addLabel And Not pIsNested Then
             Me.LogMsg("Label Placed By Moving From " & originalPosition & " to " & currentPosition & ".", 3)
 
-        ElseIf Not pIsNested And targetBestPosition <> 0 Then
-            Me.LogMsg("Label Could Not Be Moved From " & originalPosition & " to " & currentPosition & ", Will Try Next Reconciler.", 3)
+        ElseIf Not addLabel And targetBestPosition <> 0 Then
+            If Not pIsNested Then Me.LogMsg("Label Could Not Be Moved From " & originalPosition & " to " & currentPosition & ", Will Try Next Reconciler.", 3)
             lm.Move(newLabel, targetBestPosition * -1)
 
 
@@ -130,7 +130,7 @@ Public Class SmartMoveLabelStrategy : Inherits CollisionReconcilerBase
         If (prevLabelEnd < maxX) And ((labelRegion.Length - prevLabelEnd - (2 * padding)) >= size) Then
             ' End spot works place label at end of labels
             If (prevLabelEnd + padding) <= targetX Then
-                proposedPos = targetX
+                proposedPos = System.Math.Min(targetX, labelRegion.Length - size - padding)
             Else
                 proposedPos = (prevLabelEnd + padding)
             End If
