@@ -63,6 +63,7 @@ Public NotInheritable Class SponsorType
         End Function
 
         Public Sub Reset() Implements IEnumerator.Reset
+            _ptr = _first
             _curr = Nothing
         End Sub
 
