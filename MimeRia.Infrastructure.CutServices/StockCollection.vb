@@ -54,6 +54,7 @@ Public Class StockCollection
             ' Don't do anything here.
         End Try
 
+        If stockObjForThisStockType Is Nothing Then Return rtnProds
         rtnProds = stockObjForThisStockType.GetProducts(productID, productSKUToMatch, locations)
         Return rtnProds
     End Function
@@ -76,7 +77,7 @@ Public Class StockCollection
         ' A repeat SKU returns the cached items without asking the stocks again. The returned
         ' object is the live internal collection, so a later Clear or fetch changes what callers
         ' hold.
-        If productSKUToMatch = _currentSKU Then
+        If _currentSKU IsNot Nothing AndAlso productSKUToMatch = _currentSKU Then
             ' THIS IS NOT HANDLING A SKU WITH THE SAME NAME BUT DIFFERING DATA
             ' THE CALLER SHOULD RUN CLEAR BEFORE CALLING THIS METHOD IF IT IS EXPECTING THAT
             Return _stockCollection
