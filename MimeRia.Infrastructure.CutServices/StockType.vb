@@ -82,6 +82,7 @@ Public NotInheritable Class StockType
 
         Public Sub Reset() Implements IEnumerator.Reset
             _curr = Nothing
+            _ptr = _first
         End Sub
 
         Private _curr As StockType
