@@ -15,7 +15,7 @@ Partial Public Class TestMVPUserCtrlGraphics
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         Dim g As Graphics = e.Graphics
-        g.DrawLine(New Pen(Color.Red), 1, 1, 150, 150)
+        g.DrawLine(Pens.Red, 1, 1, 150, 150)
 
         MyBase.OnPaint(e)
     End Sub
