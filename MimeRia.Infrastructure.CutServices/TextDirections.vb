@@ -57,6 +57,7 @@ Public Class TextDirections
 
     Public Sub Reset() Implements System.Collections.IEnumerator.Reset
       _curr = Nothing
+      _ptr = _first
     End Sub 'Reset
 
     Public ReadOnly Property Current() As Object Implements System.Collections.IEnumerator.Current
