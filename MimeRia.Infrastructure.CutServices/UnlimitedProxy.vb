@@ -46,7 +46,7 @@ Public Class UnlimitedProxy
         ' Test if this has just been entered manually.
         While ueiType.MoveNext()
             Dim uei As UserDefinedInvItemType = CType(ueiType.Current, UserDefinedInvItemType)
-            If SKUToMatch.IndexOf(uei.Description) > 0 Then
+            If SKUToMatch.IndexOf(uei.Description) >= 0 Then
                 udi = UserDefinedInvItemFactory.GetInstance.Build(uei)
                 Exit While
             End If
@@ -70,8 +70,8 @@ Public Class UnlimitedProxy
         ' Ensure this is a valid product and convert
         ConvertProduct(p, productSKUToMatch)
 
-        ' Appends to this instance's collection, which nothing here clears, so repeat calls on one
-        ' instance return every product built so far.
+        ' Starts a fresh collection for each call, so only the requested product is returned.
+        Me._thisCollection = New Collection
         Me._thisCollection.Add(p, Nothing, Nothing, Nothing)
         Return Me._thisCollection
     End Function
