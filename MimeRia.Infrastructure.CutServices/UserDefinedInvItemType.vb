@@ -90,6 +90,7 @@ Public Class UserDefinedInvItemType
         End Function
 
         Public Sub Reset() Implements IEnumerator.Reset
+            _ptr = _first
             _curr = Nothing
         End Sub
 
@@ -226,7 +227,7 @@ Public Class UserDefinedInvItemType
         End Try
 
         Try
-            UserDefinedInvItemType.MatchStr("UserDefinedInvItemTypeJoist").ToString()
+            i = UserDefinedInvItemType.MatchStr("UserDefinedInvItemTypeJoist")
             testStr = i.ToString
         Catch ex As Exception
             testStr = "could not MatchStr"
@@ -234,7 +235,7 @@ Public Class UserDefinedInvItemType
         End Try
 
         Try
-            UserDefinedInvItemType.MatchDesc("Joist").ToString()
+            i = UserDefinedInvItemType.MatchDesc("TJI")
             testStr = i.ToString
         Catch ex As Exception
             testStr = "could not MatchDesc"
