@@ -113,11 +113,11 @@ Public Class ValidatePMDPresenter
         ' Nothing is written if the user cancels the dialog.
         If sd.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             Try
-                Dim writer As New StreamWriter(sd.FileName)
-                writer.Write(Me.InvalidRecords)
-                writer.Close()
+                Using writer As New StreamWriter(sd.FileName)
+                    writer.Write(Me.InvalidRecords)
+                End Using
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, sd.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
 
