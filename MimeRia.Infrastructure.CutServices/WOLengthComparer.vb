@@ -27,10 +27,17 @@ Public Class WOLengthComparer
             If WOy.Product.DecimalLength = WOx.Product.DecimalLength Then
                 If WOy.Cart.Equals(WOx.Cart) Then
                     Try
-                        If WOx.SortOrder.Length = 0 OrElse WOy.SortOrder.Length = 0 Then
-                            Return 0
+                        Dim xNum, yNum As Integer
+                        Dim xIsNum As Boolean = Integer.TryParse(WOx.SortOrder, xNum)
+                        Dim yIsNum As Boolean = Integer.TryParse(WOy.SortOrder, yNum)
+                        If xIsNum AndAlso yIsNum Then
+                            Return xNum.CompareTo(yNum)
+                        ElseIf xIsNum Then
+                            Return -1
+                        ElseIf yIsNum Then
+                            Return 1
                         Else
-                            Return CInt(WOx.SortOrder).CompareTo(CInt(WOy.SortOrder))
+                            Return String.CompareOrdinal(WOx.SortOrder, WOy.SortOrder)
                         End If
                     Catch ex As Exception
                         Return 0
