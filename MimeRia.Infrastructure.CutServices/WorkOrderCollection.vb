@@ -46,7 +46,7 @@ Public Class WorkOrderDataModelHardCodedTemplate
     End Sub
     ''' <summary>
     ''' Builds an empty work order collection in memory and loads it against the schema named by
-    ''' the "WorkOrderSchema" entry. If loading fails, dataset keeps the value it had.
+    ''' the "WorkOrderSchema" entry. If loading fails, the exception is passed to the caller.
     ''' </summary>
     Public Sub Build(ByRef dataset As XMLDataSet)
 
@@ -78,6 +78,7 @@ Public Class WorkOrderDataModelHardCodedTemplate
         Try
             dataset = New XMLDataSet(XmlFilenames.Item("WorkOrderSchema"), WOmemStream)
         Catch ex As Exception
+            Throw
 
         End Try
 
@@ -92,9 +93,10 @@ Public Class WorkOrderDataModelHardCodedTemplate
 
         Try
             ' The file name is relative, so it resolves against the current working directory.
-            ' Failures are swallowed and dataset keeps its prior value.
+            ' Failures are passed to the caller.
             dataset = New XMLDataSet(XmlFilenames.Item("WorkOrderSchema"), "TestWorkOrder.xml")
         Catch ex As Exception
+            Throw
 
         End Try
 
