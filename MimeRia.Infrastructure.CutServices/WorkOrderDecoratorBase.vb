@@ -39,6 +39,7 @@ Public MustInherit Class WorkOrderDecoratorBase
         lengthNode.InnerText = CStr(length)
         Dim justNode As XmlNode = node.InsertBefore(pWOF.XMLDataSet.XmlDataDoc.CreateNode(XmlNodeType.Element, "justification", Nothing), Nothing)
         justNode.InnerText = justification
+        Return True
 
 
     End Function
