@@ -430,7 +430,7 @@ Public Class WorkOrderFacade
 
     Public Function GetAltUserMemberLabelIterator(ByRef MLnodeIter As XPathNodeIterator) As XPathNodeIterator
 
-        Dim MLDNodeIter As XPathNodeIterator = MLnodeIter.Current.SelectDescendants("AltUserMemberLabel", "", False)
+        Dim MLDNodeIter As XPathNodeIterator = MLnodeIter.Current.SelectDescendants("altUserMemberLabel", "", False)
         MLDNodeIter.MoveNext()
         Return MLDNodeIter
 
