@@ -101,9 +101,11 @@ Public Class ToScheduleWorkOrder
 		For Each node In aNodeList
 			' Removes "WO-" plus FileNumberLength characters from the start. With a length of
 			' 5, "WO-00042Cut" loses 8 characters and becomes "Cut".
-			If node.InnerText.IndexOf("WO-") > -1 Then
+			If node.InnerText.StartsWith("WO-", StringComparison.Ordinal) Then
 				removeLength = 3 + CInt(AppConfig.GetInstance.WorkOrder.Item("FileNumberLength"))
-				node.InnerText = node.InnerText.Remove(0, removeLength)
+				If node.InnerText.Length >= removeLength Then
+					node.InnerText = node.InnerText.Remove(0, removeLength)
+				End If
 			End If
 		Next
 	End Sub
