@@ -6,14 +6,14 @@ Public Class WorkOrderUIControllerFactory
     End Sub
 
     ''' <summary>
-    ''' Construction failures are swallowed and Nothing is returned, so callers must handle
+    ''' Construction failures are traced and Nothing is returned, so callers must handle
     ''' Nothing.
     ''' </summary>
     Protected Overrides Function GetController() As Library.Controller
         Try
             Return New WorkOrderUIController
         Catch MyEx As Exception
-
+            System.Diagnostics.Trace.TraceError(MyEx.ToString())
         End Try
         Return Nothing
     End Function
