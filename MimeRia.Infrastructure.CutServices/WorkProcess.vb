@@ -90,11 +90,11 @@ Friend Class WorkProcess
         'this can be done more efficiently
         de = Me._mySchedRatings.GetEnumerator
         Do While de.MoveNext()
-            copy.AddSchedRating(CType(de.Key, RatingParameter), CType(de.Value, String))
+            copy._mySchedRatings.Add(CType(de.Key, String), CType(de.Value, String))
         Loop
         de = Me._myProdRatings.GetEnumerator
         Do While de.MoveNext()
-            copy.AddProductionRating(CType(de.Key, RatingParameter), CType(de.Value, String))
+            copy._myProdRatings.Add(CType(de.Key, String), CType(de.Value, String))
         Loop
         Return copy
 
