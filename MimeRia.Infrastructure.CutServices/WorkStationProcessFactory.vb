@@ -155,6 +155,7 @@ Public Class WorkStationProcessFactory
         _myProtoManager = thisProtoMan
         LoadProcesses()
         LoadWorkStations()
+        Return True
     End Function
 
     Private Sub LoadProcesses()
