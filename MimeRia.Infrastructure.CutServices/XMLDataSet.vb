@@ -83,8 +83,8 @@ Public Class XMLDataSet
     Public Function LoadFilename(ByVal filename As String) As Boolean
 
         Me._xml = filename
-        ' Only XmlException is caught during the load, so a missing or unreadable file still
-        ' throws; whenever this returns, the result is True.
+        ' A parse error, or a missing or unreadable file, throws; whenever this returns, the
+        ' result is True.
         Me._xmlDataDoc = New XmlDataDocument
 
         loadStrXML()
@@ -183,6 +183,7 @@ Public Class XMLDataSet
         Catch e As XmlException
 
             ' Handle the XmlException here.
+            Throw
 
         End Try
 
@@ -211,6 +212,7 @@ Public Class XMLDataSet
             Using writer As New StreamWriter(fileName)
                 Me._streamXML.WriteTo(writer.BaseStream)
             End Using
+            Throw
 
 
         End Try
@@ -241,10 +243,11 @@ Public Class XMLDataSet
                 b = System.Text.Encoding.UTF8.GetBytes(File.ReadAllText(Me._xml))
                 ms = New MemoryStream(b)
 
-                Dim reader As XmlReader = XmlReader.Create(ms)
-
                 settings.ValidationType = ValidationType.Schema
+                If Me._schema IsNot Nothing Then settings.Schemas.Add(Nothing, Me._schema)
                 AddHandler settings.ValidationEventHandler, AddressOf ValidationHandler
+
+                Dim reader As XmlReader = XmlReader.Create(ms, settings)
 
                 While reader.Read
 
@@ -260,10 +263,11 @@ Public Class XMLDataSet
                 Me._streamXML.Position = 0 'reset to original position
 
                 ' Reading leaves the stream at its end; reset Position before reading it again.
-                Dim reader As XmlReader = XmlReader.Create(Me._streamXML)
-
                 settings.ValidationType = ValidationType.Schema
+                If Me._schema IsNot Nothing Then settings.Schemas.Add(Nothing, Me._schema)
                 AddHandler settings.ValidationEventHandler, AddressOf ValidationHandler
+
+                Dim reader As XmlReader = XmlReader.Create(Me._streamXML, settings)
 
                 While reader.Read
 
@@ -293,6 +297,7 @@ Public Class XMLDataSet
     End Function
 
     Private Shared Sub ValidationHandler(ByVal sender As Object, ByVal args As ValidationEventArgs)
+        If args.Severity = XmlSeverityType.Error Then Throw args.Exception
     End Sub
 
 #End Region
@@ -303,7 +308,7 @@ Public Class XMLDataSet
         Try
 
             createXPathNav()
-            ' The navigator is created once and then reused for every query.
+            ' The navigator is reused for every query on the same document.
             Dim expr As XPathExpression = _navigator.Compile(expression)
 
             If sortExpression.Length > 0 Then
@@ -355,7 +360,7 @@ Public Class XMLDataSet
 
     Public Sub saveXML(ByRef outputFile As String)
 
-        ' Exceptions are discarded; the caller gets no result either way.
+        ' Exceptions are passed on to the caller.
         Try
 
             'save XML to desired location
@@ -363,6 +368,7 @@ Public Class XMLDataSet
 
 
         Catch ex As Exception
+            Throw
 
         End Try
 
@@ -409,6 +415,7 @@ Public Class XMLDataSet
             myXslTrans.Transform(Me.XmlDataDoc, xal, myWriter)
 
         Catch ex As Exception
+            Throw
 
         Finally
 
@@ -436,6 +443,7 @@ Public Class XMLDataSet
 
 
         Catch ex As Exception
+            Throw
 
         Finally
             transReader.Close()
@@ -444,7 +452,7 @@ Public Class XMLDataSet
         'ms (MemoryStream) is automatically populated by myXslTrans.Transform() call above
         ms.Flush()
         ' Rewound so the caller reads the transform output from the start; if loading or
-        ' transforming fails, the stream holds whatever was written so far, possibly nothing.
+        ' transforming fails, the exception reaches the caller instead.
         ms.Position = 0
 
         Return ms
@@ -821,7 +829,7 @@ Public Class XMLDataSet
 
         Try
 
-            If Me._navigator Is Nothing Then
+            If Me._navigator Is Nothing OrElse Me._navigator.NameTable IsNot Me._xmlDataDoc.NameTable Then
 
                 Me._navigator = Me._xmlDataDoc.CreateNavigator
 
