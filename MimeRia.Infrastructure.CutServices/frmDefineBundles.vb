@@ -85,6 +85,7 @@ Public Class frmDefineBundles
             Next
 
         End If
+        graphicsObj.Dispose()
     End Sub
 
     Protected Sub drawImage(ByRef g As Graphics, ByRef i As Image, ByVal x As Integer, ByVal y As Integer)
