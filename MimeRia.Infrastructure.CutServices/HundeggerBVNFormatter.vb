@@ -500,9 +500,9 @@ Public Class HundeggerBVNFormatter
 
 		tNodeIter = MLnodeIter.Current.SelectDescendants("comment", "", False)
 		If tNodeIter.MoveNext Then
-			sfpartline1.s.comment = tNodeIter.Current.Value.PadRight(30, " ")
+			sfpartline1.s.comment = tNodeIter.Current.Value.PadRight(SawFilePartLine1.COMMENT_LENGTH, " ")
 		Else
-			sfpartline1.s.comment = "no comment".PadRight(30, " ")
+			sfpartline1.s.comment = "no comment".PadRight(SawFilePartLine1.COMMENT_LENGTH, " ")
 		End If
 		testComment = "part line 1"
 
