@@ -29,12 +29,15 @@ Imports NUnit.Framework
             item.Location = "Infeed"
             dm.CommitAll()
         End If
-        Dim xml As String = Path.GetFullPath("JobTestBatch.xml")
-        File.WriteAllText(xml, "<workOrders><workOrder><name>Batch1</name><isCuttable>true</isCuttable>" &
-            String.Concat(Enumerable.Range(1, 3).Select(Function(i) $"<materialListDetail><productDetail><productID>1001</productID><productDescription>2x4 SPF #2</productDescription><productWidth>3.5</productWidth><productDepth>1.5</productDepth></productDetail><unitOfMeasurement>inch</unitOfMeasurement><lengthDetail><decimalLength>{40 * i}</decimalLength><lengthDescription>{40 * i}</lengthDescription></lengthDetail><productQuantity>1</productQuantity><pieceFunction>job</pieceFunction><plotLabel>P{i}</plotLabel><cuttingOperations><leftEndCut><distanceFromFence>0</distanceFromFence><distanceFromTableSurface>0</distanceFromTableSurface><cutAngle>90</cutAngle><bevelAngle>90</bevelAngle></leftEndCut><rightEndCut><distanceFromFence>0</distanceFromFence><distanceFromTableSurface>0</distanceFromTableSurface><cutAngle>90</cutAngle><bevelAngle>90</bevelAngle></rightEndCut></cuttingOperations><markingOperations><plotMemberLabel><textForLabel>P{i}</textForLabel><lengthToMark>0</lengthToMark></plotMemberLabel></markingOperations></materialListDetail>")) &
-            "</workOrder></workOrders>")
-        WorkOrderFacade.GetInstance.XMLDataSet(New XMLDataSet(xml))
+        LoadBatch(String.Concat(Enumerable.Range(1, 3).Select(Function(i) $"<materialListDetail><productDetail><productID>1001</productID><productDescription>2x4 SPF #2</productDescription><productWidth>3.5</productWidth><productDepth>1.5</productDepth></productDetail><unitOfMeasurement>inch</unitOfMeasurement><lengthDetail><decimalLength>{40 * i}</decimalLength><lengthDescription>{40 * i}</lengthDescription></lengthDetail><productQuantity>1</productQuantity><pieceFunction>job</pieceFunction><plotLabel>P{i}</plotLabel><cuttingOperations><leftEndCut><distanceFromFence>0</distanceFromFence><distanceFromTableSurface>0</distanceFromTableSurface><cutAngle>90</cutAngle><bevelAngle>90</bevelAngle></leftEndCut><rightEndCut><distanceFromFence>0</distanceFromFence><distanceFromTableSurface>0</distanceFromTableSurface><cutAngle>90</cutAngle><bevelAngle>90</bevelAngle></rightEndCut></cuttingOperations><markingOperations><plotMemberLabel><textForLabel>P{i}</textForLabel><lengthToMark>0</lengthToMark></plotMemberLabel></markingOperations></materialListDetail>")))
         OptimizerOutputManager.GetInstance.Clear()
+    End Sub
+
+    ''' <summary>Loads a batch of one cuttable work order with these material-list details as the work order facade's document.</summary>
+    Private Sub LoadBatch(details As String)
+        Dim xml As String = Path.GetFullPath("JobTestBatch.xml")
+        File.WriteAllText(xml, "<workOrders><workOrder><name>Batch1</name><isCuttable>true</isCuttable>" & details & "</workOrder></workOrders>")
+        WorkOrderFacade.GetInstance.XMLDataSet(New XMLDataSet(xml))
     End Sub
 
     ''' <summary>Optimise and scenario statistics: the batch's dry run makes a scenario for the product whose statistics hold the three pieces (240" in all) cut from two 192" boards, and apart from them the drop that each board leaves.</summary>
@@ -62,8 +65,8 @@ Imports NUnit.Framework
         Assert.AreEqual(2, facade.GetScenarioSummaryStatisticsForIndividualScenario(key).InventoryPieceCount)
     End Sub
 
-    ''' <summary>Produce: the batch's scenario goes through the Hundegger BVX production order, which writes the BVX saw file under the batch folder with one part a piece, in millimetres.</summary>
-    <Test(), Timeout(60000)> Public Sub ProduceWritesBvxForSmallBatch()
+    ''' <summary>Produce from the batch's dry run: the production order writes the scenario's saw file under a fresh batch folder, and check reads it before the folder goes.</summary>
+    Private Sub ProduceSmallBatch(prodOrder As IProdOrder, check As Action(Of String))
         ProdRunFactory.GetInstance().GetProdRun(ProdRunTypes.ScheduleProdRun.Name).DryRun(CutServicesFacade.WorkStation, "")
         Dim scenario As ProductInventoryAndRecipeResults = DirectCast(OptimizerOutputManager.GetInstance.GetObject(OptimizerOutputManager.OptimizerOutputKey.GetInstance("1001", "#1")), ProductInventoryAndRecipeResults)
         Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
@@ -71,15 +74,22 @@ Imports NUnit.Framework
         Try
             Library.ConfigValueFacade.GetInstance.GetConfigValue(MimeRia.Infrastructure.Interface.Constants.Configs.ProductionReportsDirectory.Name).Value = folder & Path.DirectorySeparatorChar
             OutputDirectory.GetInstance.OutputFolderName = "Batch1"
-            Dim bvx As IProdOrder = HundeggerBVX.GetInstance
-            bvx.CreateProdOrder(scenario.RecipeResultsCollection, WorkOrderFacade.GetInstance.GetWOIterator)
+            prodOrder.CreateProdOrder(scenario.RecipeResultsCollection, WorkOrderFacade.GetInstance.GetWOIterator)
+            check(folder)
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    ''' <summary>Produce: the batch's scenario goes through the Hundegger BVX production order, which writes the BVX saw file under the batch folder with one part a piece, in millimetres.</summary>
+    <Test(), Timeout(60000)> Public Sub ProduceWritesBvxForSmallBatch()
+        Dim bvx As IProdOrder = HundeggerBVX.GetInstance
+        ProduceSmallBatch(bvx, Sub(folder)
             StringAssert.StartsWith(folder, bvx.FullyQualifiedFileName)
             Dim doc As New XmlDocument
             doc.LoadXml(File.ReadAllText(bvx.FullyQualifiedFileName))
             CollectionAssert.AreEquivalent({"1016", "2032", "3048"}, doc.SelectNodes("//Part").Cast(Of XmlElement).Select(Function(p) p.GetAttribute("Length")))
-        Finally
-            Directory.Delete(folder, True)
-        End Try
+        End Sub)
     End Sub
 
     ''' <summary>Manual cut pattern: Open Scenario shows the batch's scenario #1 under the mouse (the 40" and 120" pieces on one board, the 80" on the other); the 40" piece dragged onto the other board and Create New Scenario make scenario #2 with that pattern, and #1 stays as it was.</summary>
@@ -130,9 +140,7 @@ Imports NUnit.Framework
     End Sub
     ''' <summary>Optimise, pieces beyond the stock: a detail of fifty 100" pieces with a sort order, against the infeed's twenty 192" boards (one piece a board), keeps all fifty in the scenario, those that no board takes as not optimised.</summary>
     <Test(), Timeout(60000)> Public Sub PiecesThatNoBoardTakesStayInTheScenarioAsNotOptimised()
-        Dim xml As String = Path.GetFullPath("JobTestBatch.xml")
-        File.WriteAllText(xml, "<workOrders><workOrder><name>Batch1</name><isCuttable>true</isCuttable><materialListDetail><jobID>1</jobID><productDetail><productID>1001</productID><productDescription>2x4 SPF #2</productDescription></productDetail><unitOfMeasurement>inch</unitOfMeasurement><lengthDetail><decimalLength>100</decimalLength></lengthDetail><productQuantity>50</productQuantity><pieceFunction>job</pieceFunction><plotLabel>P1</plotLabel><sortOrder>1</sortOrder><outfeedOptimization>External Sort By Unitsize</outfeedOptimization><outfeedCartID>1</outfeedCartID></materialListDetail></workOrder></workOrders>")
-        WorkOrderFacade.GetInstance.XMLDataSet(New XMLDataSet(xml))
+        LoadBatch("<materialListDetail><jobID>1</jobID><productDetail><productID>1001</productID><productDescription>2x4 SPF #2</productDescription></productDetail><unitOfMeasurement>inch</unitOfMeasurement><lengthDetail><decimalLength>100</decimalLength></lengthDetail><productQuantity>50</productQuantity><pieceFunction>job</pieceFunction><plotLabel>P1</plotLabel><sortOrder>1</sortOrder><outfeedOptimization>External Sort By Unitsize</outfeedOptimization><outfeedCartID>1</outfeedCartID></materialListDetail>")
         ProdRunFactory.GetInstance().GetProdRun(ProdRunTypes.ScheduleProdRun.Name).DryRun(CutServicesFacade.WorkStation, "")
         Dim results = DirectCast(OptimizerOutputManager.GetInstance.GetObject(OptimizerOutputManager.OptimizerOutputKey.GetInstance("1001", "#1")), ProductInventoryAndRecipeResults).RecipeResultsCollection.OfType(Of RecipeResults)()
         Assert.AreEqual(50, results.Sum(Function(r) r.GetProdIx().Length))
@@ -140,9 +148,7 @@ Imports NUnit.Framework
     End Sub
     ''' <summary>Optimise a piece longer than every board: the 200" piece is reported not optimised, and the scenario's infeed boards all stay in stock.</summary>
     <Test(), Timeout(60000)> Public Sub APieceLongerThanEveryBoardTakesNoBoardFromStock()
-        Dim xml As String = Path.GetFullPath("JobTestBatch.xml")
-        File.WriteAllText(xml, "<workOrders><workOrder><name>Batch1</name><isCuttable>true</isCuttable><materialListDetail><productDetail><productID>1001</productID><productDescription>2x4 SPF #2</productDescription></productDetail><unitOfMeasurement>inch</unitOfMeasurement><lengthDetail><decimalLength>200</decimalLength></lengthDetail><productQuantity>1</productQuantity><pieceFunction>job</pieceFunction><plotLabel>P1</plotLabel></materialListDetail></workOrder></workOrders>")
-        WorkOrderFacade.GetInstance.XMLDataSet(New XMLDataSet(xml))
+        LoadBatch("<materialListDetail><productDetail><productID>1001</productID><productDescription>2x4 SPF #2</productDescription></productDetail><unitOfMeasurement>inch</unitOfMeasurement><lengthDetail><decimalLength>200</decimalLength></lengthDetail><productQuantity>1</productQuantity><pieceFunction>job</pieceFunction><plotLabel>P1</plotLabel></materialListDetail>")
         ProdRunFactory.GetInstance().GetProdRun(ProdRunTypes.ScheduleProdRun.Name).DryRun(CutServicesFacade.WorkStation, "")
         Dim scenario As ProductInventoryAndRecipeResults = DirectCast(OptimizerOutputManager.GetInstance.GetObject(OptimizerOutputManager.OptimizerOutputKey.GetInstance("1001", "#1")), ProductInventoryAndRecipeResults)
         Assert.IsFalse(scenario.RecipeResultsCollection.OfType(Of RecipeResults)().Any(Function(r) r.Optimized))
@@ -153,30 +159,19 @@ Imports NUnit.Framework
     End Sub
     ''' <summary>Produce for a BVN saw: each piece's first part line holds its plot label in a 20-wide name column, so that its comment starts at column 70, and its second part line gives its length, in tenths of a millimetre, in the 6-wide length column at column 50.</summary>
     <Test(), Timeout(60000)> Public Sub ProduceWritesBvnPartLinesInTheirColumns()
-        ProdRunFactory.GetInstance().GetProdRun(ProdRunTypes.ScheduleProdRun.Name).DryRun(CutServicesFacade.WorkStation, "")
-        Dim scenario As ProductInventoryAndRecipeResults = DirectCast(OptimizerOutputManager.GetInstance.GetObject(OptimizerOutputManager.OptimizerOutputKey.GetInstance("1001", "#1")), ProductInventoryAndRecipeResults)
-        Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Try
-            Library.ConfigValueFacade.GetInstance.GetConfigValue(MimeRia.Infrastructure.Interface.Constants.Configs.ProductionReportsDirectory.Name).Value = folder & Path.DirectorySeparatorChar
-            OutputDirectory.GetInstance.OutputFolderName = "Batch1"
-            Dim bvn As IProdOrder = HundeggerBVN.GetInstance
-            bvn.CreateProdOrder(scenario.RecipeResultsCollection, WorkOrderFacade.GetInstance.GetWOIterator)
+        Dim bvn As IProdOrder = HundeggerBVN.GetInstance
+        ProduceSmallBatch(bvn, Sub(folder)
             Dim lines As List(Of String) = File.ReadAllLines(bvn.FullyQualifiedFileName).ToList()
             For i As Integer = 1 To 3
                 Dim partLine As Integer = lines.FindIndex(Function(l) l.StartsWith($"00000{i} P{i} "))
                 Assert.AreEqual(69, lines(partLine).IndexOf("no comment"))
                 Assert.AreEqual($" {10160 * i}", lines(partLine + 1).Substring(49, 6))
             Next
-        Finally
-            Directory.Delete(folder, True)
-        End Try
+        End Sub)
     End Sub
     ''' <summary>Manual cut pattern, one of two pieces of a detail: with the detail's two 40" pieces on one board, taking one of them off the board leaves the other on it.</summary>
     <Test(), Timeout(60000)> Public Sub TakingOneOfTwoPiecesOfADetailOffABoardLeavesTheOther()
-        Dim xml As String = Path.GetFullPath("JobTestBatch.xml")
-        File.WriteAllText(xml, "<workOrders><workOrder><name>Batch1</name><isCuttable>true</isCuttable><materialListDetail><productDetail><productID>1001</productID><productDescription>2x4 SPF #2</productDescription></productDetail><unitOfMeasurement>inch</unitOfMeasurement><lengthDetail><decimalLength>40</decimalLength></lengthDetail><productQuantity>2</productQuantity><pieceFunction>job</pieceFunction><plotLabel>P1</plotLabel></materialListDetail></workOrder></workOrders>")
-        WorkOrderFacade.GetInstance.XMLDataSet(New XMLDataSet(xml))
+        LoadBatch("<materialListDetail><productDetail><productID>1001</productID><productDescription>2x4 SPF #2</productDescription></productDetail><unitOfMeasurement>inch</unitOfMeasurement><lengthDetail><decimalLength>40</decimalLength></lengthDetail><productQuantity>2</productQuantity><pieceFunction>job</pieceFunction><plotLabel>P1</plotLabel></materialListDetail>")
         ProdRunFactory.GetInstance().GetProdRun(ProdRunTypes.ScheduleProdRun.Name).DryRun(CutServicesFacade.WorkStation, "")
         Dim scenario As ProductInventoryAndRecipeResults = DirectCast(OptimizerOutputManager.GetInstance.GetObject(OptimizerOutputManager.OptimizerOutputKey.GetInstance("1001", "#1")), ProductInventoryAndRecipeResults)
         Dim shown As ProductInventoryAndRecipeResults = DirectCast(scenario.Clone(), ProductInventoryAndRecipeResults)
@@ -190,11 +185,7 @@ Imports NUnit.Framework
     ''' <summary>Optimise with board stacking on: two 150" pieces P1 whose first holes match but whose second holes lie at different places are cut from boards of different stacks, so the saw cuts each board's own holes.</summary>
     <Test(), Timeout(60000)> Public Sub BoardsWhosePiecesDifferInOneHoleAreNotStacked()
         Dim hole = Function(along As Integer) $"<rectangularCut><widthOfHole>2</widthOfHole><lengthOfHole>4</lengthOfHole><distanceAlongTheJoist>{along}</distanceAlongTheJoist><distanceFromTopOfJoist>1</distanceFromTopOfJoist></rectangularCut>"
-        Dim xml As String = Path.GetFullPath("JobTestBatch.xml")
-        File.WriteAllText(xml, "<workOrders><workOrder><name>Batch1</name><isCuttable>true</isCuttable>" &
-            String.Concat({30, 60}.Select(Function(along) $"<materialListDetail><productDetail><productID>1001</productID><productDescription>2x4 SPF #2</productDescription><productWidth>1.5</productWidth><productDepth>3.5</productDepth></productDetail><unitOfMeasurement>inch</unitOfMeasurement><lengthDetail><decimalLength>150</decimalLength></lengthDetail><productQuantity>1</productQuantity><pieceFunction>job</pieceFunction><plotLabel>P1</plotLabel><cuttingOperations><leftEndCut><distanceFromFence>0</distanceFromFence><distanceFromTableSurface>0</distanceFromTableSurface><cutAngle>90</cutAngle><bevelAngle>90</bevelAngle></leftEndCut><rightEndCut><distanceFromFence>0</distanceFromFence><distanceFromTableSurface>0</distanceFromTableSurface><cutAngle>90</cutAngle><bevelAngle>90</bevelAngle></rightEndCut>{hole(10)}{hole(along)}</cuttingOperations><markingOperations><plotMemberLabel><textForLabel>P1</textForLabel><lengthToMark>0</lengthToMark></plotMemberLabel></markingOperations></materialListDetail>")) &
-            "</workOrder></workOrders>")
-        WorkOrderFacade.GetInstance.XMLDataSet(New XMLDataSet(xml))
+        LoadBatch(String.Concat({30, 60}.Select(Function(along) $"<materialListDetail><productDetail><productID>1001</productID><productDescription>2x4 SPF #2</productDescription><productWidth>1.5</productWidth><productDepth>3.5</productDepth></productDetail><unitOfMeasurement>inch</unitOfMeasurement><lengthDetail><decimalLength>150</decimalLength></lengthDetail><productQuantity>1</productQuantity><pieceFunction>job</pieceFunction><plotLabel>P1</plotLabel><cuttingOperations><leftEndCut><distanceFromFence>0</distanceFromFence><distanceFromTableSurface>0</distanceFromTableSurface><cutAngle>90</cutAngle><bevelAngle>90</bevelAngle></leftEndCut><rightEndCut><distanceFromFence>0</distanceFromFence><distanceFromTableSurface>0</distanceFromTableSurface><cutAngle>90</cutAngle><bevelAngle>90</bevelAngle></rightEndCut>{hole(10)}{hole(along)}</cuttingOperations><markingOperations><plotMemberLabel><textForLabel>P1</textForLabel><lengthToMark>0</lengthToMark></plotMemberLabel></markingOperations></materialListDetail>")))
         Dim stacking = Library.ConfigValueFacade.GetInstance.GetConfigValue(MimeRia.Infrastructure.Interface.Constants.Configs.BoardStackingOn.Name)
         Dim loaded As String = stacking.Value
         stacking.Value = "true"
