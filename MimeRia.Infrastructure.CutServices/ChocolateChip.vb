@@ -876,36 +876,6 @@ Public Class ChocolateChip
 	End Function	'AddNotOptimizedToResultsCollection
 
 	''' <summary>
-	''' Determine if this WO item is present in any of the recipe results array.
-	''' </summary>
-	''' <param name="WOix">WOix</param>
-	''' <returns>boolean True if found, False if not found</returns>
-	Private Function searchRecipeResultsForProdIx(ByVal WOix As Integer) As Boolean
-
-		' if found a recipeResult then return true
-		' right now I assume that only one recipeResult item has a specific index into the WO list
-
-		If Not pRecipeResultsCollection Is Nothing AndAlso pRecipeResultsCollection.Count > 0 Then
-
-			For Each recipeResult As RecipeResults In pRecipeResultsCollection
-
-				For Each prodIx As Integer In recipeResult.GetProdIx
-
-					If prodIx.Equals(WOix) Then
-						Return True
-					End If              ' if prodIx = WOix
-
-				Next                ' prodIx
-
-			Next                        ' recipeResult
-
-		End If                    ' pRecipeResults
-
-		Return False
-
-	End Function	'searchRecipeResultsForProdIx
-
-	''' <summary>
 	''' Count how many cut pieces in the recipe results use this WO item.
 	''' </summary>
 	''' <param name="WOix">WOix</param>

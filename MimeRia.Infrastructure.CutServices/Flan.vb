@@ -96,12 +96,12 @@ Public Class Flan
 				Dim longestTheoInvLength As Double = GetLongestInvLength(invPoolAdjLengths)
 				' Must run before CreateWOpool so oversized and avoided pieces carry negative
 				' quantities and stay out of the pool.
-				Dim piecesToSkip As Integer = TagIneligibleWOpieces(WOArray, longestTheoInvLength)
+				TagIneligibleWOpieces(WOArray, longestTheoInvLength)
 				Dim outfeedSortArray As ArrayList = New ArrayList
 				Dim usableWOpool As ArrayList
 				Dim recipeResult As RecipeResults
 				FillOutfeedOptimizationSortArrayFromResultsCollection(outfeedSortArray, WOArray)	'highest prev used sort order
-				usableWOpool = CreateWOpool(outfeedSortArray, WOArray, piecesToSkip, longestTheoInvLength)
+				usableWOpool = CreateWOpool(outfeedSortArray, WOArray, longestTheoInvLength)
 				If LogDetail Then DisplayWOpool(usableWOpool)
 
 				theoCombo = GetBestTheoComboFromAllInventory(invPoolAdjLengths, usableWOpool)
@@ -467,7 +467,7 @@ Public Class Flan
 	''' sequence. Pieces without outfeed sorting skip the sequence checks.
 	''' </summary>
 	Private Function CreateWOpool(ByRef OutfeedOptimizationSortArray As ArrayList, _
-			ByRef WOarray As ArrayList, ByVal piecesToSkip As Integer, ByRef adjInvLength As Double) As ArrayList
+			ByRef WOarray As ArrayList, ByRef adjInvLength As Double) As ArrayList
 		Dim sbuff As Text.StringBuilder = New Text.StringBuilder
 		Dim WOpool As ArrayList = New ArrayList
 		Dim ix As Integer

@@ -38,7 +38,6 @@ Public Class RecipeResultsStatsManipulationRenderer
                     Dim BoardsUsed As Integer = myResults.InvLength * ratio
                     Dim DropsUsed As Integer = myResults.OffcutUsedLength * ratio
                     Dim DropsCreated As Integer = myResults.OffcutLength * ratio
-                    Dim NetDrops As Integer = myResults.NetOffcutLength * ratio
                     Dim BpLen As Integer = myResults.BpLength * ratio
                     Dim WasteLen As Integer = myResults.WasteLength * ratio
                     Dim PrepullLen As Integer = myResults.PrepullLength * ratio
