@@ -194,6 +194,30 @@ namespace Inventory.Tests
         }
 
         [Fact]
+        public void DeletingASeriesItemRemovesItAndLeavesTheProductItemOfTheSameItemID()
+        {
+            AddLength("8'", 3, "Infeed");
+            int id = (int)Rows[0][Col(ProductDetailColumnNames.ProductItemID)];
+            using (var c = new SqlConnection(Config.Dsn))
+            {
+                c.Open();
+                var cmd = new SqlCommand("INSERT INTO [NonTJProductItem]([ProductItemID],[Series],[SupplierSeries],[InStock],[Allocated],[Location]) VALUES(@id,@s,@ss,4,0,@l)", c);
+                cmd.Parameters.AddWithValue("@id", id);
+                cmd.Parameters.AddWithValue("@s", "Deck");
+                cmd.Parameters.AddWithValue("@ss", "DL-179");
+                cmd.Parameters.AddWithValue("@l", "Infeed");
+                cmd.ExecuteNonQuery();
+                var series = new global::JalriTo.Product { ProductID = "DL-179", ProductItemID = id };
+                Assert.True(new global::JalriTo.optifab.InventoryPersistenceManager().DeleteProducts(new System.Collections.ArrayList { series }));
+                var count = new SqlCommand("SELECT COUNT(*) FROM [NonTJProductItem] WHERE [ProductItemID]=@id", c);
+                count.Parameters.AddWithValue("@id", id);
+                Assert.Equal(0, Convert.ToInt32(count.ExecuteScalar()));
+            }
+            Choose(product);
+            Assert.Equal(3, Assert.Single(Rows)[InStock]);
+        }
+
+        [Fact]
         public void StockGridSortsLengthsAsConfigured()
         {
             var view = inventory.SmartParts.Get<Inventoryspace>("Inventoryspace");

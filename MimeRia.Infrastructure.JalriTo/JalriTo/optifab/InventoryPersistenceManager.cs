@@ -160,19 +160,25 @@ namespace JalriTo.optifab
         }
 
 		/// <summary>
-		/// The type of the whole list is chosen from its first ID only. An empty list throws, and a
-		/// mixed list is handled entirely as the first ID's type.
+		/// Takes the product rows to delete; their item IDs are deleted. Item IDs of the two kinds
+		/// overlap, so the type of the whole list is chosen from its first row's product ID only.
+		/// An empty list throws, and a mixed list is handled entirely as the first row's type.
 		/// </summary>
 		public bool DeleteProducts(ArrayList pIDlist)
 		{
 			bool success = false;
-            if( IsaTJProduct(pIDlist[0].ToString()))
+            ArrayList productItemIDs = new ArrayList();
+            foreach (JalriTo.Product p in pIDlist)
             {
-                success = DeleteTJProduct(pIDlist);
+                productItemIDs.Add(p.ProductItemID);
+            }
+            if( IsaTJProduct(((JalriTo.Product)pIDlist[0]).ProductID))
+            {
+                success = DeleteTJProduct(productItemIDs);
             }
             else
             {
-                success = DeleteNonTJProduct(pIDlist);
+                success = DeleteNonTJProduct(productItemIDs);
             }
             return success;
 		}
