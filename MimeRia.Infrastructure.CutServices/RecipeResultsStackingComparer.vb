@@ -357,7 +357,7 @@ Public Class RecipeResultsStackingComparer
             Return True
         End If
 
-        Return _WOF.GetMLJobID(_WOF.GetMaterialListDetailIteratorAtIndex(_WOIter, firstProdIx)) = _WOF.GetMLJobID(_WOF.GetMaterialListDetailIteratorAtIndex(_WOIter, secondProdIx))
+        Return _WOF.GetMLSortOrder(_WOF.GetMaterialListDetailIteratorAtIndex(_WOIter, firstProdIx)) = _WOF.GetMLSortOrder(_WOF.GetMaterialListDetailIteratorAtIndex(_WOIter, secondProdIx))
     End Function
 
 End Class

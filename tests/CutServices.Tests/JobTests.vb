@@ -198,4 +198,21 @@ Imports NUnit.Framework
         Assert.AreEqual(2, boards.Count)
         Assert.AreNotEqual(boards(0).StackID, boards(1).StackID)
     End Sub
+    ''' <summary>Optimise with board stacking on and sort orders to match: two 150" pieces P1 of one job, with sort orders 1 and 2, are cut from boards of different stacks.</summary>
+    <Test(), Timeout(60000)> Public Sub BoardsWhosePiecesDifferInSortOrderAreNotStacked()
+        LoadBatch(String.Concat({1, 2}.Select(Function(sortOrder) $"<materialListDetail><jobID>1</jobID><productDetail><productID>1001</productID><productDescription>2x4 SPF #2</productDescription><productWidth>1.5</productWidth><productDepth>3.5</productDepth></productDetail><unitOfMeasurement>inch</unitOfMeasurement><lengthDetail><decimalLength>150</decimalLength></lengthDetail><productQuantity>1</productQuantity><pieceFunction>job</pieceFunction><plotLabel>P1</plotLabel><sortOrder>{sortOrder}</sortOrder><cuttingOperations><leftEndCut><distanceFromFence>0</distanceFromFence><distanceFromTableSurface>0</distanceFromTableSurface><cutAngle>90</cutAngle><bevelAngle>90</bevelAngle></leftEndCut><rightEndCut><distanceFromFence>0</distanceFromFence><distanceFromTableSurface>0</distanceFromTableSurface><cutAngle>90</cutAngle><bevelAngle>90</bevelAngle></rightEndCut></cuttingOperations></materialListDetail>")))
+        Dim configs = {MimeRia.Infrastructure.Interface.Constants.Configs.BoardStackingOn, MimeRia.Infrastructure.Interface.Constants.Configs.AllowStackingSortOrderMatch}.Select(Function(c) Library.ConfigValueFacade.GetInstance.GetConfigValue(c.Name)).ToList()
+        Dim loaded As List(Of String) = configs.Select(Function(c) CStr(c.Value)).ToList()
+        configs.ForEach(Sub(c) c.Value = "true")
+        Try
+            ProdRunFactory.GetInstance().GetProdRun(ProdRunTypes.ScheduleProdRun.Name).DryRun(CutServicesFacade.WorkStation, "")
+        Finally
+            For i As Integer = 0 To configs.Count - 1
+                configs(i).Value = loaded(i)
+            Next
+        End Try
+        Dim boards = DirectCast(OptimizerOutputManager.GetInstance.GetObject(OptimizerOutputManager.OptimizerOutputKey.GetInstance("1001", "#1")), ProductInventoryAndRecipeResults).RecipeResultsCollection.OfType(Of RecipeResults)().Where(Function(r) r.Optimized).ToList()
+        Assert.AreEqual(2, boards.Count)
+        Assert.AreNotEqual(boards(0).StackID, boards(1).StackID)
+    End Sub
 End Class
