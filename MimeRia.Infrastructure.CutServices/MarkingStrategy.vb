@@ -47,6 +47,7 @@ Public Class MarkingStrategy : Inherits CollisionReconcilerBase
         Dim OKtoaddleft As Boolean = True
         Dim OKtoaddright As Boolean = True
         Dim noCollision As Object = True
+        Dim leftMark As ILabel = Nothing
 
         For Each l As ILabel In labelRegion.Labels
             If Math.Round(l.LabelRefX, 1) = Math.Round(newLabel.LabelSecondaryRefX, 1) Then
@@ -58,11 +59,15 @@ Public Class MarkingStrategy : Inherits CollisionReconcilerBase
         Next
 
         If OKtoaddleft Then
-            noCollision = (labelRegion.AddLabel(BuildNewSingleMark(newLabel, True)))
+            leftMark = BuildNewSingleMark(newLabel, True)
+            noCollision = (labelRegion.AddLabel(leftMark))
         End If
 
         If OKtoaddright And noCollision Then
             noCollision = (labelRegion.AddLabel(BuildNewSingleMark(newLabel, False)))
+            ' A right mark that does not fit takes the left mark back out, as the caller then
+            ' places the whole double mark.
+            If Not CBool(noCollision) Then labelRegion.Labels.Remove(leftMark)
         End If
 
         If noCollision Then
