@@ -147,7 +147,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.JobManager
                 markoperation.Label = string.IsNullOrEmpty(operation.Label) ? string.Empty : operation.Label;
                 markoperation.X1 = string.Format(OneDecimal, (decimal)operation.X1);
                 markoperation.X2 = operation.X2.IsNull ? string.Empty : string.Format(OneDecimal, (decimal)operation.X2);
-                markoperation.Justification = operation.Justification.ToString();
+                markoperation.Justification = operation.Justification.IsNull ? string.Empty : operation.Justification.ToString();
                 markoperation.MarkOperationID = operation.MarkOperationID;
                 markoperation.State = operation.State;
                 entity.Add(markoperation);

@@ -779,9 +779,12 @@ namespace MimeRia.Infrastructure.PersistenceManager.OF4Design
                         {
                             orgMark.X2 = System.Convert.ToDecimal(mark.X2);
                         }
-                        // Unlike insert, update always converts Justification and overwrites
-                        // Label, even when they are empty; empty Justification text throws.
-                        orgMark.Justification = System.Convert.ToInt32(mark.Justification);
+                        // Unlike insert, update always overwrites Label, even when it is empty;
+                        // Justification, as on insert, is converted only when it is given.
+                        if (!string.IsNullOrEmpty(mark.Justification))
+                        {
+                            orgMark.Justification = System.Convert.ToInt32(mark.Justification);
+                        }
                         orgMark.Version = mark.Version + 1;
                         break;
                 }
