@@ -68,6 +68,21 @@ End Class
 
     End Sub
 
+    ''' <summary>
+    ''' A SKU fetched from every stock, then from a resource list that holds no stock, then from
+    ''' every stock again gives the full set the second time too, also after a Clear.
+    ''' </summary>
+    <Test()> Public Sub RepeatSkuAfterResourceFetchGetsEveryStock()
+        Dim testStock As StockCollection = StockCollection.GetInstance()
+        Dim allStocks As Integer = testStock.GetProducts("", "Parallam 2.5").Count
+        Assert.Greater(allStocks, 0)
+        Assert.AreEqual(0, testStock.GetProducts("", "Parallam 2.5", ResourceCollection.GetInstance(), Nothing).Count)
+
+        Assert.AreEqual(allStocks, testStock.GetProducts("", "Parallam 2.5").Count)
+        testStock.Clear()
+        Assert.AreEqual(allStocks, testStock.GetProducts("", "Parallam 2.5").Count)
+    End Sub
+
 End Class
 
 <TestFixture()> Public Class CheeseCakeTest

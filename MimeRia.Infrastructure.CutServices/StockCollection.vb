@@ -96,8 +96,9 @@ Public Class StockCollection
     End Function
 
     Public Function GetProducts(ByVal productID As String, ByVal productSKUToMatch As String, ByRef resources As ResourceCollection, Optional ByVal locations As ArrayList = Nothing) As Collection
-        ' Always refetches and leaves _currentSKU as it was. Every resource must implement IStock
-        ' as well as IResource or the cast throws.
+        ' Always refetches, and Clear forgets _currentSKU, so a later call of the overload without
+        ' resources fetches again. Every resource must implement IStock as well as IResource or the
+        ' cast throws.
         Me.Clear()
 
         ' Loop throught the passed resources for input product
@@ -120,6 +121,8 @@ Public Class StockCollection
                 _stockCollection.Remove(1)
             Next
         End If
+        ' The items of _currentSKU are gone, so a repeat of it must fetch them again.
+        _currentSKU = Nothing
     End Sub
 #End Region
 #End Region
