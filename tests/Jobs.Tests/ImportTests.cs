@@ -64,6 +64,19 @@ namespace Jobs.Tests
             Assert.Equal(2, shown);
         }
 
+        [Fact]
+        public void ATransformToAFileWhoseStylesheetIsMissingFailsInsteadOfLeavingItsFileAsTheResult()
+        {
+            string samples = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Samples");
+            string output = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName());
+            try
+            {
+                var data = new XMLDataSet(Path.Combine(samples, "optiframe.xml"));
+                Assert.ThrowsAny<Exception>(() => data.transformXML(Path.Combine(samples, "missing.xslt"), output, null));
+            }
+            finally { File.Delete(output); }
+        }
+
         /// <summary>
         /// Makes a project, site and job through the Jobs commands, then imports the sample into the job as JobImportMediator does
         /// once its file dialog has answered (MLX becomes PMD first), confirming the preview; returns the job as saved.

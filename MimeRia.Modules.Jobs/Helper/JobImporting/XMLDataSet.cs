@@ -332,14 +332,15 @@ namespace MimeRia.Modules.Jobs.Helper.JobImporting
             XmlTextWriter xtw = null;
             try
             {
-                // If loading the stylesheet or running the transform fails, the output file may be
-                // left empty or partly written.
+                // If loading the stylesheet or running the transform fails, the exception is passed
+                // on to the caller; a failed transform may leave the output file partly written.
                 xslt.Load(transXSLT);
                 xtw = new XmlTextWriter(outputFile, Encoding.UTF8);
                 xslt.Transform(XmlDataDoc, xal, xtw);
             }
             catch (Exception)
             {
+                throw;
             }
             finally
             {
