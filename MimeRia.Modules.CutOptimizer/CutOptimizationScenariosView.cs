@@ -452,23 +452,27 @@ namespace MimeRia.Modules.CutOptimizer
         }
 
         /// <summary>
-        /// The Commit flag is set after the try block even when CommitBatch throws. Closing then
-        /// keeps the output folder either way.
+        /// Only a commit that succeeded sets the Commit flag and closes, keeping the output folder.
+        /// A failed one is reported, and the dialog stays open with Commit enabled again.
         /// </summary>
         private void BtnCommit_Click(object sender, EventArgs e)
         {
             try
             {
                 BtnCommit.Enabled = false;
-                _presenter.CommitBatch(GetSelectedScenarioKeys());
+                if (_presenter.CommitBatch(GetSelectedScenarioKeys()))
+                {
+                    _presenter.ScenariosWorkItem.State["Commit"] = "true";
+                    Close();
+                    return;
+                }
             }
             catch (Exception ex)
             {
-                Console.Write(ex.StackTrace);
+                _presenter.bribeLioWorkItem.ExceptionService.HandleException(ex);
             }
 
-            _presenter.ScenariosWorkItem.State["Commit"] = "true";
-            Close();
+            BtnCommit.Enabled = true;
         }
 
         protected List<StructScenarioKey> GetSelectedScenarioKeys()

@@ -180,7 +180,7 @@ namespace MimeRia.Modules.CutOptimizer
 
         #region CommitBatch
 
-        public void CommitBatch(List<StructScenarioKey> selectedScenarios)
+        public bool CommitBatch(List<StructScenarioKey> selectedScenarios)
         {
             try
             {
@@ -202,11 +202,13 @@ namespace MimeRia.Modules.CutOptimizer
                 // the broker topic carries the batch's jobs.
                 RaiseBatchCommitted();
                 this.bribeLioWorkItem.EventBrokerService.Fire("topic://bribeLioEventBroker/BatchCommitted", new EventBrokerArgs(this.batch.JobsInBatch));
+                return true;
             }
             catch (bribeLioException ile)
             {
                 this.bribeLioWorkItem.ExceptionService.HandleException(ile);
             }
+            return false;
         }
 
         #endregion
