@@ -50,8 +50,7 @@ namespace MimeRia.Modules.SharedServices.Services
 
         public bool IsJobTypeInUse(WorkflowJobTypeCollection jobTypes, ref string msg)
         {
-            // The manager answers true when a type is unknown or has no job group, that is when it is free.
-            bool inUse = !manager.IsJobTypeInUse(jobTypes);
+            bool inUse = manager.IsJobTypeInUse(jobTypes);
             if (inUse) msg = "The job type is in use and can't be removed.";
             return inUse;
         }

@@ -924,7 +924,7 @@ namespace MimeRia.Infrastructure.PersistenceManager.WorkflowManager
 
 
         /// <summary>
-        /// Returns true if any of the given job types is unknown or has no workflow job group assigned.
+        /// Returns true if any of the given job types is assigned to a workflow job group.
         /// </summary>
         public bool IsJobTypeInUse(WorkflowJobTypeCollection jobTypes)
         {
@@ -937,9 +937,9 @@ namespace MimeRia.Infrastructure.PersistenceManager.WorkflowManager
             {
                 JalriTo.WorkflowJobType result = Workflows.FindByWorkflowJobTypeID(jobType.JobTypeId);
 
-                // The result is true as soon as one type is unknown or has no group assignment. An
-                // empty input gives false.
-                if (result == null || result.WorkflowJobGroupToWorkflowJobTypeAssignments.Count == 0)
+                // The result is true as soon as one type has a group assignment. An empty input
+                // gives false.
+                if (result != null && result.WorkflowJobGroupToWorkflowJobTypeAssignments.Count > 0)
                 {
                     return true;
                 }

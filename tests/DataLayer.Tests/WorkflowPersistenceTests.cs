@@ -28,5 +28,20 @@ namespace DataLayer.Tests
             dm.QueryCriteria.And(Orm.JoinPath.Workflow.Columns.WorkflowID, wf.WorkflowID);
             Assert.NotNull(dm.GetWorkflow());
         }
+
+        [Fact]
+        public void AJobTypeIsInUseOnlyWhileAJobGroupHasIt()
+        {
+            var dm = new Orm.DataManager(Orm.Config.Dsn);
+            Orm.WorkflowJobType unassigned = dm.NewWorkflowJobType("Unassigned");
+            dm.CommitAll();
+            var pm = new WorkflowPersistenceManager();
+            WorkflowJobTypeCollection types = pm.GetWorkflowJobTypes();
+            WorkflowJobType cutOnly = null;
+            foreach (WorkflowJobType t in types) if (t.JobTypeName == "Cut Only") cutOnly = t;
+
+            Assert.True(pm.IsJobTypeInUse(new WorkflowJobTypeCollection { cutOnly }));
+            Assert.False(pm.IsJobTypeInUse(new WorkflowJobTypeCollection { new WorkflowJobType { JobTypeId = unassigned.WorkflowJobTypeID } }));
+        }
     }
 }
