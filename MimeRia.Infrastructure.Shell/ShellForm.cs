@@ -72,14 +72,15 @@ namespace MimeRia.Infrastructure.Shell
         [CommandHandler("HelpSubMenu")]
         public void ShowHelpHandler(object sender, EventArgs e)
         {
-            // The relative name resolves against the current working directory. A missing file
-            // throws, and nothing here catches it.
+            // The help file is looked for beside the program, whatever the working directory. A
+            // missing file throws, and nothing here catches it.
             // Mono on Linux hands a document to no opener (it throws "Access denied"), so there the
             // help file goes to xdg-open, which opens it with the .chm viewer.
+            string helpFile = System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StellarHelp.chm");
             if (Environment.OSVersion.Platform == PlatformID.Unix)
-                System.Diagnostics.Process.Start("xdg-open", "StellarHelp.chm");
+                System.Diagnostics.Process.Start("xdg-open", "\"" + helpFile + "\"");
             else
-                System.Diagnostics.Process.Start("StellarHelp.chm");
+                System.Diagnostics.Process.Start(helpFile);
         }
       
         

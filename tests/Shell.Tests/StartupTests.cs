@@ -127,6 +127,35 @@ namespace Shell.Tests
                 Assert.Matches(@"^Stellar\nVersion (?!0\.0\.0\.0$)\d+(\.\d+){3}$", about.Controls.OfType<Label>().Single().Text);
         }
 
+        /// <summary>Help Topics, with the program started from another folder, hands xdg-open (here one that notes its argument) the help file beside the program.</summary>
+        [Fact]
+        public void HelpTopicsOpensTheHelpFileBesideTheProgramFromAnyWorkingDirectory()
+        {
+            string dir = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()), opened = Path.Combine(dir, "opened");
+            Directory.CreateDirectory(dir);
+            File.WriteAllText(Path.Combine(dir, "xdg-open"), "#!/bin/sh\necho \"$1\" > \"" + opened + ".part\" && mv \"" + opened + ".part\" \"" + opened + "\"\n");
+            System.Diagnostics.Process.Start("chmod", "+x \"" + Path.Combine(dir, "xdg-open") + "\"").WaitForExit();
+            string path = Environment.GetEnvironmentVariable("PATH"), cwd = Environment.CurrentDirectory;
+            Environment.SetEnvironmentVariable("PATH", dir + ":" + path);
+            Environment.CurrentDirectory = dir;
+            try
+            {
+                RunShell(app =>
+                {
+                    app.RootWorkItem.Commands["HelpSubMenu"].Execute();
+                    app.Shell.Close();
+                });
+                for (var until = DateTime.Now.AddSeconds(10); !File.Exists(opened) && DateTime.Now < until; ) Thread.Sleep(100);
+                Assert.True(File.Exists(File.ReadAllText(opened).Trim()));
+            }
+            finally
+            {
+                Environment.CurrentDirectory = cwd;
+                Environment.SetEnvironmentVariable("PATH", path);
+                Directory.Delete(dir, true);
+            }
+        }
+
         [Fact]
         public void UserManagerIsOfferedOnlyToUsersWithTheUsersRightAndOpensTheUserManager()
         {
