@@ -150,8 +150,6 @@ namespace MimeRia.Modules.Design
 
         private void SplitItemView_FormClosing(object sender, FormClosingEventArgs e)
         {
-            this._presenter.OnCloseView();
-
             if (isDirty)
             {
                 // Any result other than OK keeps the dialog open.
@@ -162,6 +160,9 @@ namespace MimeRia.Modules.Design
                 }
             }
 
+            // The presenter is told only once the close goes ahead, so a dialog kept open keeps
+            // its splits.
+            this._presenter.OnCloseView();
         }
 
         private void btnSplitSelectedLineItem_Click(object sender, EventArgs e)

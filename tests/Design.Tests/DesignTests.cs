@@ -240,6 +240,32 @@ namespace Design.Tests
         }
 
         [Fact]
+        public void KeepingTheSplitDialogOpenAtTheDiscardPromptKeepsItsSplits()
+        {
+            RunShell(() =>
+            {
+                NewJob();
+                Edit(v =>
+                {
+                    AddPieces(v, "10'", "A", "4");
+                    Select(v, "A");
+                    Dialog(v, "tBtnSplitItem_Click", "SplitItemView", f =>
+                    {
+                        Click(f, "btnSplitSelectedLineItem_Click");
+                        answer = DialogResult.Cancel;
+                        f.Close();
+                        Assert.True(f.Visible && boxes.Contains("Cancel Changes"));
+                        answer = DialogResult.OK;
+                        Click(f, "btnSplitSelectedLineItem_Click");
+                        Click(f, "BtnOK_Click");
+                    });
+                    Assert.Equal(new[] { "10' 0\"|1", "10' 0\"|1", "10' 0\"|2" }, Rows(v));
+                    v.Close();
+                });
+            });
+        }
+
+        [Fact]
         public void DecimalInchesBecomeTheNearestSixteenth()
         {
             RunShell(() =>
