@@ -266,6 +266,35 @@ namespace Design.Tests
         }
 
         [Fact]
+        public void ChoosingAnEditModeEnablesItsBoxesOnly()
+        {
+            RunShell(() =>
+            {
+                NewJob();
+                Edit(v =>
+                {
+                    AddPieces(v, "9'", "A", "1");
+                    Select(v, "A");
+                    Dialog(v, "tBtnEditLength_Click", "EditLength", f =>
+                    {
+                        Find<UltraOptionSet>(f, "rdoLength").CheckedIndex = 2;
+                        Assert.Equal(new[] { false, false, true, true }, new[] { "ctrlNewLength", "ctrlModifyLength", "cboRoundingType", "chkIncludeMarkAndLabel" }.Select(c => Find<Control>(f, c).Enabled));
+                        Find<UltraOptionSet>(f, "rdoLength").CheckedIndex = 1;
+                        Assert.Equal(new[] { false, true, false, false }, new[] { "ctrlNewLength", "ctrlModifyLength", "cboRoundingType", "chkIncludeMarkAndLabel" }.Select(c => Find<Control>(f, c).Enabled));
+                        f.Close();
+                    });
+                    Dialog(v, "tBtnEditQuantity_Click", "EditQuantity", f =>
+                    {
+                        Find<UltraOptionSet>(f, "rdoQuantity").CheckedIndex = 1;
+                        Assert.Equal(new[] { false, true }, new[] { "txtNewQuantity", "txtManipulateQty" }.Select(c => Find<Control>(f, c).Enabled));
+                        f.Close();
+                    });
+                    v.Close();
+                });
+            });
+        }
+
+        [Fact]
         public void DecimalInchesBecomeTheNearestSixteenth()
         {
             RunShell(() =>

@@ -254,6 +254,8 @@ namespace Infragistics.Win.UltraWinEditors
                 index = value;
                 for (int i = 0; i < Controls.Count; i++) ((RadioButton)Controls[i]).Checked = i == value;
                 ValueChanged?.Invoke(this, EventArgs.Empty);
+                // The library's text is the checked item's display text, so a change of item raises TextChanged as well.
+                OnTextChanged(EventArgs.Empty);
             }
         }
 
