@@ -291,7 +291,7 @@ namespace MimeRia.Modules.Design.Views.EditMaterialListView
             // 
             // cboRoundingType
             // 
-            this.cboRoundingType.DropDownStyle = Infragistics.Win.DropDownStyle.DropDown;
+            this.cboRoundingType.DropDownStyle = Infragistics.Win.DropDownStyle.DropDownList;
             this.cboRoundingType.Enabled = false;
             valueListItem4.DataValue = "EvenFoot";
             valueListItem4.DisplayText = "Even Foot";
