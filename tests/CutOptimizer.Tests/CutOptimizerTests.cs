@@ -295,16 +295,6 @@ namespace CutOptimizer.Tests
             Assert.Equal(0, Locks(job));
         }
 
-        /// <summary>Points appSettings "dsn", which Config.Dsn reads, at the given connection string, as DbFixture does; the one it held.</summary>
-        static string SetDsn(string dsn)
-        {
-            object sys = typeof(System.Configuration.ConfigurationManager).GetField("configSystem", BindingFlags.NonPublic | BindingFlags.Static).GetValue(null);
-            var cfg = (System.Configuration.Configuration)sys.GetType().GetProperty("Configuration", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(sys);
-            string old = cfg.AppSettings.Settings["dsn"].Value;
-            cfg.AppSettings.Settings["dsn"].Value = dsn;
-            return old;
-        }
-
         [Fact]
         public void AFailedCommitIsShownAndLeavesTheDialogOpenUncommitted()
         {
@@ -320,9 +310,9 @@ namespace CutOptimizer.Tests
             {
                 var dialog = Application.OpenForms.OfType<CutOptimizationScenariosView>().First();
                 var presenter = (CutOptimizationScenariosViewPresenter)typeof(CutOptimizationScenariosView).GetField("_presenter", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(dialog);
-                string dsn = SetDsn($"Data Source=127.0.0.1,{port};Initial Catalog=MimeRia;User ID=sa;Password=sa");
+                string dsn = DbFixture.SetDsn($"Data Source=127.0.0.1,{port};Initial Catalog=MimeRia;User ID=sa;Password=sa");
                 try { ((Button)dialog.Controls.Find("BtnCommit", true)[0]).PerformClick(); }
-                finally { SetDsn(dsn); }
+                finally { DbFixture.SetDsn(dsn); }
                 flag = (string)presenter.ScenariosWorkItem.State["Commit"];
                 open = dialog.Visible && dialog.DialogResult == DialogResult.None;
                 again = dialog.Controls.Find("BtnCommit", true)[0].Enabled;

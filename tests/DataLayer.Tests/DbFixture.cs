@@ -28,11 +28,19 @@ namespace DataLayer.Tests
             for (var until = DateTime.Now.AddSeconds(60); ; Thread.Sleep(100))
                 try { new TcpClient("127.0.0.1", port).Close(); break; }
                 catch (SocketException) when (!server.HasExited && DateTime.Now < until) { }
-            // Config.Dsn reads appSettings "dsn"; Mono keeps the loaded configuration and reloads none, so the setting goes into it.
+            SetDsn($"Data Source=127.0.0.1,{port};Initial Catalog=MimeRia;User ID=sa;Password=sa");
+        }
+
+        /// <summary>Points appSettings "dsn", which Config.Dsn reads, at the given connection string; the one it held, if any.</summary>
+        public static string SetDsn(string dsn)
+        {
+            // Mono keeps the loaded configuration and reloads none, so the setting goes into it.
             object sys = typeof(ConfigurationManager).GetField("configSystem", BindingFlags.NonPublic | BindingFlags.Static).GetValue(null);
             var cfg = (Configuration)sys.GetType().GetProperty("Configuration", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(sys);
+            string old = cfg.AppSettings.Settings["dsn"]?.Value;
             cfg.AppSettings.Settings.Remove("dsn");
-            cfg.AppSettings.Settings.Add("dsn", $"Data Source=127.0.0.1,{port};Initial Catalog=MimeRia;User ID=sa;Password=sa");
+            cfg.AppSettings.Settings.Add("dsn", dsn);
+            return old;
         }
 
         public void Dispose()
